@@ -1,0 +1,52 @@
+Partial Class eSettings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1_File As Button
+    Friend WithEvents panel_file As FlowLayoutPanel
+    Friend WithEvents MenuStrip1_File_LeggiDaFile As Button
+    Friend WithEvents MenuStrip1_File_ScriviSuFile As Button
+    Friend WithEvents MenuStrip1_File_LeggiDaDecoder As Button
+    Friend WithEvents MenuStrip1_File_ScriviSuDecoder As Button
+    Friend WithEvents MenuStrip1_Strumenti As Button
+    Friend WithEvents panel_Tools As FlowLayoutPanel
+    Friend WithEvents MenuStrip1_Strumenti_Import As Button
+    Friend WithEvents MenuStrip1_Strumenti_Confronta As Button
+    Friend WithEvents MenuStrip1_Strumenti_Dati As Button
+    Friend WithEvents MenuStrip1_Strumenti_Statistica As Button
+    Friend WithEvents MenuStrip1_Configura As Button
+    Friend WithEvents panel_Configure As FlowLayoutPanel
+    Friend WithEvents MenuStrip1_Configura_Profili As Button
+    Friend WithEvents MenuStrip1_Help As Button
+    Friend WithEvents panel_Help As FlowLayoutPanel
+    Friend WithEvents MenuStrip1_Help_Guida As Button
+    Friend WithEvents MenuStrip1_Help_Aggiorna As Button
+    Friend WithEvents MenuStrip1_Help_NoteVersione As Button
+    Friend WithEvents MenuStrip1_Help_Info As Button
+    Friend WithEvents Panel_vers As Panel
+    Friend WithEvents panel_header As Panel
+    Friend WithEvents FlowLayoutPanel2 As FlowLayoutPanel
+    Friend WithEvents pct_logo As PictureBox
+    Friend WithEvents MenuTool_Apri As ToolStrip
+    Friend WithEvents MenuTool_Open As ToolStripButton
+    Friend WithEvents MenuTool_Salva As ToolStripButton
+    Friend WithEvents MenuTool_FromDecoder As ToolStripButton
+    Friend WithEvents MenuTool_ToDecoder As ToolStripButton
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Panel5 As Panel
+    Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
+    Friend WithEvents lblTipo As Label
+    Friend WithEvents Panel6 As Panel
+    Friend WithEvents cbTipo As ComboBox
+    Friend WithEvents lblSatellite As Label
+    Friend WithEvents Panel7 As Panel
+    Friend WithEvents cbsatelliti As ComboBox
+    Friend WithEvents lblversione As Label
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents SplitContainer1 As SplitContainer
+    Friend WithEvents OlvListaCanali As BrightIdeasSoftware.FastObjectListView
+    Friend WithEvents OlvNomeCanale As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents OlvStatus As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents OlvPosSat As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents OlvProvider As BrightIdeasSoftware.OLVColumn
+End Class

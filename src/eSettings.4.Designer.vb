@@ -1,0 +1,50 @@
+Partial Class eSettings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmsListaPreferiti_Nascondi_Disattiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmsListaCanali_ModificaCanale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_CancellaCanale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmsListaCanali_CancellaSatellite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmsListaCanali_Blocca As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Blocca_Attiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Blocca_Disattiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Nascondi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Nascondi_Attiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Nascondi_Disattiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Criptato As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Criptato_Attiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Criptato_Disattiva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmsListaCanali_EsportaDati As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmsListaCanali_InputIPTV As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_ImportIPTV As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmsListaCanali_Cerca As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaCanali_Filtro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaBouquet As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmsListaBouquet_Inserisci As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaBouquet_Inserisci_TV As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaBouquet_Inserisci_Radio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaBouquet_Modifica As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaBouquet_Cancella As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmsListaBouquet_Esporta As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmsListaBouquet_Importa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents tsFiltro As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsFiltro_Chiudi As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsFiltro_Testo As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents tsFiltro_Filtro As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsCerca As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsCerca_Chiudi As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsCerca_Testo As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents tsCerca_CercaGIU As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsCerca_cercaSU As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblFileCaricato As System.Windows.Forms.Label
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+End Class
