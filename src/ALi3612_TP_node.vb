@@ -32,5 +32,10 @@ Public Class ALi3612_TP_node
     Property nit_pid As UInt16
     Property t_s_id As UInteger
     Property network_id As UInteger
+    ''' <summary>
+    ''' The record has no pilot or roll-off, so they stay -1: the empty entry of their tables.
+    ''' </summary>
+    Property pilot As Integer = -1
+    Property roll_off As Integer = -1
 
 End Class

@@ -48,4 +48,12 @@ Public Class ListaSatelliti
     Public Property input_stream_id As Int32 = -1
     Public Property pls_code As Int64 = -1
     Public Property pls_mode As Int32 = -1
+    ''' <summary>
+    ''' The position followed by a degree sign, e.g. "130°"; a bouquet import matches satellites by it.
+    ''' </summary>
+    Public ReadOnly Property DESCRIPTION As String
+        Get
+            Return position & "°"
+        End Get
+    End Property
 End Class

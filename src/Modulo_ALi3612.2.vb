@@ -16,8 +16,8 @@ Partial Module Modulo_ALi3612
                   Select sat_name = sat.sat_name, pos = sat.sat_orbit, bandWidth = tp.BandWidth,
                          lnb_power = sat.lnb_power, lnb_type = sat.lnb_type, v12 = sat.v12, k22 = sat.k22,
                          toneburst = sat.toneburst, lnb_low = sat.lnb_low, lnb_high = sat.lnb_high,
-                         sr = tp.sym, polarity = tp.polarity, fec = tp.fec, mod_type = tp.mod_type,
-                         standard_type = tp.standard_type, pilot = tp.pilot, roll_off = tp.roll_off,
+                         sr = tp.sym, polarity = tp.pol, fec = tp.FEC_inner, mod_type = tp.modulation,
+                         standard_type = tp.tp_t2_s2, pilot = tp.pilot, roll_off = tp.roll_off,
                          NID = tp.network_id, TID = tp.t_s_id, frq = tp.frq
 
     Dim id_sat As Integer = 0
@@ -147,11 +147,11 @@ Partial Module Modulo_ALi3612
         ele.frequency = CType(xx.tp_tb.frq * 1000, Integer)
 
         ele.SymRate = xx.tp_tb.sym * 1000
-        ele.Polarization = (From aa In wtb_ALi3612_pol Where aa.Id = xx.tp_tb.polarity).First.Descrizione
-        ele.FEC = (From aa In wtb_ALi3612_FEC Where aa.Id = xx.tp_tb.fec).First.Descrizione
+        ele.Polarization = (From aa In wtb_ALi3612_pol Where aa.Id = xx.tp_tb.pol).First.Descrizione
+        ele.FEC = (From aa In wtb_ALi3612_FEC Where aa.Id = xx.tp_tb.FEC_inner).First.Descrizione
         ele.Inversion = (From aa In wtb_Inversion Where aa.Id = 0).First.Descrizione
-        ele.Modulation = (From aa In wtb_Modulazione Where aa.Id = xx.tp_tb.mod_type).First.Descrizione
-        ele.StandardTrasm = (From aa In wtb_StandardTrasm Where aa.Id = xx.tp_tb.standard_type).First.Descrizione
+        ele.Modulation = (From aa In wtb_Modulazione Where aa.Id = xx.tp_tb.modulation).First.Descrizione
+        ele.StandardTrasm = (From aa In wtb_StandardTrasm Where aa.Id = xx.tp_tb.tp_t2_s2).First.Descrizione
         ele.pilot = (From aa In wtb_Pilot Where aa.Id = xx.tp_tb.pilot).First.Descrizione
         ele.RollOff = (From aa In wtb_E2_RollOff Where aa.Id = xx.tp_tb.roll_off).First.Descrizione
         ele.TpFTAFlag = ""
@@ -243,7 +243,7 @@ Partial Module Modulo_ALi3612
         Dim gr As New ListaPreferiti
         ' Find returns Nothing for an unknown group, and reading Descr_gruppo then throws
         ' NullReferenceException.
-        gr.BouquetName = w_tb_ALi3612_Grup.Find(Function(xx) xx.id_gruppo = cc.tb_pr.id_gruppo).Descr_gruppo
+        gr.BouquetName = w_tb_ALi3612_Grup.Find(Function(xx) xx.gruppo_id = cc.tb_pr.id_gruppo).Descr_gruppo
         gr.FavoriteType = -1
         ' Group ids are shifted to zero-based, so group 1 becomes bouquet 0.
         gr.IDBouquet = CInt(cc.tb_pr.id_gruppo - 1)
@@ -260,7 +260,7 @@ Partial Module Modulo_ALi3612
       End If
 
       Dim ele2 As New ListaPreferiti With {
-        .BouquetName = w_tb_ALi3612_Grup.Find(Function(xx) xx.id_gruppo = cc.tb_pr.id_gruppo).Descr_gruppo,
+        .BouquetName = w_tb_ALi3612_Grup.Find(Function(xx) xx.gruppo_id = cc.tb_pr.id_gruppo).Descr_gruppo,
         .FavoriteType = 1,
         .IDBouquet = CInt(cc.tb_pr.id_gruppo - 1),
         .satPos = cc.tb_ch.satPos,

@@ -109,7 +109,7 @@ Partial Module Modulo_ALi3612
             objTP.guard_interval = 0
             objTP.FFT = 0
             objTP.modulation = 0
-            objTP.bandwidth = wtb_ALi3612_BandWidth.FirstOrDefault(Function(p) p.Descrizione = ListaSate.TerrBandWidth)?.key
+            objTP.bandwidth = wtb_ALi3612_BandWidth.FirstOrDefault(Function(p) p.Descrizione = ListaSate.BandWidth)?.key
             objTP.sdt_ver = 0
             objTP.pat_ver = 0
             objTP.nit_ver = 0

@@ -136,7 +136,7 @@ Partial Module Modulo_Enigma2
                 .TeletextPID = canale.TeletextPID
                 .TID = canale.TID
                 .VideoPID = canale.VPID
-                f = Modulo_Generico.wtb_E2_TypeVideo.FirstOrDefault(Function(tbd) tbd.value = canale.VideoType)
+                f = Modulo_Generico.wtb_E2_TypeVideo.FirstOrDefault(Function(tbd) tbd.value = canale.VType)
                 .VideoType = If(f Is Nothing, -1, f.key)
                 .lock = canale.lock
                 .Flags = canale.SFlags

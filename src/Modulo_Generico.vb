@@ -12,6 +12,14 @@ Module Modulo_Generico
     ''' </summary>
     Public pfc As New PrivateFontCollection
 
+    ''' <summary>
+    ''' The program's font file (DejaVu Sans) ships beside it and is added when the module is
+    ''' first used, so pfc holds it before the first ImpostaFont.
+    ''' </summary>
+    Sub New()
+        pfc.AddFontFile(Path.Combine(Application.StartupPath, "DejaVuSans.ttf"))
+    End Sub
+
     Public tb_ListaCanaliGenerali As New List(Of ListaCanali)
     Public tb_ListaPreferiti As New List(Of ListaPreferiti)
     Public tb_ListaSatelliti As New List(Of ListaSatelliti)
@@ -209,6 +217,57 @@ Module Modulo_Generico
         Errore = 4
         Critical = 5
     End Enum
+
+    ''' <summary>
+    ''' The message box icon the FTP login dialog asks for; it is the messageIcon index.
+    ''' </summary>
+    Public Enum e_messageType
+        errore = messageIcon.Errore
+    End Enum
+
+    ''' <summary>
+    ''' The two ALi dump layouts, named by their SettingType codes: ALi3612 (2) sits 0x800000
+    ''' higher and uses pref_FF0000.abs, ALi3516 (6) uses pref_7f0000.abs.
+    ''' </summary>
+    Public Enum FAvoriti388
+        FAV_7_ALI_3612 = SettingType.ALi3612
+        FAV_5_ESO_HD = SettingType.ALi3516
+    End Enum
+
+    ''' <summary>
+    ''' TypeBouquet of a TV bouquet.
+    ''' </summary>
+    Public Enum enumServiceType
+        TV = 0
+    End Enum
+
+    ''' <summary>
+    ''' Indexes of the TV, RADIO and DATI images in frmConfrontaFile's ImageList.
+    ''' </summary>
+    Public Enum EnOlvListaImages
+        Tv = 0
+        Radio = 1
+        Dati = 2
+    End Enum
+
+    ''' <summary>
+    ''' The editor a grid row of frmModifcaSatellite gets: each value is the TipoVal that its
+    ''' CellEditStarting handler tests.
+    ''' </summary>
+    Public Enum GenericTypeEditor
+        FreeText = TipoVal._string
+        ListCombo = TipoVal._combo
+        Flag = TipoVal._boolean
+        scale = TipoVal._ubyte
+        PositionText = TipoVal._int16
+        IntegerText = TipoVal._int32
+        NumericText = TipoVal._uint32
+    End Enum
+
+    ''' <summary>
+    ''' The position that marks terrestrial (DVB-T) transponders.
+    ''' </summary>
+    Public Const TypeTP_Ter As Integer = 8888
 
     Public myProxy As New System.Net.WebProxy()
 
@@ -1258,3 +1317,14 @@ Module Modulo_Generico
 
 
 End Module
+
+''' <summary>
+''' The Spark models, with the SettingType codes the callers pass: Spark writes progdb_version
+''' 1.0.0 and Spark2 2.0.54.
+''' </summary>
+Public Class ESettings_form
+    Public Enum enumSparkModel
+        Spark = SettingType.Spark
+        Spark2 = SettingType.Spark2
+    End Enum
+End Class

@@ -371,35 +371,35 @@ Module Modulo_Spark
 				Select tb_SAT = tb1, tb_TP = tb3
 				Order By tb_SAT.sat_key, tb_TP.tp_key
 
-		For Each Tab In Query
+		For Each TabRow In Query
 
-			If Not Tab.tb_SAT.sat_type = "T" Then
+			If Not TabRow.tb_SAT.sat_type = "T" Then
 
 				' sat_key_temp starts at -1, so the first satellite always opens an element.
-				If Not sat_key_temp = Tab.tb_SAT.sat_key Then
+				If Not sat_key_temp = TabRow.tb_SAT.sat_key Then
 
 					xSAT = xmlDoc.CreateElement("sat")
 
 					sats.AppendChild(xSAT)
 
-					xSAT.SetAttribute("sat_key", Tab.tb_SAT.sat_key)
-					xSAT.SetAttribute("name", Tab.tb_SAT.name)
-					xSAT.SetAttribute("longitude", Tab.tb_SAT.longitude)
-					xSAT.SetAttribute("sat_type", Tab.tb_SAT.sat_type)
-					xSAT.SetAttribute("tuner_type_idex", Tab.tb_SAT.tuner_type_idex)
-					xSAT.SetAttribute("lnb", Tab.tb_SAT.lnb)
-					xSAT.SetAttribute("k22", Tab.tb_SAT.k22)
-					xSAT.SetAttribute("v12", Tab.tb_SAT.v12)
-					xSAT.SetAttribute("diseqc1.0", Tab.tb_SAT.diseqc1_0)
-					xSAT.SetAttribute("diseqc1.1", Tab.tb_SAT.diseqc1_1)
-					xSAT.SetAttribute("power", Tab.tb_SAT.power)
-					xSAT.SetAttribute("motor", Tab.tb_SAT.motor)
-					xSAT.SetAttribute("UserFreq", Tab.tb_SAT.UserFreq)
-					xSAT.SetAttribute("unicable_channel", Tab.tb_SAT.unicable_channel)
-					xSAT.SetAttribute("unicable_freq", Tab.tb_SAT.unicable_freq)
-					xSAT.SetAttribute("unicable_sat", Tab.tb_SAT.unicable_sat)
+					xSAT.SetAttribute("sat_key", TabRow.tb_SAT.sat_key)
+					xSAT.SetAttribute("name", TabRow.tb_SAT.name)
+					xSAT.SetAttribute("longitude", TabRow.tb_SAT.longitude)
+					xSAT.SetAttribute("sat_type", TabRow.tb_SAT.sat_type)
+					xSAT.SetAttribute("tuner_type_idex", TabRow.tb_SAT.tuner_type_idex)
+					xSAT.SetAttribute("lnb", TabRow.tb_SAT.lnb)
+					xSAT.SetAttribute("k22", TabRow.tb_SAT.k22)
+					xSAT.SetAttribute("v12", TabRow.tb_SAT.v12)
+					xSAT.SetAttribute("diseqc1.0", TabRow.tb_SAT.diseqc1_0)
+					xSAT.SetAttribute("diseqc1.1", TabRow.tb_SAT.diseqc1_1)
+					xSAT.SetAttribute("power", TabRow.tb_SAT.power)
+					xSAT.SetAttribute("motor", TabRow.tb_SAT.motor)
+					xSAT.SetAttribute("UserFreq", TabRow.tb_SAT.UserFreq)
+					xSAT.SetAttribute("unicable_channel", TabRow.tb_SAT.unicable_channel)
+					xSAT.SetAttribute("unicable_freq", TabRow.tb_SAT.unicable_freq)
+					xSAT.SetAttribute("unicable_sat", TabRow.tb_SAT.unicable_sat)
 
-					sat_key_temp = Tab.tb_SAT.sat_key
+					sat_key_temp = TabRow.tb_SAT.sat_key
 
 				End If
 
@@ -407,16 +407,16 @@ Module Modulo_Spark
 
 				xSAT.AppendChild(xTP)
 
-				xTP.SetAttribute("tp_key", Tab.tb_TP.tp_key)
-				xTP.SetAttribute("sat_key", Tab.tb_TP.sat_key)
-				xTP.SetAttribute("transport_stream_id", Tab.tb_TP.transport_stream_id)
-				xTP.SetAttribute("original_network_id", Tab.tb_TP.original_network_id)
+				xTP.SetAttribute("tp_key", TabRow.tb_TP.tp_key)
+				xTP.SetAttribute("sat_key", TabRow.tb_TP.sat_key)
+				xTP.SetAttribute("transport_stream_id", TabRow.tb_TP.transport_stream_id)
+				xTP.SetAttribute("original_network_id", TabRow.tb_TP.original_network_id)
 
-				xTP.SetAttribute("frequency", Tab.tb_TP.frequency)
-				xTP.SetAttribute("symbol_rate", Tab.tb_TP.symbol_rate)
-				xTP.SetAttribute("modulation_mode", Tab.tb_TP.modulation_mode)
-				xTP.SetAttribute("fec", Tab.tb_TP.fec)
-				xTP.SetAttribute("polarization", Tab.tb_TP.polarization)
+				xTP.SetAttribute("frequency", TabRow.tb_TP.frequency)
+				xTP.SetAttribute("symbol_rate", TabRow.tb_TP.symbol_rate)
+				xTP.SetAttribute("modulation_mode", TabRow.tb_TP.modulation_mode)
+				xTP.SetAttribute("fec", TabRow.tb_TP.fec)
+				xTP.SetAttribute("polarization", TabRow.tb_TP.polarization)
 				xTP.SetAttribute("auto_disqc", 0)
 
 			End If
@@ -468,22 +468,22 @@ Module Modulo_Spark
 				Select tb_SAT = tb1, tb_TP = tb3
 				Order By tb_SAT.sat_key, tb_TP.tp_key
 
-		For Each Tab In Query
+		For Each TabRow In Query
 
-			If Tab.tb_SAT.sat_type = "T" Then
+			If TabRow.tb_SAT.sat_type = "T" Then
 
-				If Not sat_key_temp = Tab.tb_SAT.sat_key Then
+				If Not sat_key_temp = TabRow.tb_SAT.sat_key Then
 
 					xSAT = xmlDoc.CreateElement("sat")
 
 					sats.AppendChild(xSAT)
 
-					xSAT.SetAttribute("sat_key", Tab.tb_SAT.sat_key)
-					xSAT.SetAttribute("name", Tab.tb_SAT.name)
-					xSAT.SetAttribute("sat_type", Tab.tb_SAT.sat_type)
-					xSAT.SetAttribute("tuner_type_idex", Tab.tb_SAT.tuner_type_idex)
+					xSAT.SetAttribute("sat_key", TabRow.tb_SAT.sat_key)
+					xSAT.SetAttribute("name", TabRow.tb_SAT.name)
+					xSAT.SetAttribute("sat_type", TabRow.tb_SAT.sat_type)
+					xSAT.SetAttribute("tuner_type_idex", TabRow.tb_SAT.tuner_type_idex)
 
-					sat_key_temp = Tab.tb_SAT.sat_key
+					sat_key_temp = TabRow.tb_SAT.sat_key
 
 				End If
 
@@ -491,12 +491,12 @@ Module Modulo_Spark
 
 				xSAT.AppendChild(xTP)
 
-				xTP.SetAttribute("tp_key", Tab.tb_TP.tp_key)
-				xTP.SetAttribute("sat_key", Tab.tb_TP.sat_key)
+				xTP.SetAttribute("tp_key", TabRow.tb_TP.tp_key)
+				xTP.SetAttribute("sat_key", TabRow.tb_TP.sat_key)
 
-				xTP.SetAttribute("frequency", Tab.tb_TP.frequency)
-				xTP.SetAttribute("band", Tab.tb_TP.band)
-				xTP.SetAttribute("channel_no", Tab.tb_TP.channel_no)
+				xTP.SetAttribute("frequency", TabRow.tb_TP.frequency)
+				xTP.SetAttribute("band", TabRow.tb_TP.band)
+				xTP.SetAttribute("channel_no", TabRow.tb_TP.channel_no)
 
 				xTP.SetAttribute("auto_disqc", 0)
 

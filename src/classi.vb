@@ -7,6 +7,43 @@ Public Class tabellaDati
     Public Property key As String = ""
     Public Property Descrizione As String = ""
 
+    ''' <summary>
+    ''' Id and Cod are the code (key), value and ValueStr the text (Descrizione): the names the
+    ''' format modules compare with.
+    ''' </summary>
+    Public Property Id As String
+        Get
+            Return key
+        End Get
+        Set(wkey As String)
+            key = wkey
+        End Set
+    End Property
+    Public Property Cod As String
+        Get
+            Return key
+        End Get
+        Set(wkey As String)
+            key = wkey
+        End Set
+    End Property
+    Public Property value As String
+        Get
+            Return Descrizione
+        End Get
+        Set(wvalue As String)
+            Descrizione = wvalue
+        End Set
+    End Property
+    Public Property ValueStr As String
+        Get
+            Return Descrizione
+        End Get
+        Set(wvalue As String)
+            Descrizione = wvalue
+        End Set
+    End Property
+
     Public Sub New(ByVal wkey As String, ByVal wdescrizione As String)
         Me.key = wkey
         Me.Descrizione = wdescrizione

@@ -115,15 +115,15 @@ Partial Public Class eSettings
             pos_ListaBouquet = e.DropTargetIndex
             For Each item As Object In sel_Objects
                 idbouquet = item.idbouquet
-                indicePref = tb_ListaPreferiti.FindAll(Function(k) k.bNumber = idbouquet)
+                indicePref = tb_ListaPreferiti.FindAll(Function(k) k.IDBouquet = idbouquet)
                 ' The moved bouquet's entries are removed before the target index is searched, so
                 ' the insert position is taken from the list without them.
-                tb_ListaPreferiti.RemoveAll(Function(k) k.bNumber = idbouquet)
+                tb_ListaPreferiti.RemoveAll(Function(k) k.IDBouquet = idbouquet)
                 If e.DropTargetLocation <> DropTargetLocation.BelowItem Then
-                    newIndexDrop = tb_ListaPreferiti.FindIndex(Function(k) k.bNumber = pos_ListaBouquet)
+                    newIndexDrop = tb_ListaPreferiti.FindIndex(Function(k) k.IDBouquet = pos_ListaBouquet)
                     tb_ListaPreferiti.InsertRange(newIndexDrop, indicePref)
                 Else
-                    newIndexDrop = tb_ListaPreferiti.FindLastIndex(Function(k) k.bNumber = pos_ListaBouquet) + 1 + num_insert
+                    newIndexDrop = tb_ListaPreferiti.FindLastIndex(Function(k) k.IDBouquet = pos_ListaBouquet) + 1 + num_insert
                     ' Each later bouquet dropped below the target is placed one step further on.
                     num_insert += 1
                     tb_ListaPreferiti.InsertRange(newIndexDrop, indicePref)
@@ -162,7 +162,7 @@ Partial Public Class eSettings
                 Dim stringa As String = ""
                 For Each canale As Object In OlvListaCanali.SelectedObjects
                     My_id_Canale = canale.id
-                    indiceCanale = tb_ListaPreferiti.FindIndex(Function(k) k.id = My_id_Canale)
+                    indiceCanale = tb_ListaPreferiti.FindIndex(Function(k) k.idChannel = My_id_Canale)
                     If indiceCanale <> -1 Then
                         stringa = stringa + tb_ListaPreferiti(indiceCanale).CanaleName + vbLf
                     End If

@@ -236,7 +236,7 @@ Partial Public Class eSettings
                 ' RemoveAll drops every entry with that id, so duplicates go too and no favourite
                 ' is left pointing at a deleted channel.
                 tb_ListaCanaliGenerali.RemoveAll(Function(x) x.id = Search)
-                tb_ListaPreferiti.RemoveAll(Function(x) x.id = Search)
+                tb_ListaPreferiti.RemoveAll(Function(x) x.idChannel = Search)
             Next
             ' The count must be read here, before the selection is reset to row 0 two lines below,
             ' or the message would report the wrong number of deleted channels.

@@ -92,7 +92,7 @@ Partial Public Class eSettings
                 If cr.tb_pref.idChannel <> -1 Then
                     ' The satellite is matched on both position and name, and the LNB fields at
                     ' the end of the line come from that entry.
-                    idxSatLista = tb_ListaSatelliti.FindIndex(Function(tb1) tb1.position = cr.tb_chan.satPos AndAlso tb1.Nome_Satellite = cr.tb_chan.NomeSatellite)
+                    idxSatLista = tb_ListaSatelliti.FindIndex(Function(tb1) tb1.position = cr.tb_chan.satPos AndAlso tb1.SatName = cr.tb_chan.NomeSatellite)
                     Canale &= cr.tb_chan.id.ToString & "|"
                     Canale &= cr.tb_chan.typeCanale.ToString & "|"
                     Canale &= cr.tb_chan.NameSpaces & "|"

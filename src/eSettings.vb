@@ -76,6 +76,80 @@ Partial Public Class eSettings
         cbTipo.SelectedIndex = 0
     End Sub
 
+    ''' <summary>
+    ''' Shows in OlvListaCanali the channels of the satellite chosen in cbsatelliti and of the type
+    ''' chosen in cbTipo (0 TV, 1 Radio, 2 IPTV); 999 is "all" in both.
+    ''' </summary>
+    Private Sub cbSatelliti_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbTipo.SelectedIndexChanged
+        Dim posSat As Integer = If(cbsatelliti.SelectedItem Is Nothing, 999, CInt(cbsatelliti.SelectedItem.Value))
+        Dim tipo As Integer = If(cbTipo.SelectedItem Is Nothing, 999, CInt(cbTipo.SelectedItem.Value))
+        Dim canali = From tb In tb_ListaCanaliGenerali
+                     Where (posSat = 999 OrElse tb.satPos = posSat) AndAlso
+                           (tipo = 999 OrElse (tipo = 2 AndAlso tb.IPTV) OrElse (Not tb.IPTV AndAlso tb.typeCanale = tipo))
+        OlvListaCanali.SetObjects(canali.ToList)
+        TotaliElencoCanali()
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the bouquet list from tb_ListaPreferiti: one row per bouquet, in list order.
+    ''' </summary>
+    Public Sub refresh_olvListaBouquet()
+        Dim bouquet = (From tb In tb_ListaPreferiti
+                       Group By tb.IDBouquet Into gr = Group
+                       Select idBouquet = IDBouquet, BouquetName = gr(0).BouquetName, typeBouquet = gr(0).TypeBouquet).ToList
+        olvListaBouquet.SetObjects(bouquet)
+        tss_Tot_Bouquet.Text = bouquet.Count.ToString
+    End Sub
+
+    ''' <summary>
+    ''' Writes the channel totals of the status bar: TV, radio, data, IPTV and the rows shown.
+    ''' </summary>
+    Public Sub TotaliElencoCanali()
+        tss_Tot_Canali_TV.Text = tb_ListaCanaliGenerali.Where(Function(tb) Not tb.IPTV AndAlso tb.typeCanale = 0).Count.ToString
+        tss_Tot_Canali_Radio.Text = tb_ListaCanaliGenerali.Where(Function(tb) Not tb.IPTV AndAlso tb.typeCanale = 1).Count.ToString
+        tss_Tot_Canali_Dati.Text = tb_ListaCanaliGenerali.Where(Function(tb) Not tb.IPTV AndAlso tb.typeCanale = 2).Count.ToString
+        tss_Tot_Canali_IPTV.Text = tb_ListaCanaliGenerali.Where(Function(tb) tb.IPTV).Count.ToString
+        tss_Tot_Canali_in_lista.Text = OlvListaCanali.Items.Count.ToString
+    End Sub
+
+    ''' <summary>
+    ''' Sets up myProxy from the registry's Proxy, urlProxy, portProxy, userProxy and passwordProxy;
+    ''' without a proxy it stays a WebProxy with no address, so requests go direct.
+    ''' </summary>
+    Public Sub ImpostaProxy()
+        If regKey.GetValue("Proxy") = True Then
+            myProxy = New System.Net.WebProxy(regKey.GetValue("urlProxy").ToString, CInt(regKey.GetValue("portProxy")))
+            If regKey.GetValue("userProxy").ToString <> "" Then
+                myProxy.Credentials = New System.Net.NetworkCredential(regKey.GetValue("userProxy").ToString, regKey.GetValue("passwordProxy").ToString)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The update check: frmAggiornaAppl compares the server's version with this one and is shown
+    ''' when a newer one exists. From the menu (flag True) the user also hears that the program is
+    ''' up to date or that the server could not be reached; at the start nothing is said.
+    ''' </summary>
+    Public Sub InizializzaConnessioni(ByVal flag As Boolean)
+        Dim f As frmAggiornaAppl
+        Try
+            f = New frmAggiornaAppl
+        Catch ex As Exception
+            If flag Then
+                Dim fMsg As New frmMessageBox("Display", 4, msg018)
+                fMsg.ShowDialog()
+            End If
+            Exit Sub
+        End Try
+        If f.Tag = "ON" Then
+            f.ShowDialog()
+        ElseIf flag Then
+            Dim fMsg As New frmMessageBox("Display", 2, msg040)
+            fMsg.ShowDialog()
+        End If
+        f.Dispose()
+    End Sub
+
     Private Sub olv_CellToolTipShowing(sender As Object, e As ToolTipShowingEventArgs)
         ' Tooltips appear only on the first column.
         If e.ColumnIndex = 0 AndAlso True Then

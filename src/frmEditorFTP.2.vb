@@ -155,7 +155,7 @@ Partial Public Class frmEditorFTP
                 Return "BACK"
             ElseIf rowObject.tipofile = CStr(TipoFile.Directory) Then
                 Return "FOLDER"
-            ElseIf rowObject.tipofile = CStr(TipoFile.Links) Then
+            ElseIf rowObject.tipofile = CStr(TipoFile.Link) Then
                 Return "LINK"
             ElseIf rowObject.tipofile = CStr(TipoFile.File) Then
                 Return "FILE"

@@ -280,8 +280,8 @@ Public Class frmEditorFTP_Permessi
         ' The listing runs on the UI thread, so the dialog does not respond until every folder has
         ' been read.
         dimensione += listadirectories.Sum(Function(tbapp As file_trasf_Ftp) tbapp.size)
-        nfile += listadirectories.Count(Function(tbapp As file_trasf_Ftp) tbapp.tipo = 3)
-        ndir += listadirectories.Count(Function(tbapp As file_trasf_Ftp) tbapp.tipo = 1)
+        nfile += Enumerable.Count(listadirectories, Function(tbapp As file_trasf_Ftp) tbapp.tipo = 3)
+        ndir += Enumerable.Count(listadirectories, Function(tbapp As file_trasf_Ftp) tbapp.tipo = 1)
         If ndir = 0 Then
             lblNomeFile.Text = nfile.ToString + " file"
         Else

@@ -196,7 +196,7 @@ Partial Public Class frmModifcaSatellite
 			' Channels match on position, frequency, symbol rate, satellite name and polarization,
 			' but not on fec_inner. Two tp nodes differing only in FEC therefore list the same
 			' channels.
-			Dim tblist = From r In tb_ListaCanaliGenerali Where r.satPos = rowObject.position And r.frequency = rowObject.frequency And r.symbol_rate = rowObject.symbol_rate And r.NomeSatellite = rowObject.SatName And r.polarization = rowObject.polarization Select olvRoot = r.NomeCanale, typenode = "ch", numObjects = 0, radio = r.radio, TV = r.TV, fec_inner = "", symbol_rate = "", polarization = ""
+			Dim tblist = From r In tb_ListaCanaliGenerali Where r.satPos = rowObject.position And r.frequency = rowObject.frequency And r.SymRate = rowObject.symbol_rate And r.NomeSatellite = rowObject.SatName And r.polarization = rowObject.polarization Select olvRoot = r.NomeCanale, typenode = "ch", numObjects = 0, radio = r.radio, TV = r.TV, fec_inner = "", symbol_rate = "", polarization = ""
 			Return tblist
 		End If
 

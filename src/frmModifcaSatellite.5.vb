@@ -25,7 +25,7 @@ Partial Public Class frmModifcaSatellite
                 For Each element In selezione
                     Dim tbapp_id As Integer = element
                     ' A channel id with no favourite matches nothing and is skipped without error.
-                    tb_ListaPreferiti.RemoveAll(Function(app) app.idcanale = tbapp_id)   ' Se l'elemento esiste va cancellato, se non esiste non ci interessa
+                    tb_ListaPreferiti.RemoveAll(Function(app) app.idChannel = tbapp_id)   ' Se l'elemento esiste va cancellato, se non esiste non ci interessa
                 Next
                 ' Cancellazione dalla tabella Programmi
                 tb_ListaCanaliGenerali.RemoveAll(Function(f) f.satPos = wPosSat And f.NomeSatellite = wSatName And f.FEC = wFEC And f.frequency = wFrequency And
