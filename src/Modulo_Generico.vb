@@ -665,9 +665,9 @@ Module Modulo_Generico
 #End Region
 
     ''' <summary>
-    ''' Looks up one term in "&lt;Lingua&gt;.lng" and reloads that file on every call. The relative
-    ''' name is resolved against the current working directory, not Application.StartupPath, which
-    ''' InizializzaDati scans. A load failure propagates to the caller.
+    ''' Looks up one term in "&lt;Lingua&gt;.lng" and reloads that file on every call. The file is
+    ''' read from Application.StartupPath, the folder InizializzaDati scans. A load failure
+    ''' propagates to the caller.
     ''' </summary>
     Public Function CercaTraduzione(Termine As String, Lingua As String)
 
@@ -678,7 +678,7 @@ Module Modulo_Generico
         ' With no resolver, no external DTD or entity is fetched while the file loads.
         xmlDocument.XmlResolver = Nothing
         ritorno = ""
-        xmlDocument.Load(Lingua & ".lng")
+        xmlDocument.Load(IO.Path.Combine(Application.StartupPath, Lingua & ".lng"))
         Dim nodo As XmlNode
         If xmlDocument Is Nothing Then
             nodo = Nothing
