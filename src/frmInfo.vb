@@ -6,7 +6,7 @@ Public Class frmInfo
     Public Sub New()
 
         InitializeComponent()
-        lblTesto.Text = CercaTraduzione("info", s_Lingua)
+        lblTesto.Text = CercaTraduzione("infoprogramma", s_Lingua)
         btChiudi.Text = CercaTraduzione("chiudi", s_Lingua)
         lblInfo.Text = My.Application.Info.ProductName & vbLf & "ver: " & My.Application.Info.Version.ToString
         ImpostaFont(Me)
