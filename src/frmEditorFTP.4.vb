@@ -35,12 +35,6 @@ Partial Public Class frmEditorFTP
     Public MoveForm_MousePosition As Point
 
 #Region "Imports"
-    ''' <param name="pszPath">_In_  LPCTSTR pszPath</param>
-    ''' <param name="dwFileAttributes">_In_      DWORD dwFileAttributes</param>
-    ''' <param name="psfi">_Inout_   SHFILEINFO *psfi</param>
-    ''' <param name="cbFileInfo">   _In_      UINT cbFileInfo</param>
-    ''' <param name="uFlags">_In_      UINT uFlags</param>
-    Private Declare Auto Function SHGetFileInfo Lib "shell32.dll" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
 #End Region
 
 #Region "structures"
