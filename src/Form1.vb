@@ -345,23 +345,23 @@ Public Class Form1
                     ' SubItems(2) is the Valore column. Columns 0 and 1 are the hidden group and
                     ' the caption. wtb_TipoSistema is indexed by SettingType, so its order must
                     ' follow that enum.
-                    If tb1.ordgroup = ipg.impostDecoder And olvProfiliSetting.Items(ipg.Settings).SubItems(2).Text = wtb_TipoSistema(SettingType.AzBoxBhula).Descrizione Then
+                    If tb1.ordgroup = ipg.impostDecoder And olvProfiliSetting.Items(ipg.Settings).SubItems(2).Text = wtb_TipoSistema(SettingType.Spark).Descrizione Then
 
                         mytmpLabel.Text = e.Value
                         mytmpLabel.Name = tb1.ordgroup
                         Dim formcpr As New frmCaricaPref
-                        formcpr.wsettingType = SettingType.AzBoxBhula
+                        formcpr.wsettingType = SettingType.Spark
                         formcpr.ShowDialog()
                         ' An empty buffer_setting, for example when the dialog is closed without
                         ' choosing, keeps the previous value.
                         mytmpLabel.Text = If(formcpr.buffer_setting = "", mytmpLabel.Text, formcpr.buffer_setting)
                         formcpr.Dispose()
                     End If
-                    If tb1.ordgroup = ipg.impostDecoder And olvProfiliSetting.Items(ipg.Settings).SubItems(2).Text = wtb_TipoSistema(SettingType.DreamboxZgemma).Descrizione Then
+                    If tb1.ordgroup = ipg.impostDecoder And olvProfiliSetting.Items(ipg.Settings).SubItems(2).Text = wtb_TipoSistema(SettingType.Spark2).Descrizione Then
                         mytmpLabel.Text = e.Value
                         mytmpLabel.Name = tb1.ordgroup
                         Dim formcpr As New frmCaricaPref
-                        formcpr.wsettingType = SettingType.DreamboxZgemma
+                        formcpr.wsettingType = SettingType.Spark2
                         formcpr.ShowDialog()
                         mytmpLabel.Text = If(formcpr.buffer_setting = "", mytmpLabel.Text, formcpr.buffer_setting)
                         formcpr.Dispose()
@@ -390,7 +390,7 @@ Public Class Form1
 
             ' selectedindex is compared with SettingType, so the combo items must keep the same
             ' order as wtb_TipoSistema.
-            If sender.selectedindex = SettingType.Enigma2 Then
+            If sender.selectedindex = SettingType.Enigma2_V4 Then
                 olvProfiliSetting.Items(ipg.Directory1).SubItems(2).Text = "/etc/tuxbox/"
                 olvProfiliSetting.Items(ipg.Directory2).SubItems(2).Text = "/etc/enigma2/"
                 olvProfiliSetting.Items(ipg.impostDecoder).SubItems(2).Text = ""
