@@ -119,13 +119,13 @@ Partial Public Class frmEditorFTP
 
         ' Every registry value read here must exist. GetValue returns Nothing for a missing name,
         ' and ToString on it throws.
-        hostProxy = regKey.GetValue("FTP_UrlProxy").ToString & ":" & regKey.GetValue("FTP_PortProxy").ToString
+        hostProxy = regKey.GetValue("FTP_urlProxy").ToString & ":" & regKey.GetValue("FTP_portProxy").ToString
         ' When both the proxy URL and port are empty the join gives ":", which is turned into ""
         ' so no proxy is used. If only one part is set, the result (for example "proxy:" or
         ' ":8080") is kept as it is.
         hostProxy = CStr(IIf(hostProxy = ":", "", hostProxy))
-        UserProxy = regKey.GetValue("FTP_UserProxy").ToString
-        PasswordProxy = regKey.GetValue("FTP_PasswordProxy").ToString
+        UserProxy = regKey.GetValue("FTP_userProxy").ToString
+        PasswordProxy = regKey.GetValue("FTP_passwordProxy").ToString
 
         pathEditor = regKey.GetValue("FTP_pathEditor").ToString
 
