@@ -10,7 +10,7 @@ Module Modulo_Generico
     ''' <summary>
     ''' Fonts must be added here before ImpostaFont runs; every restyle uses Families(0).
     ''' </summary>
-    Public pfc As New PrivateFontCollection
+    Public pfc As New RaccoltaFont
 
     ''' <summary>
     ''' The program's font file (DejaVu Sans) ships beside it and is added when the module is
@@ -1217,7 +1217,7 @@ Module Modulo_Generico
     ''' ToolTipControl and Panel keep their font, but their children are still visited. The type
     ''' tests are exact, so subclasses of those types are restyled.
     ''' </summary>
-    Private Function FindControlRecursive(root As Control, id As PrivateFontCollection) As Control
+    Private Function FindControlRecursive(root As Control, id As RaccoltaFont) As Control
 
         For Each ctl As Control In root.Controls
 
@@ -1327,4 +1327,23 @@ Public Class ESettings_form
         Spark = SettingType.Spark
         Spark2 = SettingType.Spark2
     End Enum
+End Class
+
+''' <summary>
+''' The program's fonts. Under Mono, libgdiplus cannot measure a font made from a family of a
+''' PrivateFontCollection (FontFamilyNotFound), so Families hands out the installed families of
+''' the same names; the file added stays in the private collection.
+''' </summary>
+Public Class RaccoltaFont
+    Private ReadOnly collezione As New PrivateFontCollection
+
+    Public Sub AddFontFile(filename As String)
+        collezione.AddFontFile(filename)
+    End Sub
+
+    Public ReadOnly Property Families As FontFamily()
+        Get
+            Return collezione.Families.Select(Function(f) New FontFamily(f.Name)).ToArray
+        End Get
+    End Property
 End Class
