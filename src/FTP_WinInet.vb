@@ -81,20 +81,8 @@ Public Class FTP_WinInet
 #Region "parametriFuncConnessione"
 
 #Region "Open"
-    Private Declare Function InternetOpen Lib "wininet.dll" Alias "InternetOpenA"(
-        ByVal sAgent As String,
-        ByVal lAccessType As Integer,
-        ByVal sProxyName As String,
-        ByVal sProxyBypass As String,
-        ByVal lFlags As Integer) As Integer
 
 
-    Private Declare Function InternetOpenW Lib "wininet.dll" Alias "InternetOpenW"(
-        ByVal sAgent As String,
-        ByVal lAccessType As Integer,
-        ByVal sProxyName As String,
-        ByVal sProxyBypass As String,
-        ByVal lFlags As Integer) As Integer
 
 
     Private Const INTERNET_OPEN_TYPE_PRECONFIG = 0                                       ' use registry configuration
@@ -107,25 +95,7 @@ Public Class FTP_WinInet
 
 #End Region
 #Region "InternetConnect"
-    Private Declare Function InternetConnect Lib "wininet.dll" Alias "InternetConnectA" (
-        ByVal hInternetSession As Int32,
-        ByVal sServerName As String,
-        ByVal nServerPort As Int32,
-        ByVal sUserName As String,
-        ByVal sPassword As String,
-        ByVal lService As Int32,
-        ByVal lFlags As Int32,
-        ByVal lContext As Int32) As Int32
 
-    Private Declare Function InternetConnectW Lib "wininet.dll" Alias "InternetConnectW" (
-    ByVal hInternetSession As Int32,
-    ByVal sServerName As String,
-    ByVal nServerPort As Int32,
-    ByVal sUserName As String,
-    ByVal sPassword As String,
-    ByVal lService As Int32,
-    ByVal lFlags As Int32,
-    ByVal lContext As Int32) As Int32
 
 #End Region
 
@@ -133,26 +103,10 @@ Public Class FTP_WinInet
 
 #Region "validParamFunc"
     'ftpUploadString
-    Private Declare Function FtpPutFile Lib _
-           "wininet.dll" Alias "FtpPutFileA" _
-           (ByVal hConnect As Integer, ByVal _
-           lpszLocalFile As String, ByVal _
-           lpszNewRemoteFile As String, ByVal _
-           dwFlags As Integer, ByVal _
-           dwContext As Integer) As Boolean
 
     'ftpFileGet
     'Validi
     'FTP_TRANSFER_TYPE_BINARY 
-    Private Declare Function FtpGetFile Lib _
-          "wininet.dll" Alias "FtpGetFileA" _
-          (ByVal hConnect As Integer, ByVal _
-          lpszRemoteFile As String,
-          ByVal lpszNewFile As String,
-          ByVal fFailIfExists As Integer,
-          ByVal dwFlagsAndAttributes As Integer,
-          ByVal dwFlags As Integer, ByRef _
-          dwContext As Integer) As Boolean
 #End Region
 
 
@@ -244,32 +198,13 @@ Public Class FTP_WinInet
 #Region "Directory"
 
 #Region "FtpListDirectory"
-    Private Declare Function FtpFindFirstFile Lib "wininet.dll" Alias "FtpFindFirstFileA" (
-ByVal hFtpSession As IntPtr,
-<MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpszSearchFile As String, ByRef lpFindFileData As WIN32_FIND_DATA, ByVal dwFlags As Integer, ByVal dwContent As IntPtr) As IntPtr
 
-    Private Declare Function FtpFindFirstFileW Lib "wininet.dll" Alias "FtpFindFirstFileW" (
-ByVal hFtpSession As IntPtr,
-<MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpszSearchFile As String, ByRef lpFindFileData As WIN32_FIND_DATA, ByVal dwFlags As Integer, ByVal dwContent As IntPtr) As IntPtr
-    Private Declare Function InternetFindNextFile Lib "wininet.dll" Alias "InternetFindNextFileA" (ByVal hFind As IntPtr, ByRef findFileData As WIN32_FIND_DATA) As Boolean
-    Private Declare Function InternetCloseHandle Lib "wininet.dll" Alias "InternetCloseHandle" (ByVal hInet As Int32) As Boolean
-    Private Declare Function InternetOpenUrl Lib "wininet.dll" Alias "InternetOpenUrlA" (ByVal hInternetSession As Integer, <MarshalAs(Runtime.InteropServices.UnmanagedType.VBByRefStr)> ByRef sUrl As String, <MarshalAs(Runtime.InteropServices.UnmanagedType.VBByRefStr)> ByRef sHeaders As String, ByVal lHeadersLength As Integer, ByVal dwFlags As Integer, ByVal dwContext As Integer) As Integer
-    Public Declare Function FtpSetCurrentDirectory Lib "wininet.dll" Alias "FtpSetCurrentDirectoryA" (ByVal hFtpSession As Integer, ByVal lpszDirectory As String) As Boolean
 
-    Private Declare Function FtpGetCurrentDirectory Lib "wininet.dll" Alias "FtpGetCurrentDirectoryA" (ByVal hFtpSession As Integer, ByVal lpszCurrentDirectory As String, ByRef lpdwCurrentDirectory As Integer) As Integer
 
 #End Region
 
 
 #Region "ApriChiudiDir"
-    Private Declare Function FtpCreateDirectory Lib _
-         "wininet.dll" Alias "FtpCreateDirectoryA" _
-          (ByVal hFtpSession As Integer, ByVal _
-          lpszDirectory As String) As Boolean
-    Private Declare Function FtpRemoveDirectory Lib _
-          "wininet.dll" Alias "FtpRemoveDirectoryA" _
-          (ByVal hFtpSession As Integer, ByVal _
-          lpszDirectory As String) As Boolean
 #End Region
 #End Region
 
@@ -277,38 +212,20 @@ ByVal hFtpSession As IntPtr,
 
 
 #Region "File"
-    Private Declare Function FtpDeleteFile Lib _
-    "wininet.dll" Alias "FtpDeleteFileA" _
-    (ByVal hFtpSession As Integer, ByVal _
-    lpszFileName As String) As Boolean
 
-    Private Declare Function FtpRenameFile Lib _
-    "wininet.dll" Alias "FtpRenameFileA" _
-    (ByVal hFtpSession As Integer, ByVal _
-    lpszExisting As String,
-    ByVal lpszNew As String) As Boolean
-    Private Declare Function ftpCommand Lib "wininet.dll" Alias "FtpCommandA" (ByVal hConnect As Int32, ByVal fExpectResponse As Boolean, ByVal dwFlags As Int32, ByVal lpszCommand As String, ByRef dwContext As Int32, ByRef phFtpCommand As Int32) As Boolean
 
 #End Region
 
 #Region "ErrorHandling"
-    Private Declare Function InternetGetLastResponseInfo Lib "wininet.dll" Alias "InternetGetLastResponseInfoA" (ByRef errorCode As Integer, ByVal buffer As String, ByRef bufferLength As Integer) As Boolean
 #End Region
 
 #Region "Connessione"
-    Private Declare Function InternetGetConnectedState Lib "wininet.dll" Alias "InternetGetConnectedState" (ByRef dwflags As Int32, ByVal dwreserved As Int32) As Int32
-    Private Declare Function InternetAutodial Lib "wininet.dll" Alias "InternetAutodial" (ByVal dwFlags As Integer, ByVal dwReserved As Integer) As Integer
 
 #End Region
     Private Declare Sub CopyMemory Lib "kernel32" Alias "RtlMoveMemory" (ByRef Destination As Integer, ByVal Source As Integer, ByVal Length As Integer)
     Private Declare Sub MoveMemory Lib "kernel32" Alias "RtlMoveMemory" (ByRef Destination As Integer, ByVal Source As Integer, ByVal Length As Integer)
 
-    Private Declare Function InternetSetStatusCallback Lib "wininet.dll" (ByVal hInternet As IntPtr, ByVal lpfnInternetCallback As MYCallbackDelegate) As Integer
-    Private Declare Function InternetWriteFile Lib "wininet.dll" (ByVal hFile As Integer, ByRef sBuffer As Byte, ByVal lNumBytesToWrite As Integer, ByRef dwNumberOfBytesWritten As Integer) As Integer
-    Private Declare Function InternetReadFile Lib "wininet.dll" (ByVal hFile As Integer, ByRef sBuffer As Byte, ByVal lNumBytesToRead As Integer, ByRef dwNumberOfBytesRead As Integer) As Integer
 
-    Private Declare Function FtpOpenFile Lib "wininet.dll" Alias "FtpOpenFileA" (ByVal hFtpSession As Integer, ByVal sBuff As String, ByVal Access As Integer, ByVal Flags As Integer, ByVal Context As Integer) As Integer
-    Private Declare Function InternetSetOption Lib "wininet.dll" Alias "InternetSetOptionA" (ByVal hInternet As Integer, ByVal dwOption As Integer, ByVal lpBuffer As Integer, ByVal dwBufferLength As Integer) As Boolean
 
     Private Declare Function FileTimeToLocalFileTime Lib "kernel32" (ByRef lpFileTime As FILETIME, ByRef lpLocalFileTime As FILETIME) As Integer
     Private Declare Function StrFormatByteSizeW Lib "shlwapi.dll " (ByVal qdwLow As Integer, ByVal qdwHigh As Integer, ByVal pwszBuf As IntPtr, ByVal cchBuf As Integer) As Integer
@@ -668,9 +585,9 @@ ByVal hFtpSession As IntPtr,
     '----------------------------------------------------------
     Public Function FtpDeleteFile(ByVal remoteFile As String) As Boolean
 
-        ' With two arguments this call resolves to the WinInet FtpDeleteFile declaration, not back
-        ' to this method.
-        If Not FtpDeleteFile(hConnect, remoteFile) Then
+        ' This method's own name hides the WinInet FtpDeleteFile, so that one is named through its
+        ' module.
+        If Not InternetApi.FtpDeleteFile(hConnect, remoteFile) Then
             Dim s As String = GetECode(Err.LastDllError)
             RaiseEvent ftpStatusChanged("error : " + s)
             Return False

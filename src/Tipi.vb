@@ -52,13 +52,7 @@ Public Class ftp
     Const INTERNET_OPEN_TYPE_PROXY = 3 ' via named proxy '
     Const INTERNET_OPEN_TYPE_PRECONFIG_WITH_NO_AUTOPROXY = 4 '  prevent using java/script/INS '
 
-    Private Declare Function FtpFindFirstFile Lib "wininet.dll" Alias "FtpFindFirstFileA" (
-    ByVal hFtpSession As IntPtr, ByVal lpszSearchFile As String,
-    ByRef lpFindFileData As WIN32_FIND_DATA, ByVal dwFlags As Integer,
-    ByVal dwContent As IntPtr) As IntPtr
 
-    Private Declare Function InternetFindNextFile Lib "wininet.dll" Alias "InternetFindNextFileA" (
-    ByVal hFind As IntPtr, ByRef findFileData As WIN32_FIND_DATA) As Boolean
 
     Public Structure FILETIME
         Dim dwLowDateTime As Integer
@@ -88,28 +82,7 @@ Public Class ftp
     End Structure
 
     Const PassiveConnection As Boolean = True
-    Private Declare Function InternetCloseHandle Lib "wininet.dll" (ByRef hInet As System.Int32) As Int32
-    Private Declare Function InternetConnect Lib "wininet.dll" Alias "InternetConnectA" ( _
-                ByVal hInternetSession As Int32, _
-                ByVal sServerName As String, _
-                ByVal nServerPort As Int32, _
-                ByVal sUserName As String, _
-                ByVal sPassword As String, _
-                ByVal lService As Int32, _
-                ByVal lFlags As Int32, _
-                ByVal lContext As Int32) As Int32
-    Private Declare Function InternetOpen Lib "wininet.dll" Alias "InternetOpenA" (ByVal sAgent As String, ByVal lAccessType As Int32, ByVal sProxyName As String, ByVal sProxyBypass As String, ByVal lFlags As Int32) As Int32
 
-    Private Declare Function FtpSetCurrentDirectory Lib "wininet.dll" Alias "FtpSetCurrentDirectoryA" (ByVal hFtpSession As System.Int32, ByVal lpszDirectory As String) As Boolean
-    Private Declare Function FtpGetCurrentDirectory Lib "wininet.dll" Alias "FtpGetCurrentDirectoryA" (ByVal hFtpSession As System.Int32, ByVal lpszCurrentDirectory As String, ByVal lpdwCurrentDirectory As System.Int32) As System.Int32
-    Private Declare Function FtpCreateDirectory Lib "wininet.dll" Alias "FtpCreateDirectoryA" (ByVal hFtpSession As System.Int32, ByVal lpszDirectory As String) As Boolean
-    Private Declare Function FtpRemoveDirectory Lib "wininet.dll" Alias "FtpRemoveDirectoryA" (ByVal hFtpSession As System.Int32, ByVal lpszDirectory As String) As Boolean
-    Private Declare Function FtpDeleteFile Lib "wininet.dll" Alias "FtpDeleteFileA" (ByVal hFtpSession As System.Int32, ByVal lpszFileName As String) As Boolean
-    Private Declare Function FtpRenameFile Lib "wininet.dll" Alias "FtpRenameFileA" (ByVal hFtpSession As System.Int32, ByVal lpszExisting As String, ByVal lpszNew As String) As Boolean
-    Private Declare Function FtpGetFile Lib "wininet.dll" Alias "FtpGetFileA" (ByVal hConnect As System.Int32, ByVal lpszRemoteFile As String, ByVal lpszNewFile As String, ByVal fFailIfExists As System.Int32, ByVal dwFlagsAndAttributes As System.Int32, ByVal dwFlags As System.Int32, ByRef dwContext As System.Int32) As Boolean
-    Private Declare Function FtpPutFile Lib "wininet.dll" Alias "FtpPutFileA" (ByVal hConnect As System.Int32, ByVal lpszLocalFile As String, ByVal lpszNewRemoteFile As String, ByVal dwFlags As System.Int32, ByVal dwContext As System.Int32) As Boolean
-    Private Declare Function InternetGetLastResponseInfo Lib "wininet.dll" Alias "InternetGetLastResponseInfoA" (ByVal lpdwError As System.Int32, ByVal lpszBuffer As String, ByVal lpdwBufferLength As System.Int32) As Boolean
-    Private Declare Function InternetGetConnectedState Lib "wininet.dll" (ByRef dwflags As Integer, ByVal dwreserved As Integer) As Integer
 
 
     ''' <summary>

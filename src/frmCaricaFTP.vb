@@ -128,9 +128,9 @@ Public Class frmCaricaFTP
             prof.GetValue("Password").ToString,
             prof.GetValue("PortaFTP"),
             prof.GetValue("FTPPassivo"),
-            prof.GetValue("ProxyUrl"),
-            prof.GetValue("UserProxy"),
-            prof.GetValue("PasswordProxy")) Then
+            regKey.GetValue("FTP_urlProxy"),
+            regKey.GetValue("FTP_userProxy"),
+            regKey.GetValue("FTP_passwordProxy")) Then
 
             Call DisplayInfo("open connection ok" & vbCrLf)
 

@@ -25,15 +25,9 @@ Public Class frmEditorFTP_Download
     Dim info_download_Progress As New trasf_Ftp_progress
 #End Region
 
-    Private Declare Function InternetReadFile Lib "wininet.dll" (ByVal hFile As Integer, _
-ByRef sBuffer As Byte, ByVal lNumBytesToRead As Integer, ByRef _
-dwNumberOfBytesRead As Integer) As Integer
-
-    Private Declare Function FtpOpenFile Lib "wininet.dll" Alias "FtpOpenFileA" (ByVal hFtpSession As Integer, _
-ByVal sBuff As String, ByVal Access As Integer, ByVal Flags As Integer, ByVal Context As Integer) As Integer
 
 
-    Private Declare Function InternetCloseHandle Lib "wininet.dll" (ByVal hInet As Integer) As Boolean
+
     Private Sub frmEditorFTP_Download_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         If tbdati.SelectedObjects IsNot Nothing Then

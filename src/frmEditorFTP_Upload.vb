@@ -11,17 +11,6 @@ Public Class frmEditorFTP_Upload
     Public path_remote, path_local As String
     Public copia_singola As Boolean
     Public WithEvents clientUpload As New FTP_WinInet()
-    Private Declare Function FtpOpenFile Lib "wininet.dll" Alias "FtpOpenFileA" ( _
-     ByVal hFtpSession As Integer, _
-     ByVal sBuff As String, _
-     ByVal Access As Integer, _
-     ByVal Flags As Integer, _
-     ByVal Context As Integer) As Integer
-    Private Declare Function InternetCloseHandle Lib "wininet.dll" (ByVal hInet As Integer) As Boolean
-    Private Declare Function InternetWriteFile Lib "wininet.dll" ( _
-             ByVal hFile As Integer, ByRef sBuffer As Byte, _
-             ByVal lNumBytesToWrite As Integer, _
-             ByRef dwNumberOfBytesWritten As Integer) As Integer
 
     Public rec_progress As New info_progress
     Dim countfile As Integer = 0

@@ -191,7 +191,7 @@ Public Class frmSalvaFTP
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                               prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), _
                               CBool(prof.GetValue("FTPPassivo")), _
-                              prof.GetValue("ProxyUrl"), prof.GetValue("UserProxy"), prof.GetValue("PasswordProxy")) Then
+                              regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
@@ -289,11 +289,9 @@ Public Class frmSalvaFTP
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, " ", "%20")
 
-            ' Registry value names are case-insensitive, so "password" here reads the same value
-            ' as "Password" in the FTP login.
             myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
                                   prof.GetValue("PortaTelnet").ToString, prof.GetValue("User").ToString, _
-                                  prof.GetValue("password").ToString, str)
+                                  prof.GetValue("Password").ToString, str)
 
             DisplayInfo("** restart decoder **")
 
@@ -370,7 +368,7 @@ Public Class frmSalvaFTP
 
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                               prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), CBool(prof.GetValue("FTPPassivo")), _
-                              prof.GetValue("ProxyUrl"), prof.GetValue("UserProxy"), prof.GetValue("PasswordProxy")) Then
+                              regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
@@ -462,7 +460,7 @@ Public Class frmSalvaFTP
 
             myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
                                   prof.GetValue("PortaTelnet").ToString, prof.GetValue("User").ToString, _
-                                  prof.GetValue("password").ToString, str)
+                                  prof.GetValue("Password").ToString, str)
 
 
             DisplayInfo("** restart decoder **")
@@ -564,7 +562,7 @@ Public Class frmSalvaFTP
 
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                              prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), CBool(prof.GetValue("FTPPassivo")), _
-                             prof.GetValue("ProxyUrl"), prof.GetValue("UserProxy"), prof.GetValue("PasswordProxy")) Then
+                             regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
@@ -657,7 +655,7 @@ Public Class frmSalvaFTP
 
             myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
                                   prof.GetValue("PortaTelnet").ToString, prof.GetValue("User").ToString, _
-                                  prof.GetValue("password").ToString, str)
+                                  prof.GetValue("Password").ToString, str)
 
 
             DisplayInfo("** restart decoder **")
