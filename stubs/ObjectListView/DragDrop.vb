@@ -18,7 +18,7 @@ Namespace BrightIdeasSoftware
     End Interface
 
     ''' <summary>What a drag from a list carries: the list and its selected models.</summary>
-    Public Class OLVDataObject
+    Friend Class OLVDataObject
         Inherits DataObject
 
         Public Sub New(olv As ObjectListView, models As IList)
@@ -52,7 +52,7 @@ Namespace BrightIdeasSoftware
     End Class
 
     Public Class BillboardOverlay
-        Public Property Text As String
+        Friend Property Text As String
         Public Property BorderWidth As Single
         Public Property TextColor As Color = Color.Black
         Public Property BackColor As Color = Color.LightYellow
@@ -134,9 +134,8 @@ Namespace BrightIdeasSoftware
                 End If
             End If
             Dim e As New ModelDropEventArgs With {
-                .DragEventArgs = args, .DataObject = data, .ListView = ListView, .DropSink = Me,
                 .SourceListView = data.ListView, .SourceModels = data.ModelObjects,
-                .DropTargetIndex = index, .DropTargetLocation = where, .MouseLocation = pt,
+                .DropTargetIndex = index, .DropTargetLocation = where,
                 .Effect = If(data.ListView Is ListView, DragDropEffects.Move, DragDropEffects.Copy)}
             If index >= 0 Then
                 e.DropTargetItem = ListView.GetItem(index)
@@ -170,7 +169,6 @@ Namespace BrightIdeasSoftware
         Public Sub New()
             CanDropBetween = True
             CanDropOnItem = False
-            CanDropOnBackground = True
         End Sub
 
         Protected Overrides Sub OnModelDropped(e As ModelDropEventArgs)

@@ -3,28 +3,19 @@
 Namespace BrightIdeasSoftware
 
     Public Enum DropTargetLocation
-        None
         Background
         Item
         AboveItem
         BelowItem
-        LeftOfItem
-        RightOfItem
-        SubItem
     End Enum
 
     Public Class FormatRowEventArgs
         Inherits EventArgs
-        Public Property ListView As ObjectListView
         Public Property Item As OLVListItem
-        Public Property Model As Object
         Public Property RowIndex As Integer
     End Class
 
     Public Class GroupingParameters
-        Public Property ListView As ObjectListView
-        Public Property GroupByColumn As OLVColumn
-        Public Property GroupByOrder As SortOrder
         Public Property PrimarySort As OLVColumn
         Public Property PrimarySortOrder As SortOrder
     End Class
@@ -32,7 +23,6 @@ Namespace BrightIdeasSoftware
     Public Class CreateGroupsEventArgs
         Inherits EventArgs
         Public Property Parameters As GroupingParameters
-        Public Property Canceled As Boolean
     End Class
 
     Public Class CellEditEventArgs
@@ -40,8 +30,6 @@ Namespace BrightIdeasSoftware
         Public Property Column As OLVColumn
         Public Property Control As Control
         Public Property CellBounds As Rectangle
-        Public Property ListViewItem As OLVListItem
-        Public Property SubItemIndex As Integer
         Public Property RowObject As Object
         Public Property Value As Object
         Public Property NewValue As Object
@@ -50,14 +38,10 @@ Namespace BrightIdeasSoftware
 
     Public Class CellEventArgs
         Inherits EventArgs
-        Public Property ListView As ObjectListView
         Public Property Model As Object
         Public Property Item As OLVListItem
-        Public Property Column As OLVColumn
         Public Property RowIndex As Integer = -1
         Public Property ColumnIndex As Integer = -1
-        Public Property Location As Point
-        Public Property Handled As Boolean
     End Class
 
     Public Class CellRightClickEventArgs
@@ -76,14 +60,9 @@ Namespace BrightIdeasSoftware
 
     Public Class OlvDropEventArgs
         Inherits EventArgs
-        Public Property DragEventArgs As DragEventArgs
-        Public Property DataObject As Object
-        Public Property ListView As ObjectListView
-        Public Property DropSink As SimpleDropSink
         Public Property DropTargetIndex As Integer = -1
         Public Property DropTargetItem As OLVListItem
         Public Property DropTargetLocation As DropTargetLocation
-        Public Property MouseLocation As Point
         Public Property Effect As DragDropEffects
         Public Property InfoMessage As String
         Public Property Handled As Boolean

@@ -103,7 +103,7 @@ Namespace BrightIdeasSoftware
         End Sub
 
         ''' <summary>The image selectors whose bit is set in the value.</summary>
-        Public Function ImagesFor(value As Object) As List(Of Object)
+        Friend Function ImagesFor(value As Object) As List(Of Object)
             Dim result As New List(Of Object)
             Dim n As Long
             If value Is Nothing OrElse Not Long.TryParse(value.ToString(), n) Then Return result
@@ -115,7 +115,7 @@ Namespace BrightIdeasSoftware
     End Class
 
     Public Class HeaderFormatStyle
-        Public Property Font As Font
+        Friend Property Font As Font
 
         Public Sub SetFont(font As Font)
             Me.Font = font

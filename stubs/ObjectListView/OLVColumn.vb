@@ -32,20 +32,20 @@ Namespace BrightIdeasSoftware
         Public Property AutoCompleteEditorMode As AutoCompleteMode = AutoCompleteMode.Append
 
         ''' <summary>The cell's value for this model: AspectGetter first, else the AspectName member.</summary>
-        Public Function GetValue(rowObject As Object) As Object
+        Friend Function GetValue(rowObject As Object) As Object
             If rowObject Is Nothing Then Return Nothing
             If AspectGetter IsNot Nothing Then Return AspectGetter.Invoke(rowObject)
             Return ReadMember(rowObject, AspectName)
         End Function
 
-        Public Function GetStringValue(rowObject As Object) As String
+        Friend Function GetStringValue(rowObject As Object) As String
             Dim v = GetValue(rowObject)
             If v Is Nothing OrElse IsDBNull(v) Then Return ""
             Return v.ToString()
         End Function
 
         ''' <summary>An Integer index or a String key into the list's SmallImageList, or Nothing.</summary>
-        Public Function GetImage(rowObject As Object) As Object
+        Friend Function GetImage(rowObject As Object) As Object
             If rowObject Is Nothing Then Return Nothing
             If ImageGetter IsNot Nothing Then Return ImageGetter.Invoke(rowObject)
             Return ReadMember(rowObject, ImageAspectName)
@@ -100,16 +100,16 @@ Namespace BrightIdeasSoftware
 
     ''' <summary>One group while it is being built; the GroupFormatter may change Header and TitleImage.</summary>
     Public Class OLVGroup
-        Public Sub New(key As Object, header As String)
+        Friend Sub New(key As Object, header As String)
             Me.Key = key
             Me.Header = header
         End Sub
 
-        Public Property Key As Object
+        Friend Property Key As Object
         Public Property Header As String
         Public Property TitleImage As Object
         Public Property Items As New List(Of OLVListItem)
-        Public Property Models As New List(Of Object)
+        Friend Property Models As New List(Of Object)
     End Class
 
 End Namespace

@@ -41,11 +41,6 @@ Namespace BrightIdeasSoftware
         Private tipTimer As Timer
         Private cellTip As ToolTipControl
 
-        Public Sub New()
-            View = View.Details
-            FullRowSelect = True
-        End Sub
-
 #Region "Plain properties"
         Public ReadOnly Property AllColumns As New List(Of OLVColumn)
         Public Property AlternateRowBackColor As Color = Color.Empty
@@ -241,9 +236,8 @@ Namespace BrightIdeasSoftware
         End Sub
 
         Private Sub MakeGroups(rows As IList, groupColumn As OLVColumn, out As List(Of OLVListItem))
-            Dim parms As New GroupingParameters With {.ListView = Me, .GroupByColumn = groupColumn,
-                .GroupByOrder = If(PrimarySortOrder = SortOrder.Descending, SortOrder.Descending, SortOrder.Ascending),
-                .PrimarySort = PrimarySortColumn, .PrimarySortOrder = PrimarySortOrder}
+            Dim groupOrder = PrimarySortOrder
+            Dim parms As New GroupingParameters With {.PrimarySort = PrimarySortColumn, .PrimarySortOrder = PrimarySortOrder}
             RaiseEvent BeforeCreatingGroups(Me, New CreateGroupsEventArgs With {.Parameters = parms})
             Dim made As New List(Of OLVGroup)
             Dim byText As New Dictionary(Of String, OLVGroup)
@@ -258,7 +252,7 @@ Namespace BrightIdeasSoftware
                 g.Models.Add(m)
             Next
             Dim cmp = Comparer(Of Object).Create(AddressOf CompareValues)
-            Dim ordered = If(parms.GroupByOrder = SortOrder.Descending, made.OrderByDescending(Function(g) g.Key, cmp), made.OrderBy(Function(g) g.Key, cmp))
+            Dim ordered = If(groupOrder = SortOrder.Descending, made.OrderByDescending(Function(g) g.Key, cmp), made.OrderBy(Function(g) g.Key, cmp))
             For Each g In ordered.ToList()
                 For Each m In SortModels(g.Models, parms.PrimarySort, parms.PrimarySortOrder)
                     g.Items.Add(MakeItem(m))
@@ -323,7 +317,7 @@ Namespace BrightIdeasSoftware
 
         Private Sub FormatItem(item As OLVListItem, index As Integer)
             If UseAlternatingBackColors AndAlso index Mod 2 = 1 AndAlso Not AlternateRowBackColor.IsEmpty Then item.BackColor = AlternateRowBackColor
-            RaiseEvent FormatRow(Me, New FormatRowEventArgs With {.ListView = Me, .Item = item, .Model = item.RowObject, .RowIndex = index})
+            RaiseEvent FormatRow(Me, New FormatRowEventArgs With {.Item = item, .RowIndex = index})
         End Sub
 
         ''' <summary>Hidden columns get no width; FillsFreeSpace columns share the width left over.</summary>
@@ -497,15 +491,11 @@ Namespace BrightIdeasSoftware
         End Sub
 
         Public Sub CheckAll()
-            For Each m In models
-                SetChecked(m, True)
-            Next
+            CheckedObjects = models
         End Sub
 
         Public Sub UncheckAll()
-            For Each m In models
-                SetChecked(m, False)
-            Next
+            CheckedObjects = Nothing
         End Sub
 
         Private Sub SetChecked(model As Object, value As Boolean)
@@ -547,7 +537,7 @@ Namespace BrightIdeasSoftware
         End Function
 
         ''' <summary>A cell's rectangle in client coordinates, laid out by the columns' display order.</summary>
-        Public Function CellBounds(item As ListViewItem, columnIndex As Integer) As Rectangle
+        Protected Friend Function CellBounds(item As ListViewItem, columnIndex As Integer) As Rectangle
             Dim row = item.Bounds
             Dim x = row.X
             For Each c In Columns.Cast(Of ColumnHeader)().OrderBy(Function(h) h.DisplayIndex)
@@ -568,6 +558,7 @@ Namespace BrightIdeasSoftware
 
 #Region "Cell editing"
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            HideCellTip()
             If editArgs IsNot Nothing Then FinishCellEdit(False)
             MyBase.OnMouseDown(e)
             If e.Button = MouseButtons.Right Then RightClick(e.Location)
@@ -617,8 +608,7 @@ Namespace BrightIdeasSoftware
             Dim value = col.GetValue(item.RowObject)
             Dim bounds = CellBounds(item, columnIndex)
             Dim box As New TextBox With {.Text = If(value Is Nothing, "", value.ToString()), .Bounds = bounds, .Font = Font}
-            Dim e As New CellEditEventArgs With {.Column = col, .Control = box, .CellBounds = bounds, .ListViewItem = item,
-                .SubItemIndex = columnIndex, .RowObject = item.RowObject, .Value = value}
+            Dim e As New CellEditEventArgs With {.Column = col, .Control = box, .CellBounds = bounds, .RowObject = item.RowObject, .Value = value}
             RaiseEvent CellEditStarting(Me, e)
             If e.Control IsNot box Then box.Dispose()
             If e.Cancel OrElse e.Control Is Nothing Then
@@ -695,8 +685,7 @@ Namespace BrightIdeasSoftware
             Dim item = GetItem(RowIndexAt(pt.Y))
             If item Is Nothing Then Return Nothing
             Dim col = ColumnIndexAt(item, pt.X)
-            Return New T With {.ListView = Me, .Item = item, .Model = item.RowObject, .RowIndex = item.Index,
-                .ColumnIndex = col, .Column = GetColumn(col), .Location = pt}
+            Return New T With {.Item = item, .Model = item.RowObject, .RowIndex = item.Index, .ColumnIndex = col}
         End Function
 
         ''' <summary>Over a row, raises CellRightClick and shows the menu the handler chose.</summary>
@@ -704,12 +693,12 @@ Namespace BrightIdeasSoftware
             Dim e = CellArgs(Of CellRightClickEventArgs)(pt)
             If e Is Nothing Then Return
             RaiseEvent CellRightClick(Me, e)
-            If e.MenuStrip IsNot Nothing AndAlso Not e.Handled Then e.MenuStrip.Show(Me, pt)
+            If e.MenuStrip IsNot Nothing Then e.MenuStrip.Show(Me, pt)
         End Sub
 
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
             MyBase.OnMouseMove(e)
-            If CellToolTipShowingEvent Is Nothing Then Return
+            If CellToolTipShowingEvent Is Nothing OrElse e.Button <> MouseButtons.None Then Return
             Dim item = GetItem(RowIndexAt(e.Y))
             Dim col = If(item Is Nothing, -1, ColumnIndexAt(item, e.X))
             Dim row = If(item Is Nothing, -1, item.Index)

@@ -33,11 +33,11 @@ Namespace BrightIdeasSoftware
             MyBase.SetObjects(collection)
         End Sub
 
-        Public Function CanExpand(model As Object) As Boolean
+        Private Function CanExpand(model As Object) As Boolean
             Return model IsNot Nothing AndAlso CanExpandGetter IsNot Nothing AndAlso CanExpandGetter.Invoke(model)
         End Function
 
-        Public Function IsExpanded(model As Object) As Boolean
+        Private Function IsExpanded(model As Object) As Boolean
             Return model IsNot Nothing AndAlso expanded.Contains(model)
         End Function
 
@@ -53,7 +53,7 @@ Namespace BrightIdeasSoftware
             BuildList(True)
         End Sub
 
-        Public Sub ToggleExpansion(model As Object)
+        Private Sub ToggleExpansion(model As Object)
             If IsExpanded(model) Then Collapse(model) Else Expand(model)
         End Sub
 
