@@ -14,6 +14,7 @@
 '   the receiver and its stand-ins may be on 127.0.0.1 on a machine with no other network, and
 '   the callers use this only as an "is there a network at all" check before trying a host.
 ' - Symbolic links found by FtpFindFirstFile are reported as plain files (never recursed into).
+' - ls options before a path in a LIST command are left out (pyftpdlib refuses them).
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Net.NetworkInformation
@@ -337,7 +338,9 @@ Namespace Global.WinInet
             If Not fExpectResponse Then Return Run(hConnect, lpszCommand)
             Try
                 Dim owner As Connection = Conn(hConnect)
-                Dim data As Stream = owner.Client.OpenCommandData(lpszCommand)
+                ' pyftpdlib, the receiver's stand-in, answers 550 to ls options before a path
+                ' ("LIST -al /etc"), which receivers take; so the options are left out there.
+                Dim data As Stream = owner.Client.OpenCommandData(Regex.Replace(lpszCommand, "^(LIST|NLST) +-[a-zA-Z]+ +(?=\S)", "$1 "))
                 phFtpCommand = AddHandle(New Transfer With {.Parent = hConnect, .Owner = owner, .Data = data, .FromServer = True})
                 Keep(owner.Client.LastReply)
                 Return Succeed()
