@@ -1,0 +1,100 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports Microsoft.Win32
+
+''' <summary>
+''' The receiver's stand-ins for a test, on 127.0.0.1 and free ports: pyftpdlib serving a copy of
+''' data/receiver/ftp (Dir1 /etc/tuxbox/, Dir2 /etc/enigma2/) as root/root, and stubs/Receiver (the
+''' Telnet shell that only records, and the web interface serving data/receiver/http, also usable
+''' as the HTTP proxy). Dispose stops them.
+''' </summary>
+Public Class StandIns
+    Implements IDisposable
+
+    Public ReadOnly FtpRoot As String = Path.Combine(Path.GetTempPath(), "esettings-ftp-" & Guid.NewGuid.ToString("N"))
+    Public ReadOnly LogFile As String = FtpRoot & ".log"
+    Public ReadOnly PortFtp As Integer = FreePort()
+    Public ReadOnly PortTelnet As Integer = FreePort()
+    Public ReadOnly PortHttp As Integer = FreePort()
+    Private ReadOnly processi As New List(Of Process)
+
+    Public Shared ReadOnly Property DataDir As String
+        Get
+            Return Path.Combine(Path.GetDirectoryName(GetType(StandIns).Assembly.Location), "data")
+        End Get
+    End Property
+
+    Public Sub New()
+        CopyTree(Path.Combine(DataDir, "receiver", "ftp"), FtpRoot)
+        File.WriteAllText(LogFile, "")
+        Avvia("/usr/bin/python3", $"-m pyftpdlib -i 127.0.0.1 -p {PortFtp} -w -d {FtpRoot} -u root -P root")
+        Avvia("mono", $"Receiver.exe {PortTelnet} {PortHttp} {Path.Combine(DataDir, "receiver", "http")} {LogFile}")
+        For Each porta In {PortFtp, PortTelnet, PortHttp}
+            WaitPort(porta)
+        Next
+    End Sub
+
+    ''' <summary>Points the registry profile at the stand-ins (codSettings: SettingType of the profile).</summary>
+    Public Sub SetProfile(profile As String, codSettings As Integer)
+        Dim k = Registry.CurrentUser.CreateSubKey("eSettings+\" & profile)
+        k.SetValue("Indirizzo", "127.0.0.1")
+        k.SetValue("PortaFTP", PortFtp)
+        k.SetValue("PortaTelnet", PortTelnet)
+        k.SetValue("portaHTTP", PortHttp)
+        k.SetValue("User", "root")
+        k.SetValue("Password", "root")
+        k.SetValue("CodSettings", codSettings)
+        k.SetValue("Settings", codSettings)
+    End Sub
+
+    ''' <summary>The lines the Telnet and HTTP stand-in has recorded.</summary>
+    Public Function Log() As String
+        Return File.ReadAllText(LogFile)
+    End Function
+
+    Public Shared Sub CopyTree(source As String, target As String)
+        For Each d In Directory.GetDirectories(source, "*", SearchOption.AllDirectories)
+            Directory.CreateDirectory(target & d.Substring(source.Length))
+        Next
+        Directory.CreateDirectory(target)
+        For Each f In Directory.GetFiles(source, "*", SearchOption.AllDirectories)
+            File.Copy(f, target & f.Substring(source.Length), True)
+        Next
+    End Sub
+
+    Private Sub Avvia(programma As String, argomenti As String)
+        Dim p As New Process With {.StartInfo = New ProcessStartInfo(programma, argomenti) With {.UseShellExecute = False, .RedirectStandardError = True}}
+        p.Start()
+        p.BeginErrorReadLine()
+        processi.Add(p)
+    End Sub
+
+    Private Shared Function FreePort() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        FreePort = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    Private Shared Sub WaitPort(porta As Integer)
+        For i = 1 To 100
+            Try
+                Using c As New TcpClient("127.0.0.1", porta)
+                    Return
+                End Using
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Throw New TimeoutException("stand-in not listening on " & porta)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each p In processi
+            If Not p.HasExited Then p.Kill()
+            p.WaitForExit()
+        Next
+        Directory.Delete(FtpRoot, True)
+    End Sub
+End Class
