@@ -249,8 +249,11 @@ Partial Class frmEditorFTP
         '
         'txtHost
         '
+        ' Under Mono the toolbar sizes a hosted text box from its text, empty at layout: the
+        ' minimum size keeps the box as wide as its item.
         Me.txtHost.Name = "txtHost"
-        Me.txtHost.Size = New System.Drawing.Size(140, 30)
+        Me.txtHost.Size = New System.Drawing.Size(140, 25)
+        Me.txtHost.TextBox.MinimumSize = New System.Drawing.Size(140, 0)
         '
         'ToolStrip_User
         '
@@ -261,7 +264,8 @@ Partial Class frmEditorFTP
         'txtUser
         '
         Me.txtUser.Name = "txtUser"
-        Me.txtUser.Size = New System.Drawing.Size(100, 30)
+        Me.txtUser.Size = New System.Drawing.Size(100, 25)
+        Me.txtUser.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
         '
         'ToolStrip_Password
         '
@@ -272,7 +276,8 @@ Partial Class frmEditorFTP
         'txtPassword
         '
         Me.txtPassword.Name = "txtPassword"
-        Me.txtPassword.Size = New System.Drawing.Size(100, 30)
+        Me.txtPassword.Size = New System.Drawing.Size(100, 25)
+        Me.txtPassword.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
         '
         'ToolStrip_port
         '
@@ -283,7 +288,8 @@ Partial Class frmEditorFTP
         'txtPort
         '
         Me.txtPort.Name = "txtPort"
-        Me.txtPort.Size = New System.Drawing.Size(50, 30)
+        Me.txtPort.Size = New System.Drawing.Size(50, 25)
+        Me.txtPort.TextBox.MinimumSize = New System.Drawing.Size(50, 0)
         '
         'tbConnect
         '
@@ -359,7 +365,7 @@ Partial Class frmEditorFTP
         '
         Me.DataFileLocal.AspectName = "DataFile"
         Me.DataFileLocal.Text = "Data"
-        Me.DataFileLocal.Width = 130
+        Me.DataFileLocal.Width = 150
         '
         'SizeFileLocal
         '
