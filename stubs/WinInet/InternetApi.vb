@@ -186,6 +186,8 @@ Namespace Global.WinInet
             End If
             Dim client As New RawClient(sServerName, If(String.IsNullOrEmpty(sUserName), "anonymous", sUserName), If(sPassword, ""), If(nServerPort = 0, 21, nServerPort))
             client.Config.DataConnectionType = If((lFlags And INTERNET_FLAG_PASSIVE) <> 0, FtpDataConnectionType.PASV, FtpDataConnectionType.PORT)
+            ' The callers go up with "path/.." (CWD, LIST), which FluentFTP refuses unless allowed.
+            client.Config.SanitizeTraversal = False
             Try
                 client.Connect()
             Catch ex As Exception
@@ -269,7 +271,10 @@ Namespace Global.WinInet
 
         Public Function FtpGetCurrentDirectory(ByVal hFtpSession As Integer, ByRef lpszCurrentDirectory As String, ByRef lpdwCurrentDirectory As Integer) As Integer
             Try
-                lpszCurrentDirectory = Conn(hFtpSession).Client.GetWorkingDirectory()
+                ' Asked of the server: FluentFTP answers with the path last set, "/a/.." as it was given.
+                Dim reply As FtpReply = Conn(hFtpSession).Client.Execute("PWD")
+                If Not reply.Success Then Throw New FtpCommandException(reply)
+                lpszCurrentDirectory = Regex.Match(reply.Message, """(.*)""").Groups(1).Value.Replace("""""", """")
                 lpdwCurrentDirectory = lpszCurrentDirectory.Length
                 Succeed()
                 Return 1
