@@ -312,7 +312,7 @@ Partial Public Class frmEditorFTP
 
                 ' On the ".." row, PathFile is the folder being listed, so cutting at the last
                 ' backslash gives its parent.
-                Dim ultimo As Object = linea.PathFile.LastIndexOf("\")
+                Dim ultimo As Object = linea.PathFile.LastIndexOf(IO.Path.DirectorySeparatorChar)
                 new_path = linea.PathFile.Substring(0, ultimo)
 
                 'unità caso questa
@@ -321,7 +321,7 @@ Partial Public Class frmEditorFTP
                 'normale
                 'C:\downloadFTP
 
-                new_path = If(new_path.Length = 2, new_path & "\", new_path)
+                new_path = If(new_path.Length <= 2, new_path & "\", new_path)
 
             Else
                 ' PathFile already ends with a backslash, so "C:\a\" & "b" gives "C:\a\b".
@@ -364,7 +364,7 @@ Partial Public Class frmEditorFTP
                     dirW.DataFile = CStr(infoD.CreationTime)
                     dirW.NomeFile = infoD.Name
                     ' PathFile keeps the trailing backslash. For example, "C:\a\b" gives "C:\a\".
-                    dirW.PathFile = infoD.FullName.Substring(0, infoD.FullName.LastIndexOf("\") + 1)
+                    dirW.PathFile = infoD.FullName.Substring(0, infoD.FullName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                     dirW.SizeFile = 0
                     dirW.TipoFile = TipoFile.Directory
 
@@ -385,7 +385,7 @@ Partial Public Class frmEditorFTP
                     Dim dirW As New directoryWIN_FTP
                     dirW.DataFile = CStr(infoF.CreationTime)
                     dirW.NomeFile = infoF.Name
-                    dirW.PathFile = infoF.FullName.Substring(0, infoF.FullName.LastIndexOf("\") + 1)
+                    dirW.PathFile = infoF.FullName.Substring(0, infoF.FullName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                     dirW.SizeFile = infoF.Length
                     dirW.TipoFile = TipoFile.File
 
@@ -460,7 +460,7 @@ Partial Public Class frmEditorFTP
 
                 ' A type 0 target means the parent of the current folder. For example, "C:\a\b"
                 ' gives "C:\a".
-                path_target = txtInfoLocal.Text.Substring(0, txtInfoLocal.Text.LastIndexOf("\"))
+                path_target = txtInfoLocal.Text.Substring(0, txtInfoLocal.Text.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
 
                 ' An empty result becomes the root "\".
@@ -497,7 +497,7 @@ Partial Public Class frmEditorFTP
 
             ElseIf e.DropTargetItem.RowObject.tipofile = "0" Then
 
-                path_target = txtInfoLocal.Text.Substring(0, txtInfoLocal.Text.LastIndexOf("\"))
+                path_target = txtInfoLocal.Text.Substring(0, txtInfoLocal.Text.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
             ElseIf e.DropTargetItem.RowObject.tipofile = "1" Then
 

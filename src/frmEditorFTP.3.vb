@@ -39,7 +39,7 @@ Partial Public Class frmEditorFTP
 
     Public Sub LocalHome()
         ' "\" is appended because "C:" alone means the current directory of drive C, not its root.
-        path_corrente = lvDrive.SelectedItems(0).Text
+        path_corrente = lvDrive.SelectedItems(0).SubItems(1).Text
         caricaTabellaExplorer(path_corrente + "\")
         TsMenuLocal_Upload.Enabled = False
     End Sub
@@ -69,9 +69,9 @@ Partial Public Class frmEditorFTP
         ' "C:\".
         Dim r = olvLOCAL.Objects.Cast(Of Object)()(0)
         Dim path_cartella_superiore As String
-        Dim index As Object = r.PathFile.LastIndexOf("\")
+        Dim index As Object = r.PathFile.LastIndexOf(IO.Path.DirectorySeparatorChar)
         path_cartella_superiore = r.PathFile.Substring(0, index)
-        path_cartella_superiore = If(path_cartella_superiore.Length = 2, path_cartella_superiore + "\", path_cartella_superiore)
+        path_cartella_superiore = If(path_cartella_superiore.Length <= 2, path_cartella_superiore + "\", path_cartella_superiore)
         caricaTabellaExplorer(path_cartella_superiore)
         TsMenuLocal_Upload.Enabled = False
     End Sub
@@ -121,9 +121,9 @@ Partial Public Class frmEditorFTP
                     If element_app.TipoFile = "1" Then
                         ' RenameDirectory takes only the new name, while Rename below needs full
                         ' paths on both sides.
-                        FileIO.FileSystem.RenameDirectory(element_app.PathFile.Substring(0, element_app.PathFile.ToString.LastIndexOf("\")) + "\" + vecchio_nome, frm_app.Tag)
+                        FileIO.FileSystem.RenameDirectory(element_app.PathFile.Substring(0, element_app.PathFile.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar)) + "\" + vecchio_nome, frm_app.Tag)
                     Else
-                        Dim path_cartella As String = element_app.PathFile.Substring(0, element_app.PathFile.ToString.LastIndexOf("\"))
+                        Dim path_cartella As String = element_app.PathFile.Substring(0, element_app.PathFile.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar))
                         Rename(path_cartella + "\" + vecchio_nome, path_cartella + "\" + frm_app.Tag)
                     End If
                 Catch ex As Exception
@@ -156,7 +156,7 @@ Partial Public Class frmEditorFTP
     Public Sub ModificaFileLOCAL()
         If olvLOCAL.SelectedObjects.Count = 0 Then Exit Sub
         Dim element_app As directoryWIN_FTP = CType(olvLOCAL.SelectedObject, directoryWIN_FTP)
-        Dim pathFileApp As String = element_app.PathFile + "\" + element_app.NomeFile
+        Dim pathFileApp As String = element_app.PathFile + IO.Path.DirectorySeparatorChar + element_app.NomeFile
         Shell(pathEditor + " """ + pathFileApp + """", vbNormalFocus, True)
     End Sub
 
