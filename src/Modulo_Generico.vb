@@ -14,10 +14,24 @@ Module Modulo_Generico
 
     ''' <summary>
     ''' The program's font file (DejaVu Sans) ships beside it and is added when the module is
-    ''' first used, so pfc holds it before the first ImpostaFont.
+    ''' first used, so pfc holds it before the first ImpostaFont. RiabilitaForm is joined here too.
     ''' </summary>
     Sub New()
         pfc.AddFontFile(Path.Combine(Application.StartupPath, "DejaVuSans.ttf"))
+        AddHandler Application.Idle, AddressOf RiabilitaForm
+    End Sub
+
+    ''' <summary>
+    ''' The dialogs close themselves with Dispose. Under Mono, ShowDialog disables the other forms
+    ''' and only FormClosed, which Dispose does not raise, enables them again; so once no modal form
+    ''' is showing, any form left disabled is enabled.
+    ''' </summary>
+    Private Sub RiabilitaForm(sender As Object, e As EventArgs)
+        If Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible) Then
+            For Each f As Form In Application.OpenForms
+                If Not f.Enabled Then f.Enabled = True
+            Next
+        End If
     End Sub
 
     Public tb_ListaCanaliGenerali As New List(Of ListaCanali)
