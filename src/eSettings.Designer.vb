@@ -1808,7 +1808,7 @@ Partial Class eSettings
         'eSettings
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 16.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1200, 700)
         Me.ControlBox = False
         Me.Controls.Add(Me.Panel3)
