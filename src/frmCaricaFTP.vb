@@ -15,7 +15,7 @@ Public Class frmCaricaFTP
         Dim appsleft() As String
         appsleft = regKey.GetSubKeyNames
         cbProfilo.DataSource = appsleft
-        cbProfilo.SelectedItem = CStr(regKey.GetValue("Default"))
+        cbProfilo.SelectedItem = appsleft.FirstOrDefault(Function(x) String.Compare(x, CStr(regKey.GetValue("Default")), True) = 0)
 
         If appsleft.Length = 0 Then
 
@@ -128,9 +128,9 @@ Public Class frmCaricaFTP
             prof.GetValue("Password").ToString,
             prof.GetValue("PortaFTP"),
             prof.GetValue("FTPPassivo"),
-            regKey.GetValue("FTP_urlProxy"),
-            regKey.GetValue("FTP_userProxy"),
-            regKey.GetValue("FTP_passwordProxy")) Then
+            regKey.GetValue("urlProxy"),
+            regKey.GetValue("userProxy"),
+            regKey.GetValue("passwordProxy")) Then
 
             Call DisplayInfo("open connection ok" & vbCrLf)
 

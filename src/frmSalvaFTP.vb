@@ -23,7 +23,7 @@ Public Class frmSalvaFTP
     Private Sub frmCaricaFTP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim profilo() As String = regKey.GetSubKeyNames
         cbProfilo.DataSource = profilo
-        cbProfilo.SelectedItem = regKey.GetValue("Default").ToString
+        cbProfilo.SelectedItem = profilo.FirstOrDefault(Function(x) String.Compare(x, regKey.GetValue("Default").ToString, True) = 0)
 
         If profilo.Length = 0 Then
             Me.btSalva.Enabled = False
@@ -191,7 +191,7 @@ Public Class frmSalvaFTP
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                               prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), _
                               CBool(prof.GetValue("FTPPassivo")), _
-                              regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
+                              regKey.GetValue("urlProxy"), regKey.GetValue("userProxy"), regKey.GetValue("passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
@@ -368,7 +368,7 @@ Public Class frmSalvaFTP
 
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                               prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), CBool(prof.GetValue("FTPPassivo")), _
-                              regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
+                              regKey.GetValue("urlProxy"), regKey.GetValue("userProxy"), regKey.GetValue("passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
@@ -562,7 +562,7 @@ Public Class frmSalvaFTP
 
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                              prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), CBool(prof.GetValue("FTPPassivo")), _
-                             regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
+                             regKey.GetValue("urlProxy"), regKey.GetValue("userProxy"), regKey.GetValue("passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
