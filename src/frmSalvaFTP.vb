@@ -283,7 +283,7 @@ Public Class frmSalvaFTP
             myTelnetClass = New Telnet_Class
             Dim str As String = ""
 
-            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", vbTab & "%2B")
+            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", "%2B")
             ' Dots and spaces are percent-encoded because the text becomes a query-string value in
             ' the URL below.
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
@@ -454,7 +454,7 @@ Public Class frmSalvaFTP
             myTelnetClass = New Telnet_Class
             Dim str As String = ""
 
-            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", vbTab & "%2B")
+            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", "%2B")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, " ", "%20")
 
@@ -649,7 +649,7 @@ Public Class frmSalvaFTP
             myTelnetClass = New Telnet_Class
             Dim str As String = ""
 
-            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", vbTab & "%2B")
+            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", "%2B")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, " ", "%20")
 

@@ -5,9 +5,9 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' The receiver's stand-ins for a test, on 127.0.0.1 and free ports: pyftpdlib serving a copy of
-''' data/receiver/ftp (Dir1 /etc/tuxbox/, Dir2 /etc/enigma2/) as root/root, and stubs/Receiver (the
-''' Telnet shell that only records, and the web interface serving data/receiver/http, also usable
-''' as the HTTP proxy). Dispose stops them.
+''' data/receiver/ftp (Dir1 /etc/tuxbox/, Dir2 /etc/enigma2/; Neutrino /var/tuxbox/config/ and its
+''' zapit/) as root/root, and stubs/Receiver (the Telnet shell that only records, and the web
+''' interface serving data/receiver/http, also usable as the HTTP proxy). Dispose stops them.
 ''' </summary>
 Public Class StandIns
     Implements IDisposable
