@@ -6,25 +6,13 @@ Imports Microsoft.Win32
 ''' File > Scrivi su decoder (frmSalvaFTP), Strumenti > Confronta with the decoder
 ''' (frmConfrontaFile) and the profile window's connection test (frmConfigura).
 ''' </summary>
+<Collection("Programma")>
 Public Class DecoderTests
-    Implements IClassFixture(Of DecoderTests.Principale)
-
-    ''' <summary>The main form, whose Load sets up the registry and the tables the formats use. Its Load
-    ''' can run only once per process (InizializzaDati), so it is shown only when no Load has run yet;
-    ''' the default instance the dialogs fill is disposed after these tests.</summary>
-    Public Class Principale
-        Implements IDisposable
-        Public Sub New()
-            If wtb_TipoCanale Is Nothing Then ESettings_.My.MyProject.Forms.eSettings.Show()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            ESettings_.My.MyProject.Forms.eSettings = Nothing
-        End Sub
-    End Class
 
     ''' <summary>Points the Default profile at the stand-ins, with the folders the profile window sets
     ''' for the system.</summary>
     Private Shared Sub Profilo(s As StandIns, cod As Integer)
+        Dim principale = Programma.Principale
         s.SetProfile("Default", cod)
         Dim k = Registry.CurrentUser.CreateSubKey("eSettings+\Default")
         k.SetValue("Dir1", If(cod = SettingType.NeutrinoAPI4, "/var/tuxbox/config/", "/etc/tuxbox/"))
@@ -42,9 +30,6 @@ Public Class DecoderTests
     Private Shared Function Nomi(olv As ListView) As List(Of String)
         Return olv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToList()
     End Function
-
-    Public Sub New(principale As Principale)
-    End Sub
 
     ''' <summary>The lists the main window shows are the decoder's.</summary>
     <Theory>
