@@ -5,10 +5,16 @@ Partial Class frmEditorFTP_Permessi
     'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' The form ends itself with Dispose when its work is done. Under Mono a modal dialog disposed
+        ' while ShowDialog runs leaves the other windows disabled, and one disposed inside a DoEvents
+        ' keeps ShowDialog from returning: it is closed instead and its timers stopped, and
+        ' ShowDialog then returns and destroys the window.
+        If disposing AndAlso Modal Then
+            Close()
+            components.Dispose()
+            Return
+        End If
         Try
-            ' The form ends itself with Dispose; under Mono that leaves the other windows disabled
-            ' unless the dialog is closed first.
-            If disposing AndAlso Modal Then Close()
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
