@@ -463,9 +463,8 @@ Public Class frmImportInternet
                                 richiesta.NID = onid
                                 richiesta.TID = sid
                                 richiesta.NomeCanale = Nome_can.ToUpperInvariant
-                                ' Only SD TV (type 1) gets 0. HD TV (25), radio (2) and data (100)
-                                ' all get 1.
-                                richiesta.typeCanale = If(tipo_can = 1, 0, 1)
+                                ' TV (1, HD 25) gets 0, radio (2) 1 and data (100) 2.
+                                richiesta.typeCanale = If(tipo_can = 2, 1, If(tipo_can = 100, 2, 0))
 
                                 If VPID Is Nothing Then
                                     richiesta.VPID = 0

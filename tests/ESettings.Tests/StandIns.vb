@@ -6,18 +6,20 @@ Imports Microsoft.Win32
 ''' <summary>
 ''' The receiver's stand-ins for a test, on 127.0.0.1 and free ports: pyftpdlib serving a copy of
 ''' data/receiver/ftp (Dir1 /etc/tuxbox/, Dir2 /etc/enigma2/) as root/root, and stubs/Receiver (the
-''' Telnet shell that only records, and the web interface serving data/receiver/http, also usable
-''' as the HTTP proxy). Dispose stops them.
+''' Telnet shell that only records, and the web interface serving a copy of data/receiver/http, or
+''' of the data folder given, in HttpRoot; also usable as the HTTP proxy). Dispose stops them.
 ''' </summary>
 Public Class StandIns
     Implements IDisposable
 
     Public ReadOnly FtpRoot As String = Path.Combine(Path.GetTempPath(), "esettings-ftp-" & Guid.NewGuid.ToString("N"))
     Public ReadOnly LogFile As String = FtpRoot & ".log"
+    Public ReadOnly HttpRoot As String = FtpRoot & ".http"
     Public ReadOnly PortFtp As Integer = FreePort()
     Public ReadOnly PortTelnet As Integer = FreePort()
     Public ReadOnly PortHttp As Integer = FreePort()
     Private ReadOnly processi As New List(Of Process)
+    Private proxySet As Boolean
 
     Public Shared ReadOnly Property DataDir As String
         Get
@@ -25,11 +27,13 @@ Public Class StandIns
         End Get
     End Property
 
-    Public Sub New()
+    ''' <param name="http">The folder under DataDir that the HTTP side serves (a fresh copy).</param>
+    Public Sub New(Optional http As String = "receiver/http")
         CopyTree(Path.Combine(DataDir, "receiver", "ftp"), FtpRoot)
+        CopyTree(Path.Combine(DataDir, http), HttpRoot)
         File.WriteAllText(LogFile, "")
         Avvia("/usr/bin/python3", $"-m pyftpdlib -i 127.0.0.1 -p {PortFtp} -w -d {FtpRoot} -u root -P root")
-        Avvia("mono", $"Receiver.exe {PortTelnet} {PortHttp} {Path.Combine(DataDir, "receiver", "http")} {LogFile}")
+        Avvia("mono", $"Receiver.exe {PortTelnet} {PortHttp} {HttpRoot} {LogFile}")
         For Each porta In {PortFtp, PortTelnet, PortHttp}
             WaitPort(porta)
         Next
@@ -46,6 +50,18 @@ Public Class StandIns
         k.SetValue("Password", "root")
         k.SetValue("CodSettings", codSettings)
         k.SetValue("Settings", codSettings)
+    End Sub
+
+    ''' <summary>
+    ''' Sets the program's HTTP proxy (Configura > Profili: Proxy, urlProxy, portProxy) to the
+    ''' Receiver, which then plays the web sites from HttpRoot/&lt;host&gt;/; Dispose turns it off.
+    ''' </summary>
+    Public Sub SetProxy()
+        Dim k = Registry.CurrentUser.CreateSubKey("eSettings+")
+        k.SetValue("Proxy", True)
+        k.SetValue("urlProxy", "127.0.0.1")
+        k.SetValue("portProxy", PortHttp)
+        proxySet = True
     End Sub
 
     ''' <summary>The lines the Telnet and HTTP stand-in has recorded.</summary>
@@ -95,6 +111,8 @@ Public Class StandIns
             If Not p.HasExited Then p.Kill()
             p.WaitForExit()
         Next
+        If proxySet Then Registry.CurrentUser.CreateSubKey("eSettings+").SetValue("Proxy", False)
         Directory.Delete(FtpRoot, True)
+        Directory.Delete(HttpRoot, True)
     End Sub
 End Class
