@@ -114,5 +114,6 @@ Public Class StandIns
         If proxySet Then Registry.CurrentUser.CreateSubKey("eSettings+").SetValue("Proxy", False)
         Directory.Delete(FtpRoot, True)
         Directory.Delete(HttpRoot, True)
+        File.Delete(LogFile)
     End Sub
 End Class

@@ -1,3 +1,7 @@
+Imports System.Collections.Concurrent
+Imports System.IO
+Imports System.Threading
+
 ''' <summary>
 ''' The web jobs from the program's start, through its own proxy setting to the Receiver stand-in
 ''' serving data/web/&lt;host&gt;/: import from the web sites, the PID update during a save, the
@@ -77,5 +81,190 @@ Public Class WebTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Writing to a Neutrino decoder after reading an Enigma2 one: the PID update is offered and,
+    ''' answered SI, fills from backupdatiSat_NEW130/192.xml only the PIDs the channels lack; the
+    ''' services.xml sent carries them.
+    ''' </summary>
+    <Fact>
+    Public Sub PidUpdateDuringASaveFillsTheMissingPids()
+        Using s As New StandIns("web"), d As New Dialogs
+            s.SetProxy()
+            s.SetProfile("Default", SettingType.Enigma2_V4)
+            Dim k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("eSettings+\Default")
+            k.SetValue("Dir1", "/etc/tuxbox/")
+            k.SetValue("Dir2", "/etc/enigma2/")
+            k.SetValue("FTPPassivo", True)
+            Dim f = Avvia()
+            Try
+                Dim leggi As New frmCaricaFTP
+                leggi.Show()
+                leggi.btSalva.PerformClick()
+                k.SetValue("CodSettings", CInt(SettingType.NeutrinoAPI4))
+                Dim offerto As Boolean
+                d.Messages(False).Answer(Of frmAggiornaPID)(
+                    Sub(p)
+                        offerto = True
+                        p.btSalva.PerformClick()
+                    End Sub)
+                Dim scrivi As New frmSalvaFTP
+                scrivi.Show()
+                scrivi.btSalva.PerformClick()
+                Assert.True(offerto)
+                Assert.Empty(d.Texts)
+                Assert.Contains("GET http://satchannels.example/channel/backupdatiSat_NEW130.xml", s.Log())
+                Assert.Contains("GET http://satchannels.example/channel/backupdatiSat_NEW192.xml", s.Log())
+                Dim c = tb_ListaCanaliGenerali.ToDictionary(Function(x) x.NomeCanale)
+                ' Missing PIDs are filled, present ones kept.
+                Assert.Equal({7001, 7000, "7001;", "ITA;"}, {c("Rai Radio 1").PCRPID, c("Rai Radio 1").PMTPID, c("Rai Radio 1").Audio_pid, c("Rai Radio 1").Audio_Lang})
+                Assert.Equal({5200, 5200, 5210, "5201;5202;", "MPEG2;AC3;"}, {c("Rai 4 HD").VPID, c("Rai 4 HD").PCRPID, c("Rai 4 HD").PMTPID, c("Rai 4 HD").Audio_pid, c("Rai 4 HD").Audio_type})
+                Assert.Equal({512, 512, 258, "640;"}, {c("Rai 1").VPID, c("Rai 1").PCRPID, c("Rai 1").PMTPID, c("Rai 1").Audio_pid})
+                Assert.Equal({5010, 5100}, {c("Das Erste HD").VPID, c("Das Erste HD").PMTPID})
+                ' Rai 2 is not in the database: left as read.
+                Assert.Equal(-1, c("Rai 2").PMTPID)
+                Dim services = File.ReadAllText(Path.Combine(s.FtpRoot, "etc", "enigma2", "services.xml"))
+                Assert.Contains("n=""Rai 4 HD"" t=""19"" v=""1450"" a=""1451"" p=""1450"" pmt=""145a""", services)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared ReadOnly Aggiornamento As String = Path.Combine(Path.GetTempPath, "eSettings+")
+
+    ''' <summary>
+    ''' The update site offers the program's own version (My.Application reads it from the entry
+    ''' assembly: here the test runner) or the next one; update.zip holds the AutoUpdate stand-in.
+    ''' </summary>
+    Private Shared Sub Pubblica(s As StandIns, nuova As Boolean)
+        Dim v = ESettings_.My.MyProject.Application.Info.Version
+        Dim sito = Path.Combine(s.HttpRoot, "updates.example", "update_prod")
+        File.WriteAllText(Path.Combine(sito, "update.dat"), New Version(v.Major, v.Minor, v.Build, v.Revision + If(nuova, 1, 0)).ToString)
+        If File.Exists(Path.Combine(sito, "update.zip")) Then Return
+        Dim dir = Path.Combine(s.HttpRoot, "zip")
+        Directory.CreateDirectory(dir)
+        File.Copy("AutoUpdate.exe", Path.Combine(dir, "AutoUpdate.exe"))
+        Dim zip = Type.GetType("System.IO.Compression.ZipFile, System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
+        zip.GetMethod("CreateFromDirectory", {GetType(String), GetType(String)}).Invoke(Nothing, {dir, Path.Combine(sito, "update.zip")})
+    End Sub
+
+    ''' <summary>Keeps what is posted to it, for the test to run or to leave.</summary>
+    Private Class Coda
+        Inherits SynchronizationContext
+        Public ReadOnly Posti As New BlockingCollection(Of Action)
+        Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
+            Posti.Add(Sub() d(state))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub MenuCheckSaysUpToDateOrConnectionFailed()
+        Using s As New StandIns("web"), d As New Dialogs
+            s.SetProxy()
+            Dim f = Avvia()
+            Try
+                d.Messages(False)
+                Pubblica(s, False)
+                f.MenuStrip1_Help.PerformClick()
+                f.MenuStrip1_Help_Aggiorna.PerformClick()
+                File.Delete(Path.Combine(s.HttpRoot, "updates.example", "update_prod", "update.dat"))
+                f.MenuStrip1_Help_Aggiorna.PerformClick()
+                Assert.Equal({msg040, msg018}, d.Texts)
+                Assert.True(f.Enabled)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Aiuto > Controlla aggiornamenti with a newer version: the window shows readme.txt, SI downloads
+    ''' update.zip and extracts it into %TEMP%\eSettings+. What comes next, ExtractionFinished starting
+    ''' AutoUpdate.exe and End, would end the test run: its call is left in the queue, not run.
+    ''' </summary>
+    <Fact>
+    Public Sub UpdateAvailableIsDownloadedAndExtracted()
+        Using s As New StandIns("web"), d As New Dialogs
+            s.SetProxy()
+            Dim f = Avvia()
+            Try
+                Pubblica(s, True)
+                If Directory.Exists(Aggiornamento) Then Directory.Delete(Aggiornamento, True)
+                Dim testo As String = Nothing, fine As Action = Nothing
+                d.Messages(False).Answer(Of frmAggiornaAppl)(
+                    Sub(agg)
+                        testo = agg.rtbInfocorpo.Text
+                        Dim ui = SynchronizationContext.Current
+                        Dim coda As New Coda
+                        SynchronizationContext.SetSynchronizationContext(coda)
+                        Try
+                            agg.btSalva.PerformClick()
+                            ' Progress and completion (which starts the extraction) are run ...
+                            Do Until Directory.Exists(Aggiornamento)
+                                Dim a As Action = Nothing
+                                If Not coda.Posti.TryTake(a, 10000) Then Exit Do
+                                a()
+                            Loop
+                            ' ... ExtractionFinished is only awaited.
+                            coda.Posti.TryTake(fine, 10000)
+                        Finally
+                            SynchronizationContext.SetSynchronizationContext(ui)
+                        End Try
+                        agg.btChiudi.PerformClick()
+                    End Sub)
+                f.MenuStrip1_Help.PerformClick()
+                f.MenuStrip1_Help_Aggiorna.PerformClick()
+                Assert.StartsWith("Version 2.0.0.1", testo)
+                Assert.Contains("GET http://updates.example/update_prod/update.zip", s.Log())
+                Assert.NotNull(fine)
+                Assert.Equal(File.ReadAllBytes("AutoUpdate.exe"), File.ReadAllBytes(Path.Combine(Aggiornamento, "AutoUpdate.exe")))
+                Assert.Empty(d.Texts)
+                Assert.True(f.Enabled)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The start: with the update site unreachable (the proxy's port closed) nothing is said and the
+    ''' window opens at once; with a newer version the update window opens first.
+    ''' </summary>
+    <Fact>
+    Public Sub StartShowsTheUpdateWindowOnlyWhenAnUpdateExists()
+        Using s As New StandIns("web"), d As New Dialogs
+            s.SetProxy()
+            Dim chiusa As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            chiusa.Start()
+            chiusa.Stop()
+            Dim k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("eSettings+")
+            k.SetValue("portProxy", CType(chiusa.LocalEndpoint, Net.IPEndPoint).Port)
+            Dim mostrata As Boolean
+            d.Messages(False).Answer(Of frmAggiornaAppl)(
+                Sub(agg)
+                    mostrata = True
+                    agg.btChiudi.PerformClick()
+                End Sub)
+            Dim t = Stopwatch.StartNew
+            Dim f = Avvia()
+            t.Stop()
+            f.Close()
+            Assert.False(mostrata)
+            Assert.Empty(d.Texts)
+            Assert.InRange(t.ElapsedMilliseconds, 0, 3000)
+            Pubblica(s, True)
+            k.SetValue("portProxy", s.PortHttp)
+            f = Avvia()
+            Try
+                Assert.True(mostrata)
+                Assert.True(f.Visible AndAlso f.Enabled)
+                Assert.Empty(d.Texts)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
 
 End Class
