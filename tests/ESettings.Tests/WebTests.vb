@@ -135,13 +135,14 @@ Public Class WebTests
 
     ''' <summary>
     ''' The update site offers the program's own version (My.Application reads it from the entry
-    ''' assembly: here the test runner) or the next one; update.zip holds the AutoUpdate stand-in.
+    ''' assembly: here the test runner) or the next one, with update.zip holding the AutoUpdate
+    ''' stand-in (built beside the tests).
     ''' </summary>
     Private Shared Sub Pubblica(s As StandIns, nuova As Boolean)
         Dim v = ESettings_.My.MyProject.Application.Info.Version
         Dim sito = Path.Combine(s.HttpRoot, "updates.example", "update_prod")
         File.WriteAllText(Path.Combine(sito, "update.dat"), New Version(v.Major, v.Minor, v.Build, v.Revision + If(nuova, 1, 0)).ToString)
-        If File.Exists(Path.Combine(sito, "update.zip")) Then Return
+        If Not nuova Then Return
         Dim dir = Path.Combine(s.HttpRoot, "zip")
         Directory.CreateDirectory(dir)
         File.Copy("AutoUpdate.exe", Path.Combine(dir, "AutoUpdate.exe"))
