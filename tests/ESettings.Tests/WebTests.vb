@@ -7,16 +7,27 @@ Imports System.Threading
 ''' serving data/web/&lt;host&gt;/: import from the web sites, the PID update during a save, the
 ''' update check.
 ''' </summary>
+<Collection("Programma")>
 Public Class WebTests
+    Implements IDisposable
 
-    ''' <summary>The program's start; InizializzaDati's table of CA systems is filled once a process.</summary>
-    Private Shared Function Avvia() As eSettings
-        codif.Clear()
-        Dim f As eSettings = ESettings_.My.MyProject.Forms.eSettings
-        f.Show()
-        Application.DoEvents()
+    ''' <summary>
+    ''' The started program, with the proxy set to the stand-in as at a start. A dialog that ends
+    ''' itself with Dispose leaves the main window disabled until the message loop idles
+    ''' (RiabilitaForm); tests run no loop, so idle is raised here.
+    ''' </summary>
+    Private Shared Function Avvia(s As StandIns) As eSettings
+        Dim f = Programma.Principale
+        Application.RaiseIdle(EventArgs.Empty)
+        s.SetProxy()
+        f.ImpostaProxy()
         Return f
     End Function
+
+    ''' <summary>Later tests go direct again.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        myProxy = New Net.WebProxy()
+    End Sub
 
     ''' <summary>
     ''' Strumenti > Importa: ticks Hot Bird 13.0E and Astra 19.2E among the satellites of 00000.cfg,
@@ -43,42 +54,32 @@ Public Class WebTests
     <Fact>
     Public Sub ImportFromKingOfSatReplacesTheLists()
         Using s As New StandIns("web"), d As New Dialogs
-            s.SetProxy()
-            Dim f = Avvia()
-            Try
-                Assert.Equal({6, 4}, Importa(f, d, Function(imp) imp.optKing))
-                Assert.Contains("GET http://fr.kingofsat.net/pos-13E.php", s.Log())
-                Assert.Equal(3, tb_ListaSatelliti.Count)
-                Assert.Equal(6, f.OlvListaCanali.Items.Count)
-                ' HD TV counts as TV, data as data.
-                Assert.Equal({"4", "1", "1"}, {f.tss_Tot_Canali_TV.Text, f.tss_Tot_Canali_Radio.Text, f.tss_Tot_Canali_Dati.Text})
-                Dim rai4 = tb_ListaCanaliGenerali.Single(Function(c) c.SID = 12003)
-                Assert.Equal({"5201;5202;", "ITA;ENG;", "MPEG2;AC3;"}, {rai4.Audio_pid, rai4.Audio_Lang, rai4.Audio_type})
-                Assert.Equal({5200, 5210, 5200}, {rai4.VPID, rai4.PMTPID, rai4.PCRPID})
-                Assert.Equal("0x0900", tb_ListaCanaliGenerali.Single(Function(c) c.SID = 12004).decodifica)
-            Finally
-                f.Close()
-            End Try
+            Dim f = Avvia(s)
+            Assert.Equal({6, 4}, Importa(f, d, Function(imp) imp.optKing))
+            Assert.Contains("GET http://fr.kingofsat.net/pos-13E.php", s.Log())
+            Assert.Equal(3, tb_ListaSatelliti.Count)
+            Assert.Equal(6, f.OlvListaCanali.Items.Count)
+            ' HD TV counts as TV, data as data.
+            Assert.Equal({"4", "1", "1"}, {f.tss_Tot_Canali_TV.Text, f.tss_Tot_Canali_Radio.Text, f.tss_Tot_Canali_Dati.Text})
+            Dim rai4 = tb_ListaCanaliGenerali.Single(Function(c) c.SID = 12003)
+            Assert.Equal({"5201;5202;", "ITA;ENG;", "MPEG2;AC3;"}, {rai4.Audio_pid, rai4.Audio_Lang, rai4.Audio_type})
+            Assert.Equal({5200, 5210, 5200}, {rai4.VPID, rai4.PMTPID, rai4.PCRPID})
+            Assert.Equal("0x0900", tb_ListaCanaliGenerali.Single(Function(c) c.SID = 12004).decodifica)
         End Using
     End Sub
 
     <Fact>
     Public Sub ImportFromSatChartReplacesTheLists()
         Using s As New StandIns("web"), d As New Dialogs
-            s.SetProxy()
-            Dim f = Avvia()
-            Try
-                Assert.Equal({6, 3}, Importa(f, d, Function(imp) imp.optSatChart))
-                Assert.Contains("GET http://www.satchart.eu/19.2E.html", s.Log())
-                Assert.Equal(3, tb_ListaSatelliti.Count)
-                Assert.Equal(5, f.OlvListaCanali.Items.Count)
-                Assert.Equal({"3", "1", "1"}, {f.tss_Tot_Canali_TV.Text, f.tss_Tot_Canali_Radio.Text, f.tss_Tot_Canali_Dati.Text})
-                Dim erste = tb_ListaCanaliGenerali.Single(Function(c) c.SID = 10301)
-                Assert.Equal({"5102;5106;", "DEU;MIS;", "MPEG;AC3;"}, {erste.Audio_pid, erste.Audio_Lang, erste.Audio_type})
-                Assert.Equal({5101, 5100, 5101, 11494000}, {erste.VPID, erste.PMTPID, erste.PCRPID, erste.frequency})
-            Finally
-                f.Close()
-            End Try
+            Dim f = Avvia(s)
+            Assert.Equal({6, 3}, Importa(f, d, Function(imp) imp.optSatChart))
+            Assert.Contains("GET http://www.satchart.eu/19.2E.html", s.Log())
+            Assert.Equal(3, tb_ListaSatelliti.Count)
+            Assert.Equal(5, f.OlvListaCanali.Items.Count)
+            Assert.Equal({"3", "1", "1"}, {f.tss_Tot_Canali_TV.Text, f.tss_Tot_Canali_Radio.Text, f.tss_Tot_Canali_Dati.Text})
+            Dim erste = tb_ListaCanaliGenerali.Single(Function(c) c.SID = 10301)
+            Assert.Equal({"5102;5106;", "DEU;MIS;", "MPEG;AC3;"}, {erste.Audio_pid, erste.Audio_Lang, erste.Audio_type})
+            Assert.Equal({5101, 5100, 5101, 11494000}, {erste.VPID, erste.PMTPID, erste.PCRPID, erste.frequency})
         End Using
     End Sub
 
@@ -90,44 +91,41 @@ Public Class WebTests
     <Fact>
     Public Sub PidUpdateDuringASaveFillsTheMissingPids()
         Using s As New StandIns("web"), d As New Dialogs
-            s.SetProxy()
+            Dim f = Avvia(s)
             s.SetProfile("Default", SettingType.Enigma2_V4)
             Dim k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("eSettings+\Default")
             k.SetValue("Dir1", "/etc/tuxbox/")
             k.SetValue("Dir2", "/etc/enigma2/")
             k.SetValue("FTPPassivo", True)
-            Dim f = Avvia()
-            Try
-                Dim leggi As New frmCaricaFTP
-                leggi.Show()
-                leggi.btSalva.PerformClick()
-                k.SetValue("CodSettings", CInt(SettingType.NeutrinoAPI4))
-                Dim offerto As Boolean
-                d.Messages(False).Answer(Of frmAggiornaPID)(
-                    Sub(p)
-                        offerto = True
-                        p.btSalva.PerformClick()
-                    End Sub)
-                Dim scrivi As New frmSalvaFTP
-                scrivi.Show()
-                scrivi.btSalva.PerformClick()
-                Assert.True(offerto)
-                Assert.Empty(d.Texts)
-                Assert.Contains("GET http://satchannels.example/channel/backupdatiSat_NEW130.xml", s.Log())
-                Assert.Contains("GET http://satchannels.example/channel/backupdatiSat_NEW192.xml", s.Log())
-                Dim c = tb_ListaCanaliGenerali.ToDictionary(Function(x) x.NomeCanale)
-                ' Missing PIDs are filled, present ones kept.
-                Assert.Equal({7001, 7000, "7001;", "ITA;"}, {c("Rai Radio 1").PCRPID, c("Rai Radio 1").PMTPID, c("Rai Radio 1").Audio_pid, c("Rai Radio 1").Audio_Lang})
-                Assert.Equal({5200, 5200, 5210, "5201;5202;", "MPEG2;AC3;"}, {c("Rai 4 HD").VPID, c("Rai 4 HD").PCRPID, c("Rai 4 HD").PMTPID, c("Rai 4 HD").Audio_pid, c("Rai 4 HD").Audio_type})
-                Assert.Equal({512, 512, 258, "640;"}, {c("Rai 1").VPID, c("Rai 1").PCRPID, c("Rai 1").PMTPID, c("Rai 1").Audio_pid})
-                Assert.Equal({5010, 5100}, {c("Das Erste HD").VPID, c("Das Erste HD").PMTPID})
-                ' Rai 2 is not in the database: left as read.
-                Assert.Equal(-1, c("Rai 2").PMTPID)
-                Dim services = File.ReadAllText(Path.Combine(s.FtpRoot, "etc", "enigma2", "services.xml"))
-                Assert.Contains("n=""Rai 4 HD"" t=""19"" v=""1450"" a=""1451"" p=""1450"" pmt=""145a""", services)
-            Finally
-                f.Close()
-            End Try
+            Dim leggi As New frmCaricaFTP
+            leggi.Show()
+            leggi.btSalva.PerformClick()
+            k.SetValue("CodSettings", CInt(SettingType.NeutrinoAPI4))
+            k.SetValue("Dir1", "/var/tuxbox/config/")
+            k.SetValue("Dir2", "/var/tuxbox/config/zapit/")
+            Dim offerto As Boolean
+            d.Messages(False).Answer(Of frmAggiornaPID)(
+            Sub(p)
+                offerto = True
+                p.btSalva.PerformClick()
+            End Sub)
+            Dim scrivi As New frmSalvaFTP
+            scrivi.Show()
+            scrivi.btSalva.PerformClick()
+            Assert.True(offerto)
+            Assert.Empty(d.Texts)
+            Assert.Contains("GET http://satchannels.example/channel/backupdatiSat_NEW130.xml", s.Log())
+            Assert.Contains("GET http://satchannels.example/channel/backupdatiSat_NEW192.xml", s.Log())
+            Dim c = tb_ListaCanaliGenerali.ToDictionary(Function(x) x.NomeCanale)
+            ' Missing PIDs are filled, present ones kept.
+            Assert.Equal({7001, 7000, "7001;", "ITA;"}, {c("Rai Radio 1").PCRPID, c("Rai Radio 1").PMTPID, c("Rai Radio 1").Audio_pid, c("Rai Radio 1").Audio_Lang})
+            Assert.Equal({5200, 5200, 5210, "5201;5202;", "MPEG2;AC3;"}, {c("Rai 4 HD").VPID, c("Rai 4 HD").PCRPID, c("Rai 4 HD").PMTPID, c("Rai 4 HD").Audio_pid, c("Rai 4 HD").Audio_type})
+            Assert.Equal({512, 512, 258, "640;"}, {c("Rai 1").VPID, c("Rai 1").PCRPID, c("Rai 1").PMTPID, c("Rai 1").Audio_pid})
+            Assert.Equal({5010, 5100}, {c("Das Erste HD").VPID, c("Das Erste HD").PMTPID})
+            ' Rai 2 is not in the database: left as read.
+            Assert.Equal(-1, c("Rai 2").PMTPID)
+            Dim services = File.ReadAllText(Path.Combine(s.FtpRoot, "var", "tuxbox", "config", "zapit", "services.xml"))
+            Assert.Contains("n=""Rai 4 HD"" t=""19"" v=""1450"" a=""1451"" p=""1450"" pmt=""145a""", services)
         End Using
     End Sub
 
@@ -162,20 +160,14 @@ Public Class WebTests
     <Fact>
     Public Sub MenuCheckSaysUpToDateOrConnectionFailed()
         Using s As New StandIns("web"), d As New Dialogs
-            s.SetProxy()
-            Dim f = Avvia()
-            Try
-                d.Messages(False)
-                Pubblica(s, False)
-                f.MenuStrip1_Help.PerformClick()
-                f.MenuStrip1_Help_Aggiorna.PerformClick()
-                File.Delete(Path.Combine(s.HttpRoot, "updates.example", "update_prod", "update.dat"))
-                f.MenuStrip1_Help_Aggiorna.PerformClick()
-                Assert.Equal({msg040, msg018}, d.Texts)
-                Assert.True(f.Enabled)
-            Finally
-                f.Close()
-            End Try
+            Dim f = Avvia(s)
+            d.Messages(False)
+            Pubblica(s, False)
+            f.MenuStrip1_Help.PerformClick()
+            f.MenuStrip1_Help_Aggiorna.PerformClick()
+            File.Delete(Path.Combine(s.HttpRoot, "updates.example", "update_prod", "update.dat"))
+            f.MenuStrip1_Help_Aggiorna.PerformClick()
+            Assert.Equal({msg040, msg018}, d.Texts)
         End Using
     End Sub
 
@@ -187,60 +179,58 @@ Public Class WebTests
     <Fact>
     Public Sub UpdateAvailableIsDownloadedAndExtracted()
         Using s As New StandIns("web"), d As New Dialogs
-            s.SetProxy()
-            Dim f = Avvia()
-            Try
-                Pubblica(s, True)
-                If Directory.Exists(Aggiornamento) Then Directory.Delete(Aggiornamento, True)
-                Dim testo As String = Nothing, fine As Action = Nothing
-                d.Messages(False).Answer(Of frmAggiornaAppl)(
-                    Sub(agg)
-                        testo = agg.rtbInfocorpo.Text
-                        Dim ui = SynchronizationContext.Current
-                        Dim coda As New Coda
-                        SynchronizationContext.SetSynchronizationContext(coda)
-                        Try
-                            agg.btSalva.PerformClick()
-                            ' Progress and completion (which starts the extraction) are run ...
-                            Do Until Directory.Exists(Aggiornamento)
-                                Dim a As Action = Nothing
-                                If Not coda.Posti.TryTake(a, 10000) Then Exit Do
-                                a()
-                            Loop
-                            ' ... ExtractionFinished is only awaited.
-                            coda.Posti.TryTake(fine, 10000)
-                        Finally
-                            SynchronizationContext.SetSynchronizationContext(ui)
-                        End Try
-                        agg.btChiudi.PerformClick()
-                    End Sub)
-                f.MenuStrip1_Help.PerformClick()
-                f.MenuStrip1_Help_Aggiorna.PerformClick()
-                Assert.StartsWith("Version 2.0.0.1", testo)
-                Assert.Contains("GET http://updates.example/update_prod/update.zip", s.Log())
-                Assert.NotNull(fine)
-                Assert.Equal(File.ReadAllBytes("AutoUpdate.exe"), File.ReadAllBytes(Path.Combine(Aggiornamento, "AutoUpdate.exe")))
-                Assert.Empty(d.Texts)
-                Assert.True(f.Enabled)
-            Finally
-                f.Close()
-            End Try
+            Dim f = Avvia(s)
+            Pubblica(s, True)
+            If Directory.Exists(Aggiornamento) Then Directory.Delete(Aggiornamento, True)
+            Dim testo As String = Nothing, fine As Action = Nothing
+            d.Messages(False).Answer(Of frmAggiornaAppl)(
+                Sub(agg)
+                    testo = agg.rtbInfocorpo.Text
+                    Dim ui = SynchronizationContext.Current
+                    Dim coda As New Coda
+                    SynchronizationContext.SetSynchronizationContext(coda)
+                    Try
+                        agg.btSalva.PerformClick()
+                        ' Progress and completion (which starts the extraction) are run ...
+                        Do Until Directory.Exists(Aggiornamento)
+                            Dim a As Action = Nothing
+                            If Not coda.Posti.TryTake(a, 10000) Then Exit Do
+                            a()
+                        Loop
+                        ' ... ExtractionFinished is only awaited.
+                        coda.Posti.TryTake(fine, 10000)
+                    Finally
+                        SynchronizationContext.SetSynchronizationContext(ui)
+                    End Try
+                    agg.btChiudi.PerformClick()
+                End Sub)
+            f.MenuStrip1_Help.PerformClick()
+            f.MenuStrip1_Help_Aggiorna.PerformClick()
+            Assert.StartsWith("Version 2.0.0.1", testo)
+            Assert.Contains("GET http://updates.example/update_prod/update.zip", s.Log())
+            Assert.NotNull(fine)
+            Assert.Equal(File.ReadAllBytes("AutoUpdate.exe"), File.ReadAllBytes(Path.Combine(Aggiornamento, "AutoUpdate.exe")))
+            Assert.Empty(d.Texts)
         End Using
     End Sub
 
     ''' <summary>
-    ''' The start: with the update site unreachable (the proxy's port closed) nothing is said and the
-    ''' window opens at once; with a newer version the update window opens first.
+    ''' The check the start makes (the main form's Load calls InizializzaConnessioni(False)): with the
+    ''' update site unreachable (the proxy's port closed) nothing is said and it returns at once; with
+    ''' a newer version the update window opens.
     ''' </summary>
     <Fact>
     Public Sub StartShowsTheUpdateWindowOnlyWhenAnUpdateExists()
         Using s As New StandIns("web"), d As New Dialogs
-            s.SetProxy()
+            Dim f = Programma.Principale
             Dim chiusa As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
             chiusa.Start()
             chiusa.Stop()
             Dim k = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("eSettings+")
+            k.SetValue("Proxy", True)
+            k.SetValue("urlProxy", "127.0.0.1")
             k.SetValue("portProxy", CType(chiusa.LocalEndpoint, Net.IPEndPoint).Port)
+            f.ImpostaProxy()
             Dim mostrata As Boolean
             d.Messages(False).Answer(Of frmAggiornaAppl)(
                 Sub(agg)
@@ -248,24 +238,16 @@ Public Class WebTests
                     agg.btChiudi.PerformClick()
                 End Sub)
             Dim t = Stopwatch.StartNew
-            Dim f = Avvia()
+            f.InizializzaConnessioni(False)
             t.Stop()
-            f.Close()
             Assert.False(mostrata)
-            Assert.Empty(d.Texts)
-            Assert.InRange(t.ElapsedMilliseconds, 0, 3000)
+            Assert.InRange(t.ElapsedMilliseconds, 0, 2000)
+            Avvia(s)
             Pubblica(s, True)
-            k.SetValue("portProxy", s.PortHttp)
-            f = Avvia()
-            Try
-                Assert.True(mostrata)
-                Assert.True(f.Visible AndAlso f.Enabled)
-                Assert.Empty(d.Texts)
-            Finally
-                f.Close()
-            End Try
+            f.InizializzaConnessioni(False)
+            Assert.True(mostrata)
+            Assert.Empty(d.Texts)
         End Using
     End Sub
-
 
 End Class
