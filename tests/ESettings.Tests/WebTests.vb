@@ -35,7 +35,7 @@ Public Class WebTests
     ''' </summary>
     Private Shared Function Importa(f As eSettings, d As Dialogs, sito As Func(Of frmImportInternet, RadioButton)) As Integer()
         Dim offerti As Integer, tv As Integer
-        d.Answer(Of frmImportInternet)(
+        d.Messages(False).Answer(Of frmImportInternet)(
             Sub(imp)
                 offerti = imp.olvListaServizi.Items.Count
                 For Each sat As FileImport In imp.olvListaServizi.Objects
@@ -56,6 +56,7 @@ Public Class WebTests
         Using s As New StandIns("web"), d As New Dialogs
             Dim f = Avvia(s)
             Assert.Equal({6, 4}, Importa(f, d, Function(imp) imp.optKing))
+            Assert.Empty(d.Texts)
             Assert.Contains("GET http://fr.kingofsat.net/pos-13E.php", s.Log())
             Assert.Equal(3, tb_ListaSatelliti.Count)
             Assert.Equal(6, f.OlvListaCanali.Items.Count)
@@ -73,6 +74,7 @@ Public Class WebTests
         Using s As New StandIns("web"), d As New Dialogs
             Dim f = Avvia(s)
             Assert.Equal({6, 3}, Importa(f, d, Function(imp) imp.optSatChart))
+            Assert.Empty(d.Texts)
             Assert.Contains("GET http://www.satchart.eu/19.2E.html", s.Log())
             Assert.Equal(3, tb_ListaSatelliti.Count)
             Assert.Equal(5, f.OlvListaCanali.Items.Count)
@@ -105,10 +107,10 @@ Public Class WebTests
             k.SetValue("Dir2", "/var/tuxbox/config/zapit/")
             Dim offerto As Boolean
             d.Messages(False).Answer(Of frmAggiornaPID)(
-            Sub(p)
-                offerto = True
-                p.btSalva.PerformClick()
-            End Sub)
+                Sub(p)
+                    offerto = True
+                    p.btSalva.PerformClick()
+                End Sub)
             Dim scrivi As New frmSalvaFTP
             scrivi.Show()
             scrivi.btSalva.PerformClick()
@@ -133,19 +135,11 @@ Public Class WebTests
 
     ''' <summary>
     ''' The update site offers the program's own version (My.Application reads it from the entry
-    ''' assembly: here the test runner) or the next one, with update.zip holding the AutoUpdate
-    ''' stand-in (built beside the tests).
+    ''' assembly: here the test runner) or the next one.
     ''' </summary>
     Private Shared Sub Pubblica(s As StandIns, nuova As Boolean)
         Dim v = ESettings_.My.MyProject.Application.Info.Version
-        Dim sito = Path.Combine(s.HttpRoot, "updates.example", "update_prod")
-        File.WriteAllText(Path.Combine(sito, "update.dat"), New Version(v.Major, v.Minor, v.Build, v.Revision + If(nuova, 1, 0)).ToString)
-        If Not nuova Then Return
-        Dim dir = Path.Combine(s.HttpRoot, "zip")
-        Directory.CreateDirectory(dir)
-        File.Copy("AutoUpdate.exe", Path.Combine(dir, "AutoUpdate.exe"))
-        Dim zip = Type.GetType("System.IO.Compression.ZipFile, System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
-        zip.GetMethod("CreateFromDirectory", {GetType(String), GetType(String)}).Invoke(Nothing, {dir, Path.Combine(sito, "update.zip")})
+        File.WriteAllText(Path.Combine(s.HttpRoot, "updates.example", "update_prod", "update.dat"), New Version(v.Major, v.Minor, v.Build, v.Revision + If(nuova, 1, 0)).ToString)
     End Sub
 
     ''' <summary>Keeps what is posted to it, for the test to run or to leave.</summary>
@@ -181,6 +175,12 @@ Public Class WebTests
         Using s As New StandIns("web"), d As New Dialogs
             Dim f = Avvia(s)
             Pubblica(s, True)
+            ' update.zip holds the AutoUpdate stand-in, built beside the tests.
+            Dim zip = Path.Combine(s.HttpRoot, "zip")
+            Directory.CreateDirectory(zip)
+            File.Copy("AutoUpdate.exe", Path.Combine(zip, "AutoUpdate.exe"))
+            Type.GetType("System.IO.Compression.ZipFile, System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").
+                GetMethod("CreateFromDirectory", {GetType(String), GetType(String)}).Invoke(Nothing, {zip, Path.Combine(s.HttpRoot, "updates.example", "update_prod", "update.zip")})
             If Directory.Exists(Aggiornamento) Then Directory.Delete(Aggiornamento, True)
             Dim testo As String = Nothing, fine As Action = Nothing
             d.Messages(False).Answer(Of frmAggiornaAppl)(
@@ -211,6 +211,7 @@ Public Class WebTests
             Assert.NotNull(fine)
             Assert.Equal(File.ReadAllBytes("AutoUpdate.exe"), File.ReadAllBytes(Path.Combine(Aggiornamento, "AutoUpdate.exe")))
             Assert.Empty(d.Texts)
+            Directory.Delete(Aggiornamento, True)
         End Using
     End Sub
 
