@@ -233,6 +233,7 @@ Partial Class eSettings
         'panel_file
         '
         Me.panel_file.AutoSize = True
+        Me.panel_file.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.panel_file.Controls.Add(Me.MenuStrip1_File_LeggiDaFile)
         Me.panel_file.Controls.Add(Me.MenuStrip1_File_ScriviSuFile)
         Me.panel_file.Controls.Add(Me.MenuStrip1_File_LeggiDaDecoder)
@@ -327,6 +328,7 @@ Partial Class eSettings
         'panel_Tools
         '
         Me.panel_Tools.AutoSize = True
+        Me.panel_Tools.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.panel_Tools.Controls.Add(Me.MenuStrip1_Strumenti_Import)
         Me.panel_Tools.Controls.Add(Me.MenuStrip1_Strumenti_Confronta)
         Me.panel_Tools.Controls.Add(Me.MenuStrip1_Strumenti_Dati)
@@ -489,6 +491,7 @@ Partial Class eSettings
         'panel_Configure
         '
         Me.panel_Configure.AutoSize = True
+        Me.panel_Configure.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.panel_Configure.Controls.Add(Me.MenuStrip1_Configura_Profili)
         Me.panel_Configure.Location = New System.Drawing.Point(0, 420)
         Me.panel_Configure.Margin = New System.Windows.Forms.Padding(0)
@@ -532,6 +535,7 @@ Partial Class eSettings
         'panel_Help
         '
         Me.panel_Help.AutoSize = True
+        Me.panel_Help.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.panel_Help.Controls.Add(Me.MenuStrip1_Help_Guida)
         Me.panel_Help.Controls.Add(Me.MenuStrip1_Help_Aggiorna)
         Me.panel_Help.Controls.Add(Me.MenuStrip1_Help_NoteVersione)
