@@ -27,7 +27,7 @@ Public Class frmConsoleTelnet
     Private Sub Send(Text As String)
         Try
             ' Each command ends with a bare line feed, with no carriage return.
-            _sendbuffer = System.Text.Encoding.UTF7.GetBytes(Text & vbLf)
+            _sendbuffer = System.Text.Encoding.UTF8.GetBytes(Text & vbLf)
             _stream.Write(_sendbuffer, 0, _sendbuffer.Length)
         Catch ex As Exception
             Dim MsgBox As frmMessageBox = New frmMessageBox("Display", 0, Err.Description)
@@ -155,8 +155,8 @@ Public Class frmConsoleTelnet
         ' The eSettings+ key must exist with a Default value naming one of its subkeys, because
         ' Load reads both without checks.
         cbProfilo.ComboBox.DataSource = valueok
-        ' If Default names no listed profile, the selection stays where it was.
-        cbProfilo.SelectedItem = regKey.GetValue("Default").ToString
+        ' Found ignoring case: Mono lists the profile subkeys in lower case.
+        cbProfilo.SelectedIndex = cbProfilo.FindStringExact(regKey.GetValue("Default").ToString)
         prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
     End Sub
 
