@@ -37,10 +37,10 @@ Public Class frmAnalizer
         start = Not start
         If start Then
             ' The profile's user and password go into the URL before the host.
-            url_about = "http://" + prof.GetValue("user").ToString + ":" + prof.GetValue("password") + "@" + txtIP.Text + "/web/about"
-            url_sign = "http://" + prof.GetValue("user").ToString + ":" + prof.GetValue("password") + "@" + txtIP.Text + "/web/signal"
-            url_list = "http://" + prof.GetValue("user").ToString + ":" + prof.GetValue("password") + "@" + txtIP.Text + "/web/getallservices"
-            url_serv = "http://" + prof.GetValue("user").ToString + ":" + prof.GetValue("password") + "@" + txtIP.Text + "/web/getservices"
+            url_about = "http://" + prof.GetValue("User").ToString + ":" + prof.GetValue("Password") + "@" + txtIP.Text + "/web/about"
+            url_sign = "http://" + prof.GetValue("User").ToString + ":" + prof.GetValue("Password") + "@" + txtIP.Text + "/web/signal"
+            url_list = "http://" + prof.GetValue("User").ToString + ":" + prof.GetValue("Password") + "@" + txtIP.Text + "/web/getallservices"
+            url_serv = "http://" + prof.GetValue("User").ToString + ":" + prof.GetValue("Password") + "@" + txtIP.Text + "/web/getservices"
 
             Try
                 ' The tree is rebuilt on every start with a single "Decoder" root holding the
@@ -388,17 +388,18 @@ Public Class frmAnalizer
         Dim s_profilo() As String = regKey.GetSubKeyNames()
         ' Setting DataSource raises SelectedIndexChanged, which fills txtIP from the profile.
         cbProfilo.DataSource = s_profilo
-        cbProfilo.SelectedItem = regKey.GetValue("Default").ToString
+        ' Found ignoring case: Mono lists the profile subkeys in lower case.
+        cbProfilo.SelectedIndex = cbProfilo.FindStringExact(regKey.GetValue("Default").ToString)
         If s_profilo.Length <> 0 Then
             prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
         End If
     End Sub
 
     Private Sub cbProfilo_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cbProfilo.SelectedIndexChanged
-        ' The profile key is opened read only. Only "Indirizzo" is read here, while "user",
-        ' "password" and "CodSettings" are read in btAvvia_Click.
+        ' The profile key is opened read only. Only "Indirizzo" and "portaHTTP" (the web interface)
+        ' are read here, while "User", "Password" and "CodSettings" are read in btAvvia_Click.
         prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
-        txtIP.Text = prof.GetValue("Indirizzo").ToString
+        txtIP.Text = prof.GetValue("Indirizzo").ToString & ":" & prof.GetValue("portaHTTP").ToString
         txtmillsec.Text = 1000
     End Sub
 
