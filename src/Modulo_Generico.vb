@@ -1263,15 +1263,15 @@ Module Modulo_Generico
         Return size
     End Function
     ''' <summary>
-    ''' Matches "VLC" in the uninstall subkey names, case-sensitively, not in display names. It
-    ''' reads only the registry view the process sees, so a 32-bit process on 64-bit Windows looks
-    ''' at the redirected 32-bit list.
+    ''' Matches "VLC" in the uninstall subkey names, ignoring case (Mono lists them in lower case),
+    ''' not in display names. It reads only the registry view the process sees, so a 32-bit process
+    ''' on 64-bit Windows looks at the redirected 32-bit list.
     ''' </summary>
     Function ControllaPresenzaVLC() As Boolean
         Dim RegistryKey As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"
         Using key As RegistryKey = Registry.LocalMachine.OpenSubKey(RegistryKey)
             Dim str As String() = key.GetSubKeyNames()
-            If (str.Where(Function(tbapp) tbapp.Contains("VLC"))).Count > 0 Then
+            If (str.Where(Function(tbapp) tbapp.ToUpper.Contains("VLC"))).Count > 0 Then
                 ControllaPresenzaVLC = True
             Else
                 ControllaPresenzaVLC = False

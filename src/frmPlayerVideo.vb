@@ -85,7 +85,7 @@ Public Class frmPlayerVideo
                 Dim settings As New XmlReaderSettings
                 settings.DtdProcessing = DtdProcessing.Ignore
 
-                Dim url As String = "http://" & prof.GetValue("Indirizzo").ToString & "/web/epgservice?sRef=" & urlStreaming
+                Dim url As String = "http://" & prof.GetValue("Indirizzo").ToString & ":" & prof.GetValue("portaHTTP").ToString & "/web/epgservice?sRef=" & urlStreaming
                 Dim xmldocument As New Xml.XmlDocument
                 Using reader As XmlReader = XmlReader.Create(url, settings)
                     xmldocument.Load(reader)
@@ -101,7 +101,7 @@ Public Class frmPlayerVideo
 
                 ' The zap reply is loaded only so the request completes; its content is never
                 ' read.
-                Dim url1 As String = "http://" & prof.GetValue("Indirizzo").ToString & "/web/zap?sRef=" & urlStreaming
+                Dim url1 As String = "http://" & prof.GetValue("Indirizzo").ToString & ":" & prof.GetValue("portaHTTP").ToString & "/web/zap?sRef=" & urlStreaming
                 Dim xmldocument1 As New Xml.XmlDocument
                 Using reader1 As XmlReader = XmlReader.Create(url1, settings)
                     xmldocument1.Load(reader1)
@@ -131,7 +131,8 @@ Public Class frmPlayerVideo
         RemoveHandler cbProfilo.SelectedIndexChanged, AddressOf Me.cbProfilo_SelectedIndexChanged
         Dim arrprofili() As String = regKey.GetSubKeyNames
         cbProfilo.DataSource = arrprofili
-        cbProfilo.SelectedItem = regKey.GetValue("Default").ToString
+        ' Found ignoring case: Mono lists the profile subkeys in lower case.
+        cbProfilo.SelectedIndex = cbProfilo.FindStringExact(regKey.GetValue("Default").ToString)
         AddHandler cbProfilo.SelectedIndexChanged, AddressOf Me.cbProfilo_SelectedIndexChanged
         ' With no profiles there is no subkey to open, so nothing plays.
         If arrprofili.Length = 0 Then Exit Sub
