@@ -1,0 +1,143 @@
+Imports System.Reflection
+Imports Microsoft.Win32
+
+''' <summary>
+''' Strumenti > Telnet and Analizer, and the Streaming menus, against the receiver's stand-ins.
+''' </summary>
+Public Class ToolsTests
+
+    ''' <summary>
+    ''' What the start leaves for these tools: the Default profile (here on the stand-ins) and the
+    ''' language. The main window is not shown: its Load can run only once per process.
+    ''' </summary>
+    Private Shared Function Avvia(s As StandIns) As eSettings
+        s.SetProfile("Default", SettingType.Enigma2_V4)
+        Registry.CurrentUser.CreateSubKey("eSettings+\Default").SetValue("portaStreaming", 8001)
+        Registry.CurrentUser.OpenSubKey("eSettings+", True).SetValue("Default", "Default")
+        s_Lingua = "Italiano"
+        Return ESettings_.My.MyProject.Forms.eSettings
+    End Function
+
+    ''' <summary>Types a line in the console and presses Enter, as a user does.</summary>
+    Private Shared Sub Digita(console As RichConsole, testo As String)
+        console.AppendText(testo)
+        GetType(RichConsole).GetMethod("ProcessCmdKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(console, {New Message, Keys.Enter})
+    End Sub
+
+    <Fact>
+    Public Sub TelnetConsoleLogsInAndSendsACommandUnchanged()
+        Using s As New StandIns, f As New frmConsoleTelnet
+            Avvia(s)
+            f.Show()
+            Assert.Equal(s.PortTelnet.ToString, f.txtPort.Text)
+            f.btConnetti.PerformClick()
+            Assert.EndsWith("receiver login: ", f.RichConsole1.Text)
+            Digita(f.RichConsole1, "root")
+            Digita(f.RichConsole1, "root")
+            Digita(f.RichConsole1, "ls | grep x; echo $HOME > ~/a & c+d ""q""")
+            Assert.Contains("TELNET login root", s.Log())
+            Assert.Contains("TELNET ls | grep x; echo $HOME > ~/a & c+d ""q""" & Environment.NewLine, s.Log())
+            Assert.EndsWith("c+d ""q""" & vbLf & vbLf & "root@receiver:~# ", f.RichConsole1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnalizerListsBouquetsAndServicesZapsAndShowsTheSignal()
+        Using s As New StandIns, f As New frmAnalizer
+            Avvia(s)
+            f.Show()
+            f.btAvvia.PerformClick()
+            Dim bouquet = f.TreeView1.Nodes(0).Nodes
+            Assert.Equal({"Favourites (TV)", "HD"}, bouquet.Cast(Of TreeNode).Select(Function(n) n.Text))
+            bouquet(0).Expand()
+            Assert.Equal({"Rai 1", "Rai 2"}, bouquet(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            f.TreeView1.SelectedNode = bouquet(0).Nodes(0)
+            Assert.Contains("HTTP GET /web/zap?sRef=1:0:1:D49:1388:13E:820000:0:0:0: ", s.Log())
+            Assert.Equal("Rai 1", f.TextBox5.Text)
+            ' Tone on: the sample's 83% snr picks the third sound, played (silently here) in the background.
+            f.btAudio.PerformClick()
+            Dim limite = Date.Now.AddSeconds(5)
+            Do While f.current_sound = -1 AndAlso Date.Now < limite
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Equal({"12.50dB", "83%", "0", "91%"}, {f.TextBox1.Text, f.TextBox2.Text, f.TextBox3.Text, f.TextBox4.Text})
+            Assert.Equal({125, 83, 91}, {f.ProgressBar1.Value, f.ProgressBar2.Value, f.ProgressBar4.Value})
+            Assert.Equal(Color.Red, f.ProgressBar2.ForeColor)
+            Assert.Equal(2, f.current_sound)
+            f.btAvvia.PerformClick()
+            Assert.Equal({0, -1}, {f.ProgressBar2.Value, f.current_sound})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StreamingPlaysTheChannelAndItsButtonsWork()
+        ' VLC is "present" when HKLM's uninstall list names it (Mono keeps HKLM in /etc/mono/registry).
+        Const vlc = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\VLC media player"
+        Dim presente = Registry.LocalMachine.OpenSubKey(vlc) IsNot Nothing
+        Dim microsoft = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft") IsNot Nothing
+        Registry.LocalMachine.CreateSubKey(vlc).Close()
+        Using s As New StandIns, d As New Dialogs
+            Dim main = Avvia(s)
+            Try
+                Dim rai1 As New ListaCanali With {.id = 1, .NomeCanale = "Rai 1", .typeCanale = 0, .SID = &HD49, .TID = &H1388, .NID = &H13E, .NameSpaces = "00820000"}
+                tb_ListaCanaliGenerali = New List(Of ListaCanali) From {rai1}
+                ' The lists keep a selection once they have a window.
+                Assert.NotEqual(IntPtr.Zero, main.OlvListaCanali.Handle)
+                Assert.NotEqual(IntPtr.Zero, main.olvListaPreferiti.Handle)
+                main.OlvListaCanali.SetObjects(tb_ListaCanaliGenerali)
+                main.OlvListaCanali.SelectedObject = rai1
+                Dim visto As New List(Of String)
+                d.Answer(Of frmPlayerVideo)(
+                    Sub(p)
+                        visto.Add(p.AxVLCPlugin21.Text)
+                        visto.Add(p.lblEpgTitolo.Text)
+                        p.bt_meno.PerformClick()
+                        visto.Add(p.AxVLCPlugin21.volume & " " & p.pbVolume.Value)
+                        p.btAudio.PerformClick()
+                        visto.Add(p.AxVLCPlugin21.volume.ToString)
+                        p.btAudio.PerformClick()
+                        visto.Add(p.AxVLCPlugin21.volume.ToString)
+                        ' The designer hides the play/pause button.
+                        p.btClose.Visible = True
+                        p.btClose.PerformClick()
+                        visto.Add(p.AxVLCPlugin21.Text)
+                        p.btClose.PerformClick()
+                        p.btFullScrren.PerformClick()
+                        visto.Add(p.AxVLCPlugin21.video.fullscreen.ToString)
+                        p.bt_close.PerformClick()
+                    End Sub)
+                main.cmsListaCanali_Streaming.PerformClick()
+                Const rai1Url = "Rai 1 - http://127.0.0.1:8001/1:0:1:D49:1388:13E:820000:0:0:0"
+                Assert.Equal({rai1Url, "TG1", "90 90", "0", "90", rai1Url & " (paused)", "True"}, visto)
+                Assert.Contains("HTTP GET /web/zap?sRef=1:0:1:D49:1388:13E:820000:0:0:0 ", s.Log())
+
+                ' The favourites menu plays the favourite's channel; an IPTV channel plays its own URL.
+                Dim preferito = New With {.idchannel = 1, .NomeCanale = "Rai 1", .possat = "", .freq = "", .SID = &HD49, .idpreferiti = 1, .FavoriteType = 0,
+                                         .typeCanale = 0, .Servicetype = 1, .HD = False, .criptato = False, .lock = False, .skip = False, .u4k = False}
+                main.olvListaPreferiti.SetObjects({preferito})
+                main.olvListaPreferiti.SelectedObject = preferito
+                Dim iptv As New ListaCanali With {.id = 2, .NomeCanale = "Web TV", .IPTV = True, .url = "http://127.0.0.1:9/live.m3u8"}
+                tb_ListaCanaliGenerali.Add(iptv)
+                main.OlvListaCanali.SetObjects(tb_ListaCanaliGenerali)
+                main.OlvListaCanali.SelectedObject = iptv
+                visto.Clear()
+                d.Answer(Of frmPlayerVideo)(
+                    Sub(p)
+                        visto.Add(p.AxVLCPlugin21.Text)
+                        p.bt_close.PerformClick()
+                    End Sub)
+                main.cmsListaPreferiti_Streaming.PerformClick()
+                main.cmsListaCanali_Streaming.PerformClick()
+                Assert.Equal({rai1Url, "Web TV - http://127.0.0.1:9/live.m3u8"}, visto)
+            Finally
+                If Not microsoft Then
+                    Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft")
+                ElseIf Not presente Then
+                    Registry.LocalMachine.DeleteSubKey(vlc)
+                End If
+            End Try
+        End Using
+    End Sub
+
+End Class
