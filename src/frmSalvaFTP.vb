@@ -23,7 +23,7 @@ Public Class frmSalvaFTP
     Private Sub frmCaricaFTP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim profilo() As String = regKey.GetSubKeyNames
         cbProfilo.DataSource = profilo
-        cbProfilo.SelectedItem = regKey.GetValue("Default").ToString
+        cbProfilo.SelectedItem = profilo.FirstOrDefault(Function(x) String.Compare(x, regKey.GetValue("Default").ToString, True) = 0)
 
         If profilo.Length = 0 Then
             Me.btSalva.Enabled = False
@@ -191,7 +191,7 @@ Public Class frmSalvaFTP
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                               prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), _
                               CBool(prof.GetValue("FTPPassivo")), _
-                              regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
+                              regKey.GetValue("urlProxy"), regKey.GetValue("userProxy"), regKey.GetValue("passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
@@ -283,7 +283,7 @@ Public Class frmSalvaFTP
             myTelnetClass = New Telnet_Class
             Dim str As String = ""
 
-            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", vbTab & "%2B")
+            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", "%2B")
             ' Dots and spaces are percent-encoded because the text becomes a query-string value in
             ' the URL below.
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
@@ -368,7 +368,7 @@ Public Class frmSalvaFTP
 
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                               prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), CBool(prof.GetValue("FTPPassivo")), _
-                              regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
+                              regKey.GetValue("urlProxy"), regKey.GetValue("userProxy"), regKey.GetValue("passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
@@ -454,7 +454,7 @@ Public Class frmSalvaFTP
             myTelnetClass = New Telnet_Class
             Dim str As String = ""
 
-            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", vbTab & "%2B")
+            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", "%2B")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, " ", "%20")
 
@@ -562,7 +562,7 @@ Public Class frmSalvaFTP
 
             If myftp.OpenFTP(prof.GetValue("Indirizzo").ToString, prof.GetValue("User").ToString, _
                              prof.GetValue("Password").ToString, CInt(prof.GetValue("PortaFTP")), CBool(prof.GetValue("FTPPassivo")), _
-                             regKey.GetValue("FTP_urlProxy"), regKey.GetValue("FTP_userProxy"), regKey.GetValue("FTP_passwordProxy")) Then
+                             regKey.GetValue("urlProxy"), regKey.GetValue("userProxy"), regKey.GetValue("passwordProxy")) Then
                 DisplayInfo("open connection ok" & vbCrLf)
             Else
                 DisplayInfo(myftp.Errore)
@@ -649,7 +649,7 @@ Public Class frmSalvaFTP
             myTelnetClass = New Telnet_Class
             Dim str As String = ""
 
-            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", vbTab & "%2B")
+            Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, "+", "%2B")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, " ", "%20")
 
