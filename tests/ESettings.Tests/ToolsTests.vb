@@ -4,18 +4,14 @@ Imports Microsoft.Win32
 ''' <summary>
 ''' Strumenti > Telnet and Analizer, and the Streaming menus, against the receiver's stand-ins.
 ''' </summary>
+<Collection("Programma")>
 Public Class ToolsTests
 
-    ''' <summary>
-    ''' What the start leaves for these tools: the Default profile (here on the stand-ins) and the
-    ''' language. The main window is not shown: its Load can run only once per process.
-    ''' </summary>
+    ''' <summary>The program after its start, with the Default profile on the stand-ins.</summary>
     Private Shared Function Avvia(s As StandIns) As eSettings
+        Avvia = Programma.Principale
         s.SetProfile("Default", SettingType.Enigma2_V4)
         Registry.CurrentUser.CreateSubKey("eSettings+\Default").SetValue("portaStreaming", 8001)
-        Registry.CurrentUser.OpenSubKey("eSettings+", True).SetValue("Default", "Default")
-        s_Lingua = "Italiano"
-        Return ESettings_.My.MyProject.Forms.eSettings
     End Function
 
     ''' <summary>Types a line in the console and presses Enter, as a user does.</summary>
@@ -82,9 +78,6 @@ Public Class ToolsTests
             Try
                 Dim rai1 As New ListaCanali With {.id = 1, .NomeCanale = "Rai 1", .typeCanale = 0, .SID = &HD49, .TID = &H1388, .NID = &H13E, .NameSpaces = "00820000"}
                 tb_ListaCanaliGenerali = New List(Of ListaCanali) From {rai1}
-                ' The lists keep a selection once they have a window.
-                Assert.NotEqual(IntPtr.Zero, main.OlvListaCanali.Handle)
-                Assert.NotEqual(IntPtr.Zero, main.olvListaPreferiti.Handle)
                 main.OlvListaCanali.SetObjects(tb_ListaCanaliGenerali)
                 main.OlvListaCanali.SelectedObject = rai1
                 Dim visto As New List(Of String)
