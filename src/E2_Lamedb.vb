@@ -26,6 +26,8 @@ End Class
 ''' <summary>
 ''' One transponder of lamedb or lamedb5. StandardDVB is the record letter ("s", "t", "c" or
 ''' "d"); satPos 8888 is DVB-T, 7777 DVB-C and 6666 "d". Fields a record may lack start at -1.
+''' The delivery system field (0 DVB-S, 1 DVB-S2) is one value under two names: the lamedb code
+''' calls it StandardTrasm, the lamedb5 code and E2_to_Generic's channels call it system.
 ''' </summary>
 Public Class E2_Trasponder
     Property id As Integer = 0
@@ -42,7 +44,14 @@ Public Class E2_Trasponder
     Property flags As Integer = 0
     Property TrasponderFlag As Integer = -1
     Property StandardTrasm As Integer = -1
-    Property system As Integer = -1
+    Property system As Integer
+        Get
+            Return StandardTrasm
+        End Get
+        Set(value As Integer)
+            StandardTrasm = value
+        End Set
+    End Property
     Property Modulation As Integer = -1
     Property RollOff As Integer = -1
     Property pilot As Integer = -1

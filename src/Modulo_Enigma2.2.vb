@@ -464,9 +464,9 @@ Partial Module Modulo_Enigma2
                     ListOfTrasAndServ = Split(StringDaRegLamedb5, ",")
                     ListOfDecode = Split(ListOfTrasAndServ(0), ":")
 
-                    ' Unlike V4, the namespace is stored exactly as read, without upper-casing or
-                    ' padding.
-                    OneTrasponder.NameSpaces = ListOfDecode(1)
+                    ' As in V4, the namespace is upper-cased and padded to 8 characters, the form the
+                    ' bouquet and blacklist readers give it for their lookups.
+                    OneTrasponder.NameSpaces = ListOfDecode(1).ToUpper.PadLeft(8, "0"c)
                     Integer.TryParse(ListOfDecode(2), NumberStyles.HexNumber, CultureInfo.InvariantCulture, OneTrasponder.TID)
                     Integer.TryParse(ListOfDecode(3), NumberStyles.HexNumber, CultureInfo.InvariantCulture, OneTrasponder.NID)
 
@@ -577,7 +577,7 @@ Partial Module Modulo_Enigma2
                             ListOfDecode = Split(ValoreDecode, ":")
 
                             Integer.TryParse(ListOfDecode(1), NumberStyles.HexNumber, CultureInfo.InvariantCulture, OneService.SID)
-                            OneService.NameSpaces = ListOfDecode(2)
+                            OneService.NameSpaces = ListOfDecode(2).ToUpper.PadLeft(8, "0"c)
                             Integer.TryParse(ListOfDecode(3), NumberStyles.HexNumber, CultureInfo.InvariantCulture, OneService.TID)
                             Integer.TryParse(ListOfDecode(4), NumberStyles.HexNumber, CultureInfo.InvariantCulture, OneService.NID)
                             OneService.Servicetype = ListOfDecode(5)

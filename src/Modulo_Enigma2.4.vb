@@ -15,7 +15,7 @@ Partial Module Modulo_Enigma2
         Dim intPrgProg As Integer = 0
         Dim sb As StringBuilder = New StringBuilder
         sb.Append("#NAME Bouquets (TV)" & vbLf)
-        For Each dr In (From tb1 In w_tb_E2_preferiti Where tb1.TypeBouquet = 0).Select(Function(tb1) New With {.BouquetName = tb1.BouquetName, .TypeBouquet = tb1.TypeBouquet, .IDBouquet = tb1.IDBouquet}).Distinct
+        For Each dr In (From tb1 In w_tb_E2_preferiti Where tb1.TypeBouquet = 0).Select(Function(tb1) New With {Key .BouquetName = tb1.BouquetName, Key .TypeBouquet = tb1.TypeBouquet, Key .IDBouquet = tb1.IDBouquet}).Distinct
             sb.Append("#SERVICE 1:7:1:0:0:0:0:0:0:0:userbouquet.")
             sb.Append("esp" & intBouquetCount.ToString("D2"))
             sb.Append(".tv" & vbLf)
@@ -26,7 +26,7 @@ Partial Module Modulo_Enigma2
         intBouquetCount = 1
         sb = New StringBuilder
         sb.Append("#NAME Bouquets (Radio)" & vbLf)
-        For Each dr In (From tb1 In w_tb_E2_preferiti Where tb1.TypeBouquet = 1).Select(Function(tb1) New With {.BouquetName = tb1.BouquetName, .TypeBouquet = tb1.TypeBouquet, .IDBouquet = tb1.IDBouquet}).Distinct
+        For Each dr In (From tb1 In w_tb_E2_preferiti Where tb1.TypeBouquet = 1).Select(Function(tb1) New With {Key .BouquetName = tb1.BouquetName, Key .TypeBouquet = tb1.TypeBouquet, Key .IDBouquet = tb1.IDBouquet}).Distinct
             sb.Append("#SERVICE: 1:7:2:0:0:0:0:0:0:0:userbouquet.")
             sb.Append("esp" & intBouquetCount.ToString("D2"))
             sb.Append(".radio" & vbLf)

@@ -253,13 +253,14 @@ Partial Module Modulo_Enigma2
                              tb1.flags, tb1.system, tb1.plpid, tb1.satPos, standardDVB = If(tb3 Is Nothing, "", tb1.StandardDVB),
                              tb1.StandardTrasm, tb1.SymRate, tb1.TID,
                              input_stream_id = If(tb3 Is Nothing, -1, tb3.input_stream_id), pls_code = If(tb3 Is Nothing, -1, tb3.pls_code),
-                             pls_mode = If(tb3 Is Nothing, -1, tb3.pls_mode), TrasponderFlag = If(tb3 Is Nothing, 0, tb1.TrasponderFlag),
+                             pls_mode = If(tb3 Is Nothing, -1, tb3.pls_mode), TrasponderFlag = If(tb3 Is Nothing, 0, tb3.flags),
                              NomeSatellite = If(tb3 Is Nothing, "-", tb3.SatName)
                       Distinct
 
         ' Rows come from a left join of transponders to satellite entries on position, frequency,
-        ' FEC and polarization. A transponder with no matching entry gets the name "-", -1 stream
-        ' fields, a blank namespace and standard, and flag 0.
+        ' FEC and polarization; the flags are those of the satellite entry. A transponder with no
+        ' matching entry gets the name "-", -1 stream fields, a blank namespace and standard, and
+        ' flag 0.
         For Each tb In JoinSat
             Dim sat As New ListaSatelliti
 

@@ -44,7 +44,7 @@ Public Class frmCaricaFile
 
             ' Saved so that the next New reopens on the same format.
             s_Setting_Corrente = cbSettings.SelectedIndex
-            Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(currNode)
+            Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(currNode & "\")
 
             ' Only a folder that holds the format's file is saved as Filepath and enables Carica.
             If di.GetFiles(filtro).Length > 0 Then
@@ -74,7 +74,7 @@ Public Class frmCaricaFile
     ''' </summary>
     Private Sub FillChildNodes(ByVal node As TreeNode)
         Try
-            Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(node.FullPath)
+            Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(node.FullPath & "\")
             For Each nextDir As IO.DirectoryInfo In di.GetDirectories()
                 Dim actNode As TreeNode = New TreeNode(nextDir.Name, 0, 0)
                 node.Nodes.Add(actNode)
@@ -110,8 +110,9 @@ Public Class frmCaricaFile
             Exit Sub
         End If
 
-        ' The drive root uses image 1 and folders use image 0.
-        Dim actNode As TreeNode = New TreeNode(di.Name, 1, 1)
+        ' The drive root uses image 1 and folders use image 0. The root "/" of Mono gets no text,
+        ' so that FullPath gives "\tmp\x" (MONO_IOMAP reads "/tmp/x") rather than "/\tmp\x".
+        Dim actNode As TreeNode = New TreeNode(di.Name.TrimEnd("/"c), 1, 1)
 
         TreeView1.Nodes.Add(actNode)
         FillChildNodes(actNode)
@@ -138,7 +139,7 @@ Public Class frmCaricaFile
             ' BeforeSelect runs before the selection changes, so the check uses e.Node rather than
             ' SelectedNode.
             currNode = e.Node.FullPath
-            Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(currNode)
+            Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(currNode & "\")
             If di.GetFiles(filtro).Length > 0 Then
                 regKey.SetValue("Filepath", currNode)
                 btSalva.Enabled = True
@@ -154,7 +155,6 @@ Public Class frmCaricaFile
             If cbSettings.SelectedIndex = 1 And di.GetFiles("lamedb").Length > 0 Then lblinfo.Text = msg059
 
             currNode = e.Node.FullPath.ToString()
-            TreeView1.SelectedNode = TreeView1.Nodes.Item(currNode)
             TreeView1.Select()
 
         Catch
@@ -199,14 +199,15 @@ Public Class frmCaricaFile
 
 
         ' This uses the same path walk as frmCaricaFile_Load, except that every segment, including
-        ' the last, is expanded.
-        Dim x() As String = Split(Replace(wpath, "\\", "\"), "\")
+        ' the last, is expanded. A Mono path "/home/x" becomes "\home\x", whose empty first
+        ' segment is the root "/".
+        Dim x() As String = Split(Replace(Replace(wpath, "/", "\"), "\\", "\"), "\")
 
         cbDriver.Text = x(0).ToString & "\"
 
         TreeView1.Nodes.Clear()
 
-        Dim actNode As TreeNode = New TreeNode(x(0) & "\", 1, 1)
+        Dim actNode As TreeNode = New TreeNode(If(x(0) = "", "", x(0) & "\"), 1, 1)
 
         TreeView1.Nodes.Add(actNode)
         FillChildNodes(actNode)
@@ -924,7 +925,7 @@ Public Class frmCaricaFile
             ' had built.
             TreeView1.Nodes.Clear()
 
-            Dim actNode As TreeNode = New TreeNode(x(0) & "\", 1, 1)
+            Dim actNode As TreeNode = New TreeNode(If(x(0) = "", "", x(0) & "\"), 1, 1)
 
             TreeView1.Nodes.Add(actNode)
             FillChildNodes(actNode)

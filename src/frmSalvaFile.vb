@@ -98,7 +98,7 @@ Public Class frmSalvaFile
 
     ''' <summary>
     ''' The node's FullPath is used as the directory path. This holds because the root node's text
-    ''' is the drive name and the tree's separator is "\".
+    ''' is the drive name (empty for the "/" of Mono) and the tree's separator is "\".
     ''' </summary>
     Private Sub FillChildNodes(ByVal node As TreeNode)
         '
@@ -106,7 +106,7 @@ Public Class frmSalvaFile
         '
         Try
 
-            Dim directory As New DirectoryInfo(node.FullPath)
+            Dim directory As New DirectoryInfo(node.FullPath & "\")
 
             Dim subDirectory As DirectoryInfo
 
@@ -152,7 +152,9 @@ Public Class frmSalvaFile
         If Not (CType(cbDriver.SelectedValue, IO.DriveInfo).IsReady) Then
             TreeView1.Nodes.Add("-", "**", 0)
         Else
-            Dim app1 As New TreeNode(CType(cbDriver.SelectedValue, IO.DriveInfo).Name, 1, 1)
+            ' The root "/" of Mono gets no text, so that FullPath gives "\tmp\x" (MONO_IOMAP
+            ' reads "/tmp/x") rather than "/\tmp\x".
+            Dim app1 As New TreeNode(CType(cbDriver.SelectedValue, IO.DriveInfo).Name.TrimEnd("/"c), 1, 1)
             TreeView1.Nodes.Add(app1)
             Me.FillChildNodes(app1)
             TreeView1.Nodes(0).Expand()
@@ -252,14 +254,15 @@ Public Class frmSalvaFile
 
         ' A FullPath taken below the root contains a doubled separator ("C:\" + "\" + "Data" =
         ' "C:\\Data"). Collapsing it before the split gives {"C:", "Data", ...} with no empty
-        ' segments.
-        Dim strPath As String() = Split(Replace(Directory, "\\", "\"), "\")
+        ' segments. A Mono path "/home/x" becomes "\home\x", whose empty first segment is the
+        ' root "/".
+        Dim strPath As String() = Split(Replace(Replace(Directory, "/", "\"), "\\", "\"), "\")
         cbDriver.Text = strPath(0).ToString + "\"
 
         TreeView1.Nodes.Clear()
         Dim Appnode As TreeNode
 
-        Appnode = New TreeNode(strPath(0) + "\", 1, 1)
+        Appnode = New TreeNode(If(strPath(0) = "", "", strPath(0) + "\"), 1, 1)
         TreeView1.Nodes.Add(Appnode)
         FillChildNodes(Appnode)
 
@@ -765,7 +768,7 @@ Public Class frmSalvaFile
 
             Dim Appnode As TreeNode
 
-            Appnode = New TreeNode(strPath(0) + "\", 1, 1)
+            Appnode = New TreeNode(If(strPath(0) = "", "", strPath(0) + "\"), 1, 1)
             Me.TreeView1.Nodes.Add(Appnode)
             Me.FillChildNodes(Appnode)
 
