@@ -883,10 +883,11 @@ Module Modulo_NeutrinoHD
                 Distinct
         ' Take(1) keeps one channel per service even when several provider bouquets hold it. The
         ' first matching bouquet supplies the provider name and the lock flag. With no match, the
-        ' provider is empty and the lock is False.
+        ' provider is empty and the lock is False. The "[19.2E] " prefix that Generic_to_NeutrinoHD
+        ' puts before the provider is left out of the name.
         Dim q2 = From c In q
                  From tb3 In c.tbList.DefaultIfEmpty.Take(1)
-                 Select tb_ch = c.tb1, providerName = If(tb3 Is Nothing, "", tb3.name), lock = If(tb3 Is Nothing, False, tb3.lock)
+                 Select tb_ch = c.tb1, providerName = If(tb3 Is Nothing, "", System.Text.RegularExpressions.Regex.Replace(tb3.name, "^\[[^\]]*\] ", "")), lock = If(tb3 Is Nothing, False, tb3.lock)
 
         For Each tb2 In q2
             Dim n_record As New ListaCanali

@@ -291,7 +291,8 @@ Public Class frmSalvaFile
             AppIndex = TreeView1.SelectedNode.Index
         Next
 
-        TreeView1.SelectedNode.EnsureVisible()
+        ' Nothing is selected when the folder does not exist (a Desktop folder is often missing here).
+        TreeView1.SelectedNode?.EnsureVisible()
 
     End Sub
 
