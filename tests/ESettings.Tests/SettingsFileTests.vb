@@ -7,16 +7,16 @@ Imports Microsoft.Win32
 ''' again with the same channels and bouquets. Each dialog opens on the folder kept in the
 ''' registry (Filepath), walking its tree down from the root "/".
 ''' </summary>
+<Collection("Programma")>
 Public Class SettingsFileTests
+    Implements IDisposable
 
-    Private ReadOnly main As eSettings = ESettings_.My.MyProject.Forms.eSettings
+    Private ReadOnly main As eSettings = Programma.Principale
     Private ReadOnly lavoro As String = Path.Combine(Path.GetTempPath(), "esettings-file-" & Guid.NewGuid.ToString("N"))
 
-    ''' <summary>The program's start (InizializzaDati's table of CA systems is filled once a process), then File.</summary>
+    ''' <summary>File, in the started program.</summary>
     Private Sub Avvia()
-        codif.Clear()
-        main.Show()
-        Application.DoEvents()
+        Application.RaiseIdle(EventArgs.Empty)
         main.MenuStrip1_File.PerformClick()
     End Sub
 
@@ -34,6 +34,8 @@ Public Class SettingsFileTests
                                        End Sub)
             main.MenuStrip1_File_LeggiDaFile.PerformClick()
         End Using
+        ' The dialog ends itself with Dispose: the main window is enabled again once idle.
+        Application.RaiseIdle(EventArgs.Empty)
         Assert.True(main.Enabled)
     End Sub
 
@@ -49,6 +51,7 @@ Public Class SettingsFileTests
             d.Answer(Of frmAggiornaPID)(Sub(f) f.btChiudi.PerformClick())
             main.MenuStrip1_File_ScriviSuFile.PerformClick()
         End Using
+        Application.RaiseIdle(EventArgs.Empty)
     End Sub
 
     ''' <summary>The channels, the bouquet entries and the transponders of the lists shown.</summary>
@@ -85,8 +88,7 @@ Public Class SettingsFileTests
         Return salvato
     End Function
 
-    Private Sub Chiudi()
-        main.Close()
+    Public Sub Dispose() Implements IDisposable.Dispose
         If Directory.Exists(lavoro) Then Directory.Delete(lavoro, True)
     End Sub
 
@@ -101,44 +103,32 @@ Public Class SettingsFileTests
 
     <Fact>
     Public Sub Enigma2V4LoadsSavesAndLoadsAgain()
-        Try
-            Dim salvato = GiroCompleto(CampioneE2(), 0, 6, {"Favourites (TV)", "HD", "Favourites (Radio)"})
-            ' The DVB-S2 transponders keep system, modulation, roll-off and pilot in their places.
-            Assert.Contains(vbTab & "s 11034000:27500000:1:3:130:2:0:1:2:0:2" & vbLf, File.ReadAllText(Path.Combine(salvato, "lamedb")))
-            ' One index line per bouquet, each naming a file that was written.
-            Dim indice = File.ReadAllLines(Path.Combine(salvato, "bouquets.tv")).Where(Function(r) r.StartsWith("#SERVICE")).ToList
-            Assert.Equal(2, indice.Count)
-            Assert.All(indice, Sub(r) Assert.True(File.Exists(Path.Combine(salvato, r.Substring(r.LastIndexOf(":") + 1)))))
-            ' The satellites keep their flags.
-            Assert.Contains("flags=""1"" position=""130""", File.ReadAllText(Path.Combine(salvato, "satellites.xml")))
-        Finally
-            Chiudi()
-        End Try
+        Dim salvato = GiroCompleto(CampioneE2(), 0, 6, {"Favourites (TV)", "HD", "Favourites (Radio)"})
+        ' The DVB-S2 transponders keep system, modulation, roll-off and pilot in their places.
+        Assert.Contains(vbTab & "s 11034000:27500000:1:3:130:2:0:1:2:0:2" & vbLf, File.ReadAllText(Path.Combine(salvato, "lamedb")))
+        ' One index line per bouquet, each naming a file that was written.
+        Dim indice = File.ReadAllLines(Path.Combine(salvato, "bouquets.tv")).Where(Function(r) r.StartsWith("#SERVICE")).ToList
+        Assert.Equal(2, indice.Count)
+        Assert.All(indice, Sub(r) Assert.True(File.Exists(Path.Combine(salvato, r.Substring(r.LastIndexOf(":") + 1)))))
+        ' The satellites keep their flags.
+        Assert.Contains("flags=""1"" position=""130""", File.ReadAllText(Path.Combine(salvato, "satellites.xml")))
     End Sub
 
     ''' <summary>lamedb5 writes the namespace of 19.2E in lower case: its bouquet entries still find their channels.</summary>
     <Fact>
     Public Sub Enigma2V5LoadsSavesAndLoadsAgain()
-        Try
-            GiroCompleto(CampioneE2(), 1, 6, {"Favourites (TV)", "HD", "Favourites (Radio)"})
-            Assert.Equal({"Rai 4 HD", "Das Erste HD", "ZDF HD"}, tb_ListaPreferiti.Where(Function(p) p.BouquetName = "HD" And p.idChannel <> -1).Select(Function(p) p.CanaleName))
-        Finally
-            Chiudi()
-        End Try
+        GiroCompleto(CampioneE2(), 1, 6, {"Favourites (TV)", "HD", "Favourites (Radio)"})
+        Assert.Equal({"Rai 4 HD", "Das Erste HD", "ZDF HD"}, tb_ListaPreferiti.Where(Function(p) p.BouquetName = "HD" And p.idChannel <> -1).Select(Function(p) p.CanaleName))
     End Sub
 
     ''' <summary>The provider bouquets saved as "[19.2E] ARD ZDF" give back the provider "ARD ZDF".</summary>
     <Fact>
     Public Sub NeutrinoAPI4LoadsSavesAndLoadsAgain()
-        Try
-            Dim dir = Path.Combine(lavoro, "neutrino")
-            StandIns.CopyTree(Path.Combine(StandIns.DataDir, "neutrino"), dir)
-            Dim salvato = GiroCompleto(dir, 5, 8, {"Preferiti", "HD"})
-            Assert.Contains("<Bouquet name=""[19.2E] ARD ZDF""", File.ReadAllText(Path.Combine(salvato, "bouquets.xml")))
-            Assert.Equal("ARD ZDF", tb_ListaCanaliGenerali.First(Function(c) c.NomeCanale = "ZDF HD").Provider)
-        Finally
-            Chiudi()
-        End Try
+        Dim dir = Path.Combine(lavoro, "neutrino")
+        StandIns.CopyTree(Path.Combine(StandIns.DataDir, "neutrino"), dir)
+        Dim salvato = GiroCompleto(dir, 5, 8, {"Preferiti", "HD"})
+        Assert.Contains("<Bouquet name=""[19.2E] ARD ZDF""", File.ReadAllText(Path.Combine(salvato, "bouquets.xml")))
+        Assert.Equal("ARD ZDF", tb_ListaCanaliGenerali.First(Function(c) c.NomeCanale = "ZDF HD").Provider)
     End Sub
 
     ''' <summary>Documenti opens both dialogs' trees on the home folder, from the root "/" down.</summary>
@@ -146,27 +136,25 @@ Public Class SettingsFileTests
     Public Sub DocumentiReachesTheHomeFolderInBothDialogs()
         Dim casa = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Dim visti As New List(Of String)
-        Try
-            Avvia()
-            Using d As New Dialogs
-                d.Answer(Of frmCaricaFile)(Sub(f)
-                                               f.btDocumenti.PerformClick()
-                                               visti.Add(f.TreeView1.SelectedNode.FullPath)
-                                               f.btChiudi.PerformClick()
-                                           End Sub)
-                d.Answer(Of frmSalvaFile)(Sub(f)
-                                              f.btDocumenti.PerformClick()
-                                              visti.Add(f.TreeView1.SelectedNode.FullPath)
-                                              f.btChiudi.PerformClick()
-                                          End Sub)
-                main.MenuStrip1_File_LeggiDaFile.PerformClick()
-                main.MenuStrip1_File_ScriviSuFile.PerformClick()
-            End Using
-            Assert.Equal({Replace(casa, "/", "\"), Replace(casa, "/", "\")}, visti)
-            Assert.True(Directory.Exists(visti(0)))
-        Finally
-            main.Close()
-        End Try
+        Avvia()
+        Using d As New Dialogs
+            d.Answer(Of frmCaricaFile)(Sub(f)
+                                           f.btDocumenti.PerformClick()
+                                           visti.Add(f.TreeView1.SelectedNode.FullPath)
+                                           f.btChiudi.PerformClick()
+                                       End Sub)
+            d.Answer(Of frmSalvaFile)(Sub(f)
+                                          f.btDocumenti.PerformClick()
+                                          visti.Add(f.TreeView1.SelectedNode.FullPath)
+                                          f.btChiudi.PerformClick()
+                                      End Sub)
+            main.MenuStrip1_File_LeggiDaFile.PerformClick()
+            Application.RaiseIdle(EventArgs.Empty)
+            main.MenuStrip1_File_ScriviSuFile.PerformClick()
+        End Using
+        Application.RaiseIdle(EventArgs.Empty)
+        Assert.Equal({Replace(casa, "/", "\"), Replace(casa, "/", "\")}, visti)
+        Assert.True(Directory.Exists(visti(0)))
     End Sub
 
 End Class
