@@ -30,6 +30,9 @@ Public Class StandIns
 
     ''' <param name="http">The folder under DataDir that the HTTP side serves (a fresh copy).</param>
     Public Sub New(Optional http As String = "receiver/http")
+        ' The program starts before any child process: under Mono a child that ends while the
+        ' display is being opened makes opening it fail.
+        Dim principale = Programma.Principale
         CopyTree(Path.Combine(DataDir, "receiver", "ftp"), FtpRoot)
         CopyTree(Path.Combine(DataDir, http), HttpRoot)
         File.WriteAllText(LogFile, "")
