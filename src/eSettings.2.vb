@@ -176,4 +176,65 @@ Partial Public Class eSettings
         End If
     End Sub
 
+    ''' <summary>
+    ''' Channels dropped from the channel list become favourites of the chosen bouquet at the drop
+    ''' point (on the background, after its last favourite); favourites dragged within the list
+    ''' move there. The receiver's limits (LimitiSistema) count only channel favourites that are
+    ''' not IPTV, as the Adeguamento_ routines do.
+    ''' </summary>
+    Private Sub olvListaPreferiti_ModelDropped(sender As Object, e As ModelDropEventArgs) Handles olvListaPreferiti.ModelDropped
+        e.Handled = True
+        Dim bouquet = olvListaBouquet.SelectedObject
+        If bouquet Is Nothing Then Exit Sub
+        Dim idBouquet As Integer = bouquet.idBouquet
+        Dim nuovi As New List(Of ListaPreferiti)
+        If e.SourceListView Is olvListaPreferiti Then
+            If e.TargetModel IsNot Nothing AndAlso e.SourceModels.Contains(e.TargetModel) Then Exit Sub
+            For Each riga In e.SourceModels
+                Dim idPref As Integer = riga.idpreferiti
+                nuovi.Add(tb_ListaPreferiti.Find(Function(k) k.IDPreferiti = idPref))
+            Next
+            tb_ListaPreferiti.RemoveAll(Function(k) nuovi.Contains(k))
+        Else
+            Dim canali As List(Of ListaCanali) = e.SourceModels.Cast(Of ListaCanali).ToList
+            Dim limiti As Integer() = LimitiSistema()
+            If limiti IsNot Nothing Then
+                Dim idCanali = canali.Where(Function(c) Not c.IPTV).Select(Function(c) c.id).ToList
+                Dim nelBouquet As Integer = tb_ListaPreferiti.Where(Function(k) k.IDBouquet = idBouquet AndAlso k.FavoriteType = 1).Count
+                Dim messaggio As String = ""
+                If nelBouquet + idCanali.Count > limiti(1) Then
+                    messaggio = Replace(Replace(msg015, "XXX", wtb_TipoSistema.First(Function(x) x.key = s_Setting_Corrente).Descrizione), "YYY", limiti(1).ToString)
+                ElseIf tb_ListaPreferiti.Where(Function(k) k.FavoriteType = 1).Select(Function(k) k.idChannel).Union(idCanali).Count > limiti(2) Then
+                    messaggio = Replace(msg004, "XXX", limiti(2).ToString)
+                End If
+                If messaggio <> "" Then
+                    Dim f As New frmMessageBox("Display", 5, messaggio)
+                    f.ShowDialog()
+                    Me.Refresh()
+                    Exit Sub
+                End If
+            End If
+            ' New favourites take ids above the largest one, as markers and pasted rows do.
+            Dim idPreferiti As Integer = If(tb_ListaPreferiti.Count = 0, 0, tb_ListaPreferiti.Max(Function(k) k.IDPreferiti) + 1)
+            For Each canale In canali
+                ' IPTV channels are written as 4097 entries with their URL, the others as type 1.
+                nuovi.Add(New ListaPreferiti With {.IDBouquet = idBouquet, .IDPreferiti = idPreferiti, .idChannel = canale.id, .satPos = canale.satPos,
+                          .NomeSatellite = canale.NomeSatellite, .BouquetName = bouquet.BouquetName, .CanaleName = canale.NomeCanale,
+                          .TypeBouquet = bouquet.typeBouquet, .SID = canale.SID, .FavoriteType = If(canale.IPTV, 4097, 1)})
+                idPreferiti += 1
+            Next
+        End If
+        Dim indice As Integer
+        If e.TargetModel Is Nothing Then
+            indice = tb_ListaPreferiti.FindLastIndex(Function(k) k.IDBouquet = idBouquet) + 1
+        Else
+            Dim idTarget As Integer = e.TargetModel.idpreferiti
+            indice = tb_ListaPreferiti.FindIndex(Function(k) k.IDPreferiti = idTarget) + If(e.DropTargetLocation = DropTargetLocation.BelowItem, 1, 0)
+        End If
+        tb_ListaPreferiti.InsertRange(indice, nuovi)
+        ' The first dropped row is selected once the favourites are shown again.
+        pos_ListaPreferiti = tb_ListaPreferiti.Where(Function(k) k.IDBouquet = idBouquet AndAlso Not (k.FavoriteType = -1 AndAlso k.CanaleName = "")).ToList.IndexOf(nuovi(0))
+        refresh_olvListaPreferiti()
+    End Sub
+
 End Class

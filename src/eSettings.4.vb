@@ -288,6 +288,18 @@ Partial Public Class eSettings
             finput.Testo = Replace(msg011, "XXX", "radio")
         End If
 
+        ' The receiver's bouquet limit: Spark counts TV and radio bouquets apart, ALi all together.
+        Dim limiti As Integer() = LimitiSistema()
+        If limiti IsNot Nothing Then
+            Dim perTipo As Boolean = s_Setting_Corrente = SettingType.Spark OrElse s_Setting_Corrente = SettingType.Spark2
+            If olvListaBouquet.Objects.Cast(Of Object).Where(Function(b) Not perTipo OrElse b.typeBouquet = tipoB).Count >= limiti(0) Then
+                Dim f As New frmMessageBox("Display", 5, Replace(msg008, "XXX", limiti(0).ToString))
+                f.ShowDialog()
+                Me.Refresh()
+                Exit Sub
+            End If
+        End If
+
         finput.Lunghezza = 50
         finput.ShowDialog()
         If finput.Tag = Nothing Then Exit Sub

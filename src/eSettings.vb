@@ -91,14 +91,101 @@ Partial Public Class eSettings
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the bouquet list from tb_ListaPreferiti: one row per bouquet, in list order.
+    ''' Rebuilds the bouquet list from tb_ListaPreferiti: one row per bouquet, in list order. The
+    ''' bouquets are numbered again 0, 1, 2... in that order, since the bouquet drop finds its
+    ''' target by IDBouquet = row index and the writers take IDBouquet as the bouquet's number.
+    ''' The row selected before stays selected.
     ''' </summary>
     Public Sub refresh_olvListaBouquet()
+        Dim numeri As New Dictionary(Of Integer, Integer)
+        For Each tb In tb_ListaPreferiti
+            If Not numeri.ContainsKey(tb.IDBouquet) Then numeri.Add(tb.IDBouquet, numeri.Count)
+        Next
+        tb_ListaPreferiti.ForEach(Sub(tb) tb.IDBouquet = numeri(tb.IDBouquet))
         Dim bouquet = (From tb In tb_ListaPreferiti
                        Group By tb.IDBouquet Into gr = Group
                        Select idBouquet = IDBouquet, BouquetName = gr(0).BouquetName, typeBouquet = gr(0).TypeBouquet).ToList
+        Dim selezionato As Integer = olvListaBouquet.SelectedIndex
         olvListaBouquet.SetObjects(bouquet)
+        olvListaBouquet.SelectedIndex = selezionato
         tss_Tot_Bouquet.Text = bouquet.Count.ToString
+    End Sub
+
+    ''' <summary>
+    ''' Shows in olvListaPreferiti the favourites of the bouquet chosen in olvListaBouquet, in list
+    ''' order and without the bouquet's own row, with the flags of their channels; markers and
+    ''' favourites without a channel keep their own name and leave satellite and frequency empty.
+    ''' The row at pos_ListaPreferiti is selected again.
+    ''' </summary>
+    Public Sub refresh_olvListaPreferiti()
+        Dim bouquet = olvListaBouquet.SelectedObject
+        If bouquet Is Nothing Then
+            olvListaPreferiti.SetObjects(Nothing)
+        Else
+            Dim idBouquet As Integer = bouquet.idBouquet
+            Dim canali = tb_ListaCanaliGenerali.ToLookup(Function(ch) ch.id)
+            Dim righe = tb_ListaPreferiti.Where(Function(tb) tb.IDBouquet = idBouquet AndAlso Not (tb.FavoriteType = -1 AndAlso tb.CanaleName = "")).Select(
+                Function(tb)
+                    Dim c As ListaCanali = canali(tb.idChannel).FirstOrDefault
+                    If c Is Nothing Then
+                        Return New With {.NomeCanale = tb.CanaleName, .possat = "", .freq = "", .SID = "", .idpreferiti = tb.IDPreferiti, .idchannel = tb.idChannel,
+                                         .FavoriteType = tb.FavoriteType, .typeCanale = -1, .Servicetype = -1, .HD = False, .criptato = False, .lock = False, .skip = False, .u4k = False}
+                    End If
+                    Return New With {.NomeCanale = c.NomeCanale, .possat = CStr(olvPosSatDelegate(c)), .freq = CStr(olvFrequenzaDelegate(c)), .SID = c.SID.ToString, .idpreferiti = tb.IDPreferiti, .idchannel = tb.idChannel,
+                                     .FavoriteType = tb.FavoriteType, .typeCanale = c.typeCanale, .Servicetype = c.Servicetype, .HD = c.HD, .criptato = c.criptato, .lock = c.lock, .skip = c.skip, .u4k = c.u4K}
+                End Function).ToList
+            olvListaPreferiti.SetObjects(righe)
+            If pos_ListaPreferiti >= 0 AndAlso pos_ListaPreferiti < olvListaPreferiti.Items.Count Then
+                olvListaPreferiti.SelectedIndex = pos_ListaPreferiti
+                olvListaPreferiti.EnsureVisible(pos_ListaPreferiti)
+            End If
+        End If
+        ' Markers are not counted.
+        tss_Tot_CanaliPreferiti.Text = olvListaPreferiti.Objects.Cast(Of Object).Count(Function(r) r.FavoriteType <> -1).ToString
+    End Sub
+
+    ''' <summary>
+    ''' The limits of the receiver in use (s_Setting_Corrente), as its Adeguamento_ routine cuts
+    ''' the lists before saving: bouquets (for Spark, of each type), channels in a bouquet and
+    ''' channels in all. Nothing for a system that has none.
+    ''' </summary>
+    Private Function LimitiSistema() As Integer()
+        Select Case s_Setting_Corrente
+            Case SettingType.ALi3612, SettingType.ALi3516
+                Return {32, 300, 6000}
+            Case SettingType.Spark, SettingType.Spark2
+                Return {32, 300, 15000}
+        End Select
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' A change of the selected bouquet (a click, or a handler selecting pos_ListaBouquet again
+    ''' after an edit) shows that bouquet's favourites.
+    ''' </summary>
+    Private Sub olvListaBouquet_SelectedIndexChanged(sender As Object, e As EventArgs) Handles olvListaBouquet.SelectedIndexChanged
+        refresh_olvListaPreferiti()
+    End Sub
+
+    ''' <summary>
+    ''' A click on another bouquet records it in pos_ListaBouquet, which the handlers select again
+    ''' after each edit, and shows its favourites from the top.
+    ''' </summary>
+    Private Sub olvListaBouquet_MouseDown(sender As Object, e As MouseEventArgs) Handles olvListaBouquet.MouseDown, olvListaBouquet.MouseUp
+        If olvListaBouquet.SelectedIndex <> -1 AndAlso olvListaBouquet.SelectedIndex <> pos_ListaBouquet Then
+            pos_ListaBouquet = olvListaBouquet.SelectedIndex
+            pos_ListaPreferiti = -1
+            refresh_olvListaPreferiti()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A click on a favourite records it in pos_ListaPreferiti, so that it is selected again when
+    ''' the favourites are shown anew. Incolla is offered only after Copia or Taglia, once.
+    ''' </summary>
+    Private Sub olvListaPreferiti_MouseDown(sender As Object, e As MouseEventArgs) Handles olvListaPreferiti.MouseDown, olvListaPreferiti.MouseUp
+        pos_ListaPreferiti = olvListaPreferiti.SelectedIndex
+        cmsListaPreferiti_Incolla.Enabled = flag_canali_pref_Incolla
     End Sub
 
     ''' <summary>

@@ -165,7 +165,7 @@ Public Class frmImportIPTV
         '-----------------------------------------------
         If olvListaCanaliIPTV.CheckedObjects.Count > 0 Then
 
-                Dim tb_Satellite As IEnumerable(Of ListaSatelliti) = tb_ListaSatelliti.Where(Function(tb1) tb1.position = 4097)
+                Dim tb_Satellite As IEnumerable(Of ListaSatelliti) = tb_ListaSatelliti.Where(Function(tb1) tb1.position = 9999)
 
                 If tb_Satellite.Count = 0 Then
                 Dim aggiungi As New ListaSatelliti
