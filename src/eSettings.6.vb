@@ -352,7 +352,7 @@ Partial Public Class eSettings
         If txtr IsNot Nothing Then txtr.Filter = f
         Dim sw As Stopwatch = New Stopwatch
         sw.Start()
-        olv.AdditionalFilter = f
+        olv.ModelFilter = f
         sw.Stop()
         Dim objects As IList = DirectCast(olv.Objects, IList)
 

@@ -957,7 +957,7 @@ Partial Class eSettings
         'tsCerca
         '
         Me.tsCerca.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.tsCerca.BackColor = System.Drawing.Color.Transparent
+        Me.tsCerca.BackColor = System.Drawing.SystemColors.Control
         Me.tsCerca.Dock = System.Windows.Forms.DockStyle.None
         Me.tsCerca.Font = New System.Drawing.Font("Century Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.tsCerca.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
@@ -984,6 +984,9 @@ Partial Class eSettings
         Me.tsCerca_Testo.Font = New System.Drawing.Font("Century Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.tsCerca_Testo.Name = "tsCerca_Testo"
         Me.tsCerca_Testo.Size = New System.Drawing.Size(150, 25)
+        ' Under Mono the bar sizes a hosted text box from its text, empty at layout: the minimum
+        ' size keeps the box as wide as its item, and the bar's button out of the overflow.
+        Me.tsCerca_Testo.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'tsCerca_CercaGIU
         '
@@ -1005,7 +1008,7 @@ Partial Class eSettings
         '
         'tsFiltro
         '
-        Me.tsFiltro.BackColor = System.Drawing.Color.Transparent
+        Me.tsFiltro.BackColor = System.Drawing.SystemColors.Control
         Me.tsFiltro.Font = New System.Drawing.Font("Century Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.tsFiltro.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.tsFiltro.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsFiltro_Chiudi, Me.tsFiltro_Testo, Me.tsFiltro_Filtro})
@@ -1031,6 +1034,9 @@ Partial Class eSettings
         Me.tsFiltro_Testo.Font = New System.Drawing.Font("Century Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.tsFiltro_Testo.Name = "tsFiltro_Testo"
         Me.tsFiltro_Testo.Size = New System.Drawing.Size(150, 25)
+        ' Under Mono the bar sizes a hosted text box from its text, empty at layout: the minimum
+        ' size keeps the box as wide as its item, and the bar's button out of the overflow.
+        Me.tsFiltro_Testo.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'tsFiltro_Filtro
         '
@@ -1317,7 +1323,7 @@ Partial Class eSettings
         '
         'StatusStrip1
         '
-        Me.StatusStrip1.BackColor = System.Drawing.Color.Transparent
+        Me.StatusStrip1.BackColor = System.Drawing.SystemColors.Control
         Me.StatusStrip1.Font = New System.Drawing.Font("Century Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tss_Tot_Canali_TV, Me.tss_Tot_Canali_Radio, Me.tss_Tot_Canali_Dati, Me.tss_Tot_Canali_IPTV, Me.ToolStripStatusLabel1, Me.tss_Tot_Canali_in_lista})
         Me.StatusStrip1.Location = New System.Drawing.Point(0, 545)
@@ -1545,7 +1551,7 @@ Partial Class eSettings
         '
         'StatusStrip4
         '
-        Me.StatusStrip4.BackColor = System.Drawing.Color.Transparent
+        Me.StatusStrip4.BackColor = System.Drawing.SystemColors.Control
         Me.StatusStrip4.Font = New System.Drawing.Font("Century Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.StatusStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tss_Tot_Bouquet})
         Me.StatusStrip4.Location = New System.Drawing.Point(0, 242)
@@ -1783,7 +1789,7 @@ Partial Class eSettings
         '
         'StatusStrip5
         '
-        Me.StatusStrip5.BackColor = System.Drawing.Color.Transparent
+        Me.StatusStrip5.BackColor = System.Drawing.SystemColors.Control
         Me.StatusStrip5.Font = New System.Drawing.Font("Century Gothic", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.StatusStrip5.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tss_Tot_CanaliPreferiti})
         Me.StatusStrip5.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Flow
