@@ -18,7 +18,7 @@ Partial Public Class eSettings
         Dim finput As New frmInputBox
         Dim IDPrefevuriti As Integer = 0
         Dim IDPreferitiSelected As Integer = 0
-        finput.Text = msg012
+        finput.Testo = msg012
         finput.ShowDialog()
         If finput.Tag = Nothing Then Exit Sub
         Dim selPref As IList = olvListaPreferiti.SelectedObjects
@@ -60,7 +60,7 @@ Partial Public Class eSettings
         Dim selez As IList = olvListaPreferiti.SelectedObjects
         Dim indexBouquet As Integer = 0
 
-        finput.Text = msg013
+        finput.Testo = msg013
         finput.txtInput.Text = selez(0).NomeCanale
         finput.ShowDialog()
         If finput.Tag = Nothing Then Exit Sub
@@ -188,8 +188,8 @@ Partial Public Class eSettings
         Application.DoEvents()
         Me.Cursor = Cursors.WaitCursor
         For Each canale In olvListaPreferiti.SelectedObjects
-            ' Entries with idchannel 0 are left unchanged.
-            If canale.idchannel <> 0 Then
+            ' Entries with no channel (markers, idchannel -1) are left unchanged.
+            If canale.idchannel <> -1 Then
                 Dim index As Integer = canale.idchannel
 
                 tb_ListaCanaliGenerali.Find(Function(tb) tb.ID = index).lock = True
@@ -208,8 +208,10 @@ Partial Public Class eSettings
         Application.DoEvents()
         Me.Cursor = Cursors.WaitCursor
         For Each canale In olvListaPreferiti.SelectedObjects
-            Dim index As Integer = canale.idchannel
-            tb_ListaCanaliGenerali.Find(Function(tb) tb.ID = index).lock = False
+            If canale.idchannel <> -1 Then
+                Dim index As Integer = canale.idchannel
+                tb_ListaCanaliGenerali.Find(Function(tb) tb.ID = index).lock = False
+            End If
         Next
         OlvListaCanali.SelectedIndex = 0
         cbSatelliti_SelectedIndexChanged(sender, e)
@@ -221,8 +223,10 @@ Partial Public Class eSettings
         Application.DoEvents()
         Me.Cursor = Cursors.WaitCursor
         For Each canale In olvListaPreferiti.SelectedObjects
-            Dim index As Integer = canale.idchannel
-            tb_ListaCanaliGenerali.Find(Function(tb) tb.ID = index).skip = True
+            If canale.idchannel <> -1 Then
+                Dim index As Integer = canale.idchannel
+                tb_ListaCanaliGenerali.Find(Function(tb) tb.ID = index).skip = True
+            End If
         Next
 
         OlvListaCanali.SelectedIndex = 0
@@ -236,8 +240,10 @@ Partial Public Class eSettings
         Application.DoEvents()
         Me.Cursor = Cursors.WaitCursor
         For Each canale In olvListaPreferiti.SelectedObjects
-            Dim index As Integer = canale.idchannel
-            tb_ListaCanaliGenerali.Find(Function(tb) tb.ID = index).skip = False
+            If canale.idchannel <> -1 Then
+                Dim index As Integer = canale.idchannel
+                tb_ListaCanaliGenerali.Find(Function(tb) tb.ID = index).skip = False
+            End If
         Next
         OlvListaCanali.SelectedIndex = 0
         cbSatelliti_SelectedIndexChanged(sender, e)
