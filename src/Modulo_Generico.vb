@@ -24,13 +24,17 @@ Module Modulo_Generico
     ''' <summary>
     ''' The dialogs close themselves with Dispose. Under Mono, ShowDialog disables the other forms
     ''' and only FormClosed, which Dispose does not raise, enables them again; so once no modal form
-    ''' is showing, any form left disabled is enabled.
+    ''' is showing, any form left disabled is enabled; while dialogs show, the last one opened (a
+    ''' dialog whose own dialog ended, such as the channel editor after the audio PIDs) is.
     ''' </summary>
     Private Sub RiabilitaForm(sender As Object, e As EventArgs)
-        If Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible) Then
+        Dim modali = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToList
+        If modali.Count = 0 Then
             For Each f As Form In Application.OpenForms
                 If Not f.Enabled Then f.Enabled = True
             Next
+        ElseIf Not modali.Last.Enabled Then
+            modali.Last.Enabled = True
         End If
     End Sub
 

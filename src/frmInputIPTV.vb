@@ -61,7 +61,7 @@ Public Class frmInputIPTV
 
         If result = 0 Then
             Dim Satellite As New ListaSatelliti
-            Satellite.id = (From tb In w_tb_ListaSatelliti Select tb.id).Max + 1
+            Satellite.id = If(tb_ListaSatelliti.Count = 0, 1, (From tb In tb_ListaSatelliti Select tb.id).Max + 1)
             Satellite.SatName = "IPTV"
             Satellite.position = 9999
             tb_ListaSatelliti.Add(Satellite)
