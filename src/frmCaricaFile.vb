@@ -29,7 +29,7 @@ Public Class frmCaricaFile
             Dim filtro As String = ""
 
             ' These are positions in cbSettings, not table keys. New fills the list from
-            ' wtb_TipoSistema with key 6 left out, so reordering that table changes which filter
+            ' wtb_TipoSistema in its order, so reordering that table changes which filter
             ' applies here and which loader btApri_Click runs. The same mapping is repeated in
             ' treeView1_BeforeSelect, so the two must stay in step.
             If cbSettings.SelectedIndex = 0 Then filtro = "lamedb"
@@ -592,7 +592,7 @@ Public Class frmCaricaFile
             ElseIf cbSettings.SelectedIndex = 3 Then  '----> Spark
 
                 If typeSoloPath = 3 Then
-                    typeSoloPath = wpath & frmSelezionaFile.fileSelect
+                    typeSoloPath = wpath
 
                     Me.Cursor = Cursors.Default
                     Me.Tag = "OFF"
@@ -698,7 +698,7 @@ Public Class frmCaricaFile
             ElseIf cbSettings.SelectedIndex = 4 Then   '---> Spark2
 
                 If typeSoloPath = 4 Then
-                    typeSoloPath = wpath & frmSelezionaFile.fileSelect
+                    typeSoloPath = wpath
                     Me.Cursor = Cursors.Default
                     Me.Tag = "OFF"
                     Call Dispose()
@@ -1012,7 +1012,7 @@ Public Class frmCaricaFile
         ' the guard in cbSettings_SelectedIndexChanged stops it from doing anything.
         RemoveHandler cbSettings.SelectedIndexChanged, AddressOf cbSettings_SelectedIndexChanged
 
-        Dim wtb As IEnumerable(Of tabellaDati) = From tbapp1 As tabellaDati In wtb_TipoSistema Where tbapp1.key <> 6
+        Dim wtb As IEnumerable(Of tabellaDati) = From tbapp1 As tabellaDati In wtb_TipoSistema
         ' Each DictionaryEntry holds the description in Key, which is what the list shows. Only
         ' SelectedIndex is ever read.
         cbSettings.DisplayMember = "key"
@@ -1084,6 +1084,14 @@ Public Class frmCaricaFile
         Me.Cursor = Cursors.Default
         Me.Tag = Nothing
         Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' The form closes with Dispose, which under Mono raises no FormClosed; Mono enables again the
+    ''' forms that ShowDialog disabled only there, so it is raised here.
+    ''' </summary>
+    Private Sub frmCaricaFile_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        OnFormClosed(New FormClosedEventArgs(CloseReason.None))
     End Sub
 
 End Class

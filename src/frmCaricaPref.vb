@@ -184,4 +184,12 @@ Public Class frmCaricaPref
    End Sub
 
 
+   ''' <summary>
+   ''' The form closes with Dispose, which under Mono raises no FormClosed; Mono enables again the
+   ''' forms that ShowDialog disabled only there, so it is raised here.
+   ''' </summary>
+   Private Sub frmCaricaPref_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+      OnFormClosed(New FormClosedEventArgs(CloseReason.None))
+   End Sub
+
 End Class

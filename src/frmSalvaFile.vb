@@ -25,10 +25,10 @@ Public Class frmSalvaFile
 
         cbSettings.DisplayMember = "key"
         cbSettings.ValueMember = "value"
-        ' Items are added in list order, minus key 6, and btSalva_Click branches on SelectedIndex,
+        ' Items are added in list order, and btSalva_Click branches on SelectedIndex,
         ' not on the key. The order of wtb_TipoSistema therefore decides which exporter a given
         ' entry runs.
-        For Each tbApp1 As tabellaDati In wtb_TipoSistema.Where(Function(t) t.key <> 6)
+        For Each tbApp1 As tabellaDati In wtb_TipoSistema
             Me.cbSettings.Items.Add(New DictionaryEntry(tbApp1.Descrizione, tbApp1.key))
         Next
 
@@ -849,4 +849,12 @@ Public Class frmSalvaFile
     Private Sub CreaCartellaToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles CreaCartellaToolStripMenuItem.Click
 
     End Sub
+    ''' <summary>
+    ''' The form closes with Dispose, which under Mono raises no FormClosed; Mono enables again the
+    ''' forms that ShowDialog disabled only there, so it is raised here.
+    ''' </summary>
+    Private Sub frmSalvaFile_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        OnFormClosed(New FormClosedEventArgs(CloseReason.None))
+    End Sub
+
 End Class
