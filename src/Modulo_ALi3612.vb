@@ -245,7 +245,7 @@ Partial Module Modulo_ALi3612
         ' CUShort throws OverflowException above 65535 entries.
         Dim wNumchannel As UInt16 = CUShort(w_tb_ALi3612_Sat.Count + w_tb_ALi3612_Tp.Count + w_tb_ALi3612_Ch.Count)
 
-        ' deltaALI moves every fixed offset below. ALi3612 layouts sit 0x800000 higher.
+        ' deltaALI moves every fixed offset below. ALi3516 layouts sit 0x800000 higher.
         If tipoAli = FAvoriti388.FAV_7_ALI_3612 Then deltaALI = &H800000
         If tipoAli = FAvoriti388.FAV_5_ESO_HD Then deltaALI = 0
 

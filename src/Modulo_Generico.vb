@@ -128,8 +128,8 @@ Module Modulo_Generico
     Public deltaALI As Integer = 0
 
     ''' <summary>
-    ''' Keyed by CA system name. Hashtable.Add throws on a duplicate key, so InizializzaDati can run
-    ''' only once per process; a second call stops with ArgumentException at the first codif.Add.
+    ''' Keyed by CA system name. InizializzaDati empties it before filling it, since Hashtable.Add
+    ''' throws on a duplicate key when a new main window runs it again.
     ''' </summary>
     Public codif As New Hashtable
 
@@ -226,12 +226,14 @@ Module Modulo_Generico
     End Enum
 
     ''' <summary>
-    ''' The two ALi dump layouts, named by their SettingType codes: ALi3612 (2) sits 0x800000
-    ''' higher and uses pref_FF0000.abs, ALi3516 (6) uses pref_7f0000.abs.
+    ''' The two ALi dump layouts, named by their SettingType codes. The group names end with the
+    ''' 21 43 65 87 marker only so: ALi3612 (2) with pref_7f0000.abs at 0x7F0000, read from the
+    ''' marker - 3132 + 402; ALi3516 (6) 0x800000 higher with pref_FF0000.abs, read from the
+    ''' marker - 3468 + 742.
     ''' </summary>
     Public Enum FAvoriti388
-        FAV_7_ALI_3612 = SettingType.ALi3612
-        FAV_5_ESO_HD = SettingType.ALi3516
+        FAV_5_ESO_HD = SettingType.ALi3612
+        FAV_7_ALI_3612 = SettingType.ALi3516
     End Enum
 
     ''' <summary>
@@ -593,6 +595,7 @@ Module Modulo_Generico
 
 
         ' dati tabella codifiche
+        codif.Clear()
         codif.Add("Irdeto", "0x0600")
         codif.Add("Conax", "0x0B00")
         codif.Add("Mediaguard", "0x0100")
