@@ -105,7 +105,7 @@ Partial Module Modulo_ALi3612
     For Each xx In qTransp.Distinct()
       Dim ele As New ListaCanali With {
        .id = id_sat,
-        .typeCanale = If(xx.ch_tb.service_type = 1, 0, 1),
+        .typeCanale = If(xx.ch_tb.service_type = 2, 1, 0),
         .NomeCanale = xx.ch_tb.service_name,
         .Provider = xx.ch_tb.service_provider_name,
         .NomeSatellite = xx.sat_tb.sat_name,

@@ -223,7 +223,7 @@ Partial Module Modulo_ALi3612
             objTP.guard_interval = 0
             objTP.FFT = 0
             objTP.modulation = 0
-            objTP.bandwidth = wtb_ALi3612_BandWidth.FirstOrDefault(Function(p) p.ValueStr = 0)?.key
+            objTP.bandwidth = wtb_ALi3612_BandWidth.FirstOrDefault(Function(p) p.Id = 0)?.key
             objTP.sdt_ver = 0
             objTP.pat_ver = 0
             objTP.nit_ver = 0

@@ -97,10 +97,10 @@ Partial Module Modulo_ALi3612
             For wsx = 0 To l_array.Length - 2
                 wdato_x = l_array(wsx)
 
-                Dim ricerca_iniziale = (From item In wtb_blocco Where item.key = wdato_x).FirstOrDefault
+                Dim ricerca_iniziale = (From item In wtb_blocco Where item.Descrizione = wdato_x).FirstOrDefault
 
                 If ricerca_iniziale Is Nothing = True Then
-                    ' Values whose key is not found come out as 0.
+                    ' Values whose description is not found come out as 0.
                     wrisultato += "0;"
                 Else
                     wrisultato += ricerca_iniziale.key & ";"

@@ -975,7 +975,7 @@ Module Modulo_Spark
 					.Audio_num = 1
 					.Audio_pid = xTAB.tb_CH.audio_pid.ToString & ";"
 					Dim xAudio_type = (From f In wtb_Spark_TypeAudio Where f.key = xTAB.tb_CH.audio_type).FirstOrDefault
-					.Audio_type = If(xAudio_type Is Nothing, "", xAudio_type.Descrizione)
+					.Audio_type = If(xAudio_type Is Nothing, "", xAudio_type.Descrizione) + ";"
 					.decodifica = xTAB.tb_CH.encrypt
 					' Audio lists are ";"-terminated: audio pid 512 becomes "512;", and language
 					' "NULL" becomes ";".
