@@ -724,6 +724,8 @@ Namespace BrightIdeasSoftware
         ''' <summary>Raises CellToolTipShowing for the cell under the mouse and shows what the handler set.</summary>
         Private Sub TipTimerTick(sender As Object, e As EventArgs)
             tipTimer.Stop()
+            ' The timer outlives a list disposed with its form.
+            If IsDisposed Then Return
             Dim pt = PointToClient(Cursor.Position)
             Dim args = CellArgs(Of ToolTipShowingEventArgs)(pt)
             If args Is Nothing OrElse args.RowIndex <> tipRow OrElse args.ColumnIndex <> tipColumn Then Return
