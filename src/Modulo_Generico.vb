@@ -14,10 +14,24 @@ Module Modulo_Generico
 
     ''' <summary>
     ''' The program's font file (DejaVu Sans) ships beside it and is added when the module is
-    ''' first used, so pfc holds it before the first ImpostaFont.
+    ''' first used, so pfc holds it before the first ImpostaFont. RiabilitaForm is joined here too.
     ''' </summary>
     Sub New()
         pfc.AddFontFile(Path.Combine(Application.StartupPath, "DejaVuSans.ttf"))
+        AddHandler Application.Idle, AddressOf RiabilitaForm
+    End Sub
+
+    ''' <summary>
+    ''' The dialogs close themselves with Dispose. Under Mono, ShowDialog disables the other forms
+    ''' and only FormClosed, which Dispose does not raise, enables them again; so once no modal form
+    ''' is showing, any form left disabled is enabled.
+    ''' </summary>
+    Private Sub RiabilitaForm(sender As Object, e As EventArgs)
+        If Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible) Then
+            For Each f As Form In Application.OpenForms
+                If Not f.Enabled Then f.Enabled = True
+            Next
+        End If
     End Sub
 
     Public tb_ListaCanaliGenerali As New List(Of ListaCanali)
@@ -128,8 +142,8 @@ Module Modulo_Generico
     Public deltaALI As Integer = 0
 
     ''' <summary>
-    ''' Keyed by CA system name. InizializzaDati empties it before filling it, since Hashtable.Add
-    ''' throws on a duplicate key when a new main window runs it again.
+    ''' Keyed by CA system name. Hashtable.Add throws on a duplicate key, so InizializzaDati can run
+    ''' only once per process; a second call stops with ArgumentException at the first codif.Add.
     ''' </summary>
     Public codif As New Hashtable
 
@@ -595,7 +609,6 @@ Module Modulo_Generico
 
 
         ' dati tabella codifiche
-        codif.Clear()
         codif.Add("Irdeto", "0x0600")
         codif.Add("Conax", "0x0B00")
         codif.Add("Mediaguard", "0x0100")
@@ -1266,15 +1279,15 @@ Module Modulo_Generico
         Return size
     End Function
     ''' <summary>
-    ''' Matches "VLC" in the uninstall subkey names, case-sensitively, not in display names. It
-    ''' reads only the registry view the process sees, so a 32-bit process on 64-bit Windows looks
-    ''' at the redirected 32-bit list.
+    ''' Matches "VLC" in the uninstall subkey names, ignoring case (Mono lists them in lower case),
+    ''' not in display names. It reads only the registry view the process sees, so a 32-bit process
+    ''' on 64-bit Windows looks at the redirected 32-bit list.
     ''' </summary>
     Function ControllaPresenzaVLC() As Boolean
         Dim RegistryKey As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"
         Using key As RegistryKey = Registry.LocalMachine.OpenSubKey(RegistryKey)
             Dim str As String() = key.GetSubKeyNames()
-            If (str.Where(Function(tbapp) tbapp.Contains("VLC"))).Count > 0 Then
+            If (str.Where(Function(tbapp) tbapp.ToUpper.Contains("VLC"))).Count > 0 Then
                 ControllaPresenzaVLC = True
             Else
                 ControllaPresenzaVLC = False

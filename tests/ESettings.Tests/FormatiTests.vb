@@ -5,18 +5,25 @@ Imports Microsoft.Win32
 ''' <summary>
 ''' File > Leggi da file and File > Scrivi su file for the Spark, Spark2, ALi3612 and ALi3516
 ''' settings: each loads, saves and loads again with the same channels and bouquets. The dialogs
-''' are answered as a user would; the folder is picked by setting what the tree would set.
+''' are answered as a user would; each opens on the folder kept in the registry (Filepath).
 ''' </summary>
+<Collection("Programma")>
 Public Class FormatiTests
     Implements IDisposable
 
+    Private ReadOnly main As eSettings = Programma.Principale
+    Private ReadOnly lavoro As String = Path.Combine(Path.GetTempPath(), "esettings-fmt-" & Guid.NewGuid.ToString("N"))
     Private Shared ReadOnly Spark As String = Path.Combine(StandIns.DataDir, "spark")
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Directory.Exists(lavoro) Then Directory.Delete(lavoro, True)
+    End Sub
 
     <Fact>
     Public Sub SparkLoadSaveLoad()
         Carica(Spark, SettingType.Spark)
         Dim prima = Liste()
-        Assert.Equal(8, tb_ListaCanaliGenerali.Count)
+        Assert.Equal(8, main.OlvListaCanali.Items.Count)
         Assert.Contains("Notizie: News HD", prima)
         Dim out = Salva(SettingType.Spark)
         Assert.Contains("progdb_version=""1.0.0""", File.ReadAllText(Path.Combine(out, "tv_prog.xml")))
@@ -28,18 +35,13 @@ Public Class FormatiTests
     <Fact>
     Public Sub Spark2SavesTheTunerSettingsOfTheProfile()
         Dim impost As String
+        Cartella(Spark)
         Using d As New Dialogs
             d.Messages(False)
-            d.Answer(Of frmCaricaFile)(Sub(f) Scegli(f, Spark, -1))
-            d.Answer(Of frmCaricaPref)(Sub(f) f.BeginInvoke(New Action(Sub()
-                                                                                   Try
-                                                                                       f.btSalva.PerformClick()
-                                                                                   Catch ex As Exception
-                                                                                       Console.WriteLine(ex)
-                                                                                   End Try
-                                                                               End Sub)))
+            d.Answer(Of frmCaricaFile)(Sub(f) f.btSalva.PerformClick())
+            d.Answer(Of frmCaricaPref)(Sub(f) f.BeginInvoke(New Action(AddressOf f.btSalva.PerformClick)))
             Dim pref As New frmCaricaPref With {.wsettingType = SettingType.Spark2}
-            pref.ShowDialog(Principale)
+            pref.ShowDialog(main)
             impost = pref.buffer_setting
         End Using
         Assert.Equal(26, impost.Split(";"c).Length)
@@ -72,93 +74,74 @@ Public Class FormatiTests
 
     ''' <summary>
     ''' The dump to load is written by the program itself from the Spark sample over a backup made
-    ''' here; the second save goes beside the backup, so both picks go through frmSelezionaFile.
+    ''' here; the second save goes beside the backup, so the load picks it in frmSelezionaFile.
     ''' </summary>
     Private Sub ALiLoadSaveLoad(tipo As Integer, versione As String, dimensione As Integer)
         Carica(Spark, SettingType.Spark)
         Dim cartella = Backup(versione, dimensione)
         Dim primo = Salva(tipo, cartella)
-        Dim dump = Directory.GetFiles(primo).Single
-        Assert.Equal(dimensione, New FileInfo(dump).Length)
+        Assert.Equal(dimensione, New FileInfo(Directory.GetFiles(primo).Single).Length)
         Carica(primo, tipo)
         Dim prima = Liste()
-        Assert.Equal(8, tb_ListaCanaliGenerali.Count)
+        Assert.Equal(8, main.OlvListaCanali.Items.Count)
         Assert.Contains("Notizie: News HD", prima)
         Assert.Contains("Radio: Bayern 3", prima)
         Dim secondo = Salva(tipo, cartella, cartella)
-        Dim dump2 = Directory.GetFiles(secondo, "eSettings+_*.abs").Single
-        Carica(secondo, tipo, Path.GetFileName(dump2))
+        Carica(secondo, tipo, Path.GetFileName(Directory.GetFiles(secondo, "eSettings+_*.abs").Single))
         Assert.Equal(prima, Liste())
     End Sub
 
-    ''' <summary>The main window is closed after each test, as the start test expects to open it.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        ESettings_.My.MyProject.Forms.eSettings.Close()
+    ''' <summary>The folder the next dialog opens on, as its tree writes it ("\tmp\x").</summary>
+    Private Shared Sub Cartella(dir As String)
+        Registry.CurrentUser.OpenSubKey("eSettings+", True).SetValue("Filepath", Replace(dir, "/", "\"))
     End Sub
 
-    Private Shared Function Principale() As eSettings
-        Dim f As eSettings = ESettings_.My.MyProject.Forms.eSettings
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    ''' <summary>Picks the folder in frmCaricaFile's tree and clicks Carica; a failed load is closed.</summary>
-    Private Shared Sub Scegli(f As frmCaricaFile, cartella As String, indice As Integer)
-        If indice >= 0 Then f.cbSettings.SelectedIndex = indice
-        f.TreeView1.Nodes.Clear()
-        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Add(cartella)
-        f.BeginInvoke(New Action(Sub()
-                                     f.btSalva.PerformClick()
-                                     If Not f.IsDisposed Then f.btChiudi.PerformClick()
-                                 End Sub))
-    End Sub
-
-    ''' <summary>frmSelezionaFile: picks the file (a bare name) when given, else the first.</summary>
-    Private Shared Sub ScegliFile(d As Dialogs, file As String)
-        d.Answer(Of frmSelezionaFile)(Sub(f)
-                                          f.ListBox1.SelectedItem = If(file, f.ListBox1.Items(0))
-                                          f.btSalva.PerformClick()
-                                      End Sub)
-    End Sub
-
-    ''' <summary>File > Leggi da file.</summary>
-    Private Shared Sub Carica(cartella As String, tipo As Integer, Optional file As String = Nothing)
+    ''' <summary>File > Leggi da file; file is the one picked in frmSelezionaFile. No message may come.</summary>
+    Private Sub Carica(dir As String, tipo As Integer, Optional file As String = Nothing)
+        Cartella(dir)
         Using d As New Dialogs
             d.Messages(False)
-            d.Answer(Of frmCaricaFile)(Sub(f) Scegli(f, cartella, tipo))
-            ScegliFile(d, file)
-            Dim m = Principale()
-            m.MenuStrip1_File.PerformClick()
-            m.MenuStrip1_File_LeggiDaFile.PerformClick()
+            d.Answer(Of frmCaricaFile)(Sub(f)
+                                           f.cbSettings.SelectedIndex = tipo
+                                           f.BeginInvoke(New Action(AddressOf f.btSalva.PerformClick))
+                                       End Sub)
+            d.Answer(Of frmSelezionaFile)(Sub(f)
+                                              f.ListBox1.SelectedItem = file
+                                              f.btSalva.PerformClick()
+                                          End Sub)
+            Application.RaiseIdle(EventArgs.Empty)
+            main.MenuStrip1_File.PerformClick()
+            main.MenuStrip1_File_LeggiDaFile.PerformClick()
             Assert.Empty(d.Texts)
         End Using
+        Application.RaiseIdle(EventArgs.Empty)
     End Sub
 
     ''' <summary>
-    ''' File > Scrivi su file: the cuts are accepted, the PID update declined; for ALi the backup is
-    ''' the file backup.abs in the folder backup, for Spark the tuner settings those of the profile.
+    ''' File > Scrivi su file into a new folder (or dir): the cuts are accepted, the PID update
+    ''' declined; for ALi the backup dump is picked in the folder backup, for Spark the tuner
+    ''' settings are those of the profile impostazioni.
     ''' </summary>
-    Private Shared Function Salva(tipo As Integer, Optional backup As String = Nothing, Optional cartella As String = Nothing, Optional impostazioni As String = "---") As String
-        If cartella Is Nothing Then cartella = Path.Combine(Path.GetTempPath(), "esettings-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(cartella)
+    Private Function Salva(tipo As Integer, Optional backup As String = Nothing, Optional dir As String = Nothing, Optional impostazioni As String = "---") As String
+        If dir Is Nothing Then dir = Path.Combine(lavoro, Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        Cartella(dir)
         Using d As New Dialogs
             d.Answer(Of frmMessageBox)(Sub(b) CType(If(b.btSalva.Visible, b.btSalva, b.btChiudi), Button).PerformClick())
             d.Answer(Of frmAggiornaPID)(Sub(f) f.btChiudi.PerformClick())
-            d.Answer(Of frmCaricaFile)(Sub(f) Scegli(f, backup, -1))
-            ScegliFile(d, "backup.abs")
+            d.Answer(Of frmCaricaFile)(Sub(f) f.btSalva.PerformClick())
             d.Answer(Of frmSalvaFile)(Sub(f)
                                           f.cbSettings.SelectedIndex = tipo
                                           f.cbImpostDecoder.SelectedItem = f.cbImpostDecoder.Items.Cast(Of DictionaryEntry).First(Function(i) String.Equals(i.Key, impostazioni, StringComparison.OrdinalIgnoreCase))
-                                          f.TreeView1.Nodes.Clear()
-                                          f.TreeView1.SelectedNode = f.TreeView1.Nodes.Add(cartella)
+                                          If backup IsNot Nothing Then Cartella(backup)
                                           f.BeginInvoke(New Action(AddressOf f.btSalva.PerformClick))
                                       End Sub)
-            Dim m = Principale()
-            m.MenuStrip1_File.PerformClick()
-            m.MenuStrip1_File_ScriviSuFile.PerformClick()
+            Application.RaiseIdle(EventArgs.Empty)
+            main.MenuStrip1_File.PerformClick()
+            main.MenuStrip1_File_ScriviSuFile.PerformClick()
         End Using
-        Return cartella
+        Application.RaiseIdle(EventArgs.Empty)
+        Return dir
     End Function
 
     ''' <summary>
@@ -166,7 +149,7 @@ Public Class FormatiTests
     ''' version names the chip and whose offset leads to the "userdb" header, 128 bytes before the
     ''' user database (0x740000, 0x800000 higher in the 16 MiB layout).
     ''' </summary>
-    Private Shared Function Backup(versione As String, dimensione As Integer) As String
+    Private Function Backup(versione As String, dimensione As Integer) As String
         Dim dump(dimensione - 1) As Byte
         For i = 0 To dump.Length - 1
             dump(i) = &HFF
@@ -174,7 +157,7 @@ Public Class FormatiTests
         Dim userdb = dimensione - &HC0080
         Intestazione(dump, 0, userdb, "boot", versione)
         Intestazione(dump, userdb, &H80, "userdb", versione)
-        Dim cartella = Path.Combine(Path.GetTempPath(), "esettings-" & Guid.NewGuid.ToString("N"))
+        Dim cartella = Path.Combine(lavoro, "backup")
         Directory.CreateDirectory(cartella)
         File.WriteAllBytes(Path.Combine(cartella, "backup.abs"), dump)
         Return cartella
