@@ -176,8 +176,9 @@ Public Class FormatiTests
     ''' <summary>The channels, sorted, then the bouquets of the main window's lists, a line each.</summary>
     Private Shared Function Liste() As List(Of String)
         Dim righe = (From c In tb_ListaCanaliGenerali
-                     Select $"{c.NomeCanale}|{c.Provider}|{c.satPos}|{c.frequency}|{c.Polarization}|{c.SymRate}|{c.SID}|{c.TID}|{c.NID}|{c.typeCanale}|{c.VPID}|{c.PCRPID}|{c.PMTPID}|{c.Audio_pid.Replace(" ", "")}|{c.Audio_Lang}|{c.Audio_type}|{c.HD}|{c.criptato}|{c.lock}|{c.skip}").OrderBy(Function(r) r).ToList
+                     Select $"{c.NomeCanale}|{c.Provider}|{c.satPos}|{c.frequency}|{c.Polarization}|{c.SymRate}|{c.FEC}|{c.Modulation}|{c.StandardTrasm}|{c.SID}|{c.TID}|{c.NID}|{c.typeCanale}|{c.VPID}|{c.PCRPID}|{c.PMTPID}|{c.Audio_pid.Replace(" ", "")}|{c.Audio_Lang}|{c.Audio_type}|{c.HD}|{c.criptato}|{c.lock}|{c.skip}").OrderBy(Function(r) r).ToList
         righe.AddRange(From p In tb_ListaPreferiti Select $"{p.BouquetName}: {p.CanaleName}")
+        righe.AddRange((From t In tb_ListaSatelliti Select $"{t.SatName}|{t.position}|{t.frequency}|{t.symbol_rate}|{t.polarization}|{t.fec_inner}|{t.system}|{t.modulation}|{t.BandWidth}|{t.lnb_type}|{t.lnb_low}|{t.lnb_high}").OrderBy(Function(r) r))
         Return righe
     End Function
 
