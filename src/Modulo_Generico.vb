@@ -244,12 +244,14 @@ Module Modulo_Generico
     End Enum
 
     ''' <summary>
-    ''' The two ALi dump layouts, named by their SettingType codes: ALi3612 (2) sits 0x800000
-    ''' higher and uses pref_FF0000.abs, ALi3516 (6) uses pref_7f0000.abs.
+    ''' The two ALi dump layouts, named by their SettingType codes. The group names end with the
+    ''' 21 43 65 87 marker only so: ALi3612 (2) with pref_7f0000.abs at 0x7F0000, read from the
+    ''' marker - 3132 + 402; ALi3516 (6) 0x800000 higher with pref_FF0000.abs, read from the
+    ''' marker - 3468 + 742.
     ''' </summary>
     Public Enum FAvoriti388
-        FAV_7_ALI_3612 = SettingType.ALi3612
-        FAV_5_ESO_HD = SettingType.ALi3516
+        FAV_5_ESO_HD = SettingType.ALi3612
+        FAV_7_ALI_3612 = SettingType.ALi3516
     End Enum
 
     ''' <summary>
