@@ -105,12 +105,13 @@ Public Class frmConfigura
         s_Lingua = CStr(regKey.GetValue("Lingua"))
 
         'carico array key_riga
-        riga_chiave.filepath = regKey.GetValue("filepath")
-        ' Registry value names are case-insensitive, so "lingua" reads the same value as "Lingua".
-        riga_chiave.Lingua = regKey.GetValue("lingua")
+        ' Filepath exists only once a folder was picked in File > Leggi da file.
+        riga_chiave.filepath = regKey.GetValue("Filepath", "")
+        riga_chiave.Lingua = regKey.GetValue("Lingua")
         riga_chiave.numerapreferiti = regKey.GetValue("numerapreferiti")
-        riga_chiave.profDefault = CStr(regKey.GetValue("Default"))
-        riga_chiave.Info = regKey.GetValue("info")
+        ' Subkey names come back in lower case under Mono: the default is the listed profile of that name.
+        riga_chiave.profDefault = x.FirstOrDefault(Function(n) String.Equals(n, CStr(regKey.GetValue("Default")), StringComparison.OrdinalIgnoreCase))
+        riga_chiave.Info = regKey.GetValue("Info")
 
 
         riga_chiave.Proxy = regKey.GetValue("Proxy")
@@ -226,7 +227,7 @@ Public Class frmConfigura
             New Buff(2, des_Lingua, riga_chiave.Lingua, 1, wtb_Lingua, tip_Lingua, True, 14),
             New Buff(2, des_numerapreferiti, riga_chiave.numerapreferiti, 3, Nothing, tip_numerapreferiti, True, 15),
             New Buff(3, des_Proxy, riga_chiave.Proxy, 3, Nothing, tip_Proxy, True, 16),
-            New Buff(3, des_urlProxy, riga_chiave.urlProxy, 0, Nothing, tip_urlProxy, True, 13),
+            New Buff(3, des_urlProxy, riga_chiave.urlProxy, 0, Nothing, tip_urlProxy, True, 17),
             New Buff(3, des_portProxy, riga_chiave.portProxy, 5, Nothing, tip_portProxy, True, 18),
             New Buff(3, des_userProxy, riga_chiave.userProxy, 0, Nothing, tip_userProxy, True, 19),
             New Buff(3, des_passwordProxy, riga_chiave.passwordProxy, 0, Nothing, tip_passwordProxy, True, 20)
@@ -660,7 +661,7 @@ Public Class frmConfigura
         regKey_tmp.SetValue("Default", riga_chiave.profDefault)
         regKey_tmp.SetValue("Lingua", riga_chiave.Lingua)
         regKey_tmp.SetValue("numerapreferiti", riga_chiave.numerapreferiti)
-        regKey_tmp.SetValue("filepath", riga_chiave.filepath)
+        regKey_tmp.SetValue("Filepath", riga_chiave.filepath)
         regKey_tmp.SetValue("Info", riga_chiave.Info)
         regKey_tmp.SetValue("Proxy", riga_chiave.Proxy)
         regKey_tmp.SetValue("urlProxy", riga_chiave.urlProxy)
