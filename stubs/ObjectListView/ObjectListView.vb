@@ -564,8 +564,10 @@ Namespace BrightIdeasSoftware
             If e.Button = MouseButtons.Right Then RightClick(e.Location)
         End Sub
 
-        Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
-            MyBase.OnMouseClick(e)
+        ' Mouse up, not click: Mono raises MouseClick only for a click on the first column's text
+        ' when FullRowSelect is off.
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
             If e.Button = MouseButtons.Left AndAlso (CellEditActivation = CellEditActivateMode.SingleClick OrElse CellEditActivation = CellEditActivateMode.SingleClickAlways) Then
                 EditCellAt(e.Location)
             End If
