@@ -357,9 +357,10 @@ Partial Public Class frmModifcaSatellite
                     Exit Sub
                 End If
 
+                Dim wIndice As Integer = TreeListView1.SelectedIndex
                 CaricaRoot()
-                ' Reselects the item after CaricaRoot rebuilds the tree.
-                TreeListView1.SelectedIndex = TreeListView1.SelectedItem.Index
+                ' Reselects the row at the same place once CaricaRoot has rebuilt the tree.
+                TreeListView1.SelectedIndex = wIndice
             End If
 
         End If
