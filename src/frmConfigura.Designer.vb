@@ -6,9 +6,6 @@ Partial Class frmConfigura
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            ' The form ends itself with Dispose; under Mono that leaves the other windows disabled
-            ' unless the dialog is closed first.
-            If disposing AndAlso Modal Then Close()
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If

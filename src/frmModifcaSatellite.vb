@@ -11,9 +11,6 @@ Partial Public Class frmModifcaSatellite
         ' Try/Finally makes MyBase.Dispose run even if disposing the components throws, so the
         ' form's own handle and resources are still released.
         Try
-            ' The form ends itself with Dispose; under Mono that leaves the other windows disabled
-            ' unless the dialog is closed first.
-            If disposing AndAlso Modal Then Close()
             ' components stays Nothing when the designer created no container components, so it is
             ' checked before use.
             If disposing AndAlso components IsNot Nothing Then
