@@ -19,8 +19,9 @@ Public Class Form2
     End Function
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' The trailing backslash lets paths be built by plain concatenation.
-        dirE2 = CreateObject("Shell.Application").BrowseForFolder(0, "titolo della finestra", &H0, 0).Self.Path & "\"
+        ' The trailing separator lets paths be built by plain concatenation; the system's own, since
+        ' the picons are also opened by the image library, which takes no backslash on Linux.
+        dirE2 = CreateObject("Shell.Application").BrowseForFolder(0, "titolo della finestra", &H0, 0).Self.Path & Path.DirectorySeparatorChar
 
         ' Colons become underscores so the reference can serve as a file name.
         Dim query = From tbapp In tb_ListaCanaliGenerali Select New With {.NomeCanale = tbapp.NomeCanale, .satPos = tbapp.satPos, .frequency = tbapp.frequency, .SID = tbapp.SID, .path = dirE2 & Replace(ReferencePicon(tbapp.typeCanale, tbapp.SID, tbapp.TID, tbapp.NID, tbapp.NameSpaces, tbapp.HD), ":", "_") & ".png", .polar = tbapp.Polarization}
@@ -33,7 +34,7 @@ Public Class Form2
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        dirSPARK = CreateObject("Shell.Application").BrowseForFolder(0, "titolo della finestra", &H0, 0).Self.Path & "\"
+        dirSPARK = CreateObject("Shell.Application").BrowseForFolder(0, "titolo della finestra", &H0, 0).Self.Path & Path.DirectorySeparatorChar
 
     End Sub
 
