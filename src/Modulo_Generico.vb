@@ -23,15 +23,15 @@ Module Modulo_Generico
 
     ''' <summary>
     ''' The dialogs close themselves with Dispose. Under Mono, ShowDialog disables the other forms
-    ''' and only FormClosed, which Dispose does not raise, enables them again; so once no modal form
-    ''' is showing, any form left disabled is enabled.
+    ''' and only FormClosed, which Dispose does not raise, enables them again; so the dialog now on
+    ''' top (one that opened a dialog of its own, as Confronta opens Leggi da file) or, with none
+    ''' showing, any form left disabled is enabled.
     ''' </summary>
     Private Sub RiabilitaForm(sender As Object, e As EventArgs)
-        If Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible) Then
-            For Each f As Form In Application.OpenForms
-                If Not f.Enabled Then f.Enabled = True
-            Next
-        End If
+        Dim modale = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        For Each f As Form In Application.OpenForms
+            If Not f.Enabled AndAlso (modale Is Nothing OrElse f Is modale) Then f.Enabled = True
+        Next
     End Sub
 
     Public tb_ListaCanaliGenerali As New List(Of ListaCanali)
