@@ -6,9 +6,6 @@ Partial Class frmCaricaPref
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            ' The form ends itself with Dispose over frmConfigura's dialog; under Mono that leaves
-            ' frmConfigura disabled unless this dialog is closed first.
-            If disposing AndAlso Modal Then Close()
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
