@@ -29,11 +29,12 @@ Public Class ConfrontaTests
                     Sub()
                         c.btDaFile.PerformClick()
                         righe.AddRange(From r In c.olvListaServizi.Objects.Cast(Of Object) Select CStr(r.Azione & " " & r.nomeCanale))
+                        Application.RaiseIdle(EventArgs.Empty)
                         c.cmsSelezionaServiziNonPresenti.PerformClick()
                         c.cmsSelezionaServiziPresentiNellaListaBaseVariati.PerformClick()
                         c.cmsSelezionaServiziPresentiSoloNellaListaBase.PerformClick()
                         c.cmsDeselezionaServiziPresentiSoloNellaListaBase.PerformClick()
-                        c.btApplica.PerformClick()
+                        Clic(c.btApplica)
                     End Sub))
             Menu(f.MenuStrip1_Strumenti, f.MenuStrip1_Strumenti_Confronta)
             ' Changed, deleted and added: 1, 0, 1.

@@ -42,6 +42,15 @@ Friend Module Utente
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Clicks a button of a dialog as a user does after a dialog opened from it has closed: the
+    ''' program goes idle first.
+    ''' </summary>
+    Sub Clic(bottone As Button)
+        Application.RaiseIdle(EventArgs.Empty)
+        bottone.PerformClick()
+    End Sub
+
     ''' <summary>The program started, with the Enigma2 sample loaded into it.</summary>
     Function AvviaConCampione() As eSettings
         Dim f = Programma.Principale
@@ -54,13 +63,17 @@ Friend Module Utente
 
     ''' <summary>
     ''' The registry as the start on a fresh one leaves it (HKCU\eSettings+ with its Default profile,
-    ''' in Italian), and the main form in Italian again.
+    ''' in Italian), and the main form in Italian again, holding the new key as it holds the one of
+    ''' its start (the profile window's Chiudi replaces the key, as this does).
     ''' </summary>
     Sub RegistroNuovo()
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("eSettings+", False)
-        InizializzaRegistro(Nothing)
+        Dim chiave As Microsoft.Win32.RegistryKey = Nothing
+        InizializzaRegistro(chiave)
+        Dim f = Programma.Principale
+        GetType(eSettings).GetField("regKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, chiave)
         s_Lingua = "Italiano"
-        Programma.Principale.ImpostaLingua()
+        f.ImpostaLingua()
     End Sub
 
     ''' <summary>

@@ -88,7 +88,7 @@ Public Class ProfiliTests
                             Dim griglia = c.olvProfiliSetting
                             ModificaCella(griglia, 13, Sub(t) DirectCast(t, ComboBox).SelectedIndex = SettingType.Spark)
                             ModificaCella(griglia, 12, Sub(t) Return)
-                            c.btSalva.PerformClick()
+                            Clic(c.btSalva)
                             c.btChiudi.PerformClick()
                         End Sub))
                 Menu(f.MenuStrip1_Configura, f.MenuStrip1_Configura_Profili)
