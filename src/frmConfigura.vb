@@ -105,7 +105,7 @@ Public Class frmConfigura
         s_Lingua = CStr(regKey.GetValue("Lingua"))
 
         'carico array key_riga
-        ' Filepath exists only once a folder was picked in File > Leggi da file.
+        ' Filepath exists only once File > Leggi da file or Scrivi su file has picked a folder.
         riga_chiave.filepath = regKey.GetValue("Filepath", "")
         riga_chiave.Lingua = regKey.GetValue("Lingua")
         riga_chiave.numerapreferiti = regKey.GetValue("numerapreferiti")
