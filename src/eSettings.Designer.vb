@@ -754,7 +754,7 @@ Partial Class eSettings
         '
         'MenuTool_Apri
         '
-        Me.MenuTool_Apri.BackColor = System.Drawing.Color.Transparent
+        Me.MenuTool_Apri.BackColor = System.Drawing.SystemColors.Control
         Me.MenuTool_Apri.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.MenuTool_Apri.Dock = System.Windows.Forms.DockStyle.None
         Me.MenuTool_Apri.GripMargin = New System.Windows.Forms.Padding(0)
