@@ -157,6 +157,14 @@ Partial Public Class eSettings
         f.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' The guide is not written: Guida says so (msg042).
+    ''' </summary>
+    Private Sub MenuStrip1_Help_Guida_Click(sender As Object, e As EventArgs) Handles MenuStrip1_Help_Guida.Click
+        Dim f As New frmMessageBox("Display", 2, msg042)
+        f.ShowDialog()
+    End Sub
+
     Private Sub MenuStrip1_Help_Aggiorna_Click(sender As Object, e As EventArgs) Handles MenuStrip1_Help_Aggiorna.Click
         InizializzaConnessioni(True)
     End Sub

@@ -1,4 +1,5 @@
-''' <summary>Aiuto > Note versione shows the readme.txt shipped beside the program; Aiuto > Info its name and version.</summary>
+''' <summary>Aiuto > Note versione shows the readme.txt shipped beside the program; Aiuto > Info its name and
+''' version; Aiuto > Guida says that the guide is not there.</summary>
 <Collection("Programma")>
 Public Class AiutoTests
 
@@ -17,6 +18,9 @@ Public Class AiutoTests
                                  End Sub)
             Menu(f.MenuStrip1_Help, f.MenuStrip1_Help_NoteVersione)
             Menu(f.MenuStrip1_Help, f.MenuStrip1_Help_Info)
+            d.Messages(False)
+            Menu(f.MenuStrip1_Help, f.MenuStrip1_Help_Guida)
+            Assert.Equal({msg042}, d.Texts)
         End Using
         Assert.StartsWith("ESettings 2.0.0.0 - release notes", note)
         ' The version line is the one the main window shows (the entry assembly's: under the test
