@@ -1347,19 +1347,16 @@ End Class
 
 ''' <summary>
 ''' The program's fonts. Under Mono, libgdiplus cannot measure a font made from a family of a
-''' PrivateFontCollection (FontFamilyNotFound), so Families hands out the installed families of
-''' the same names; the file added stays in the private collection.
+''' PrivateFontCollection (FontFamilyNotFound), so Families holds the installed families of the
+''' same names, found once when a file is added; the file stays in the private collection.
 ''' </summary>
 Public Class RaccoltaFont
     Private ReadOnly collezione As New PrivateFontCollection
 
+    Public ReadOnly Property Families As FontFamily() = {}
+
     Public Sub AddFontFile(filename As String)
         collezione.AddFontFile(filename)
+        _Families = collezione.Families.Select(Function(f) New FontFamily(f.Name)).ToArray
     End Sub
-
-    Public ReadOnly Property Families As FontFamily()
-        Get
-            Return collezione.Families.Select(Function(f) New FontFamily(f.Name)).ToArray
-        End Get
-    End Property
 End Class

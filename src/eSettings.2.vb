@@ -233,7 +233,7 @@ Partial Public Class eSettings
         End If
         tb_ListaPreferiti.InsertRange(indice, nuovi)
         ' The first dropped row is selected once the favourites are shown again.
-        pos_ListaPreferiti = tb_ListaPreferiti.Where(Function(k) k.IDBouquet = idBouquet AndAlso Not (k.FavoriteType = -1 AndAlso k.CanaleName = "")).ToList.IndexOf(nuovi(0))
+        pos_ListaPreferiti = PreferitiDelBouquet(idBouquet).IndexOf(nuovi(0))
         refresh_olvListaPreferiti()
     End Sub
 

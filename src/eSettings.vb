@@ -112,6 +112,13 @@ Partial Public Class eSettings
     End Sub
 
     ''' <summary>
+    ''' The favourites of a bouquet in list order, without the bouquet's own row (no type, no name).
+    ''' </summary>
+    Private Function PreferitiDelBouquet(idBouquet As Integer) As List(Of ListaPreferiti)
+        Return tb_ListaPreferiti.Where(Function(tb) tb.IDBouquet = idBouquet AndAlso Not (tb.FavoriteType = -1 AndAlso tb.CanaleName = "")).ToList
+    End Function
+
+    ''' <summary>
     ''' Shows in olvListaPreferiti the favourites of the bouquet chosen in olvListaBouquet, in list
     ''' order and without the bouquet's own row, with the flags of their channels; markers and
     ''' favourites without a channel keep their own name and leave satellite and frequency empty.
@@ -124,7 +131,7 @@ Partial Public Class eSettings
         Else
             Dim idBouquet As Integer = bouquet.idBouquet
             Dim canali = tb_ListaCanaliGenerali.ToLookup(Function(ch) ch.id)
-            Dim righe = tb_ListaPreferiti.Where(Function(tb) tb.IDBouquet = idBouquet AndAlso Not (tb.FavoriteType = -1 AndAlso tb.CanaleName = "")).Select(
+            Dim righe = PreferitiDelBouquet(idBouquet).Select(
                 Function(tb)
                     Dim c As ListaCanali = canali(tb.idChannel).FirstOrDefault
                     If c Is Nothing Then

@@ -15,7 +15,8 @@ Public Class frmCaricaFTP
         Dim appsleft() As String
         appsleft = regKey.GetSubKeyNames
         cbProfilo.DataSource = appsleft
-        cbProfilo.SelectedItem = appsleft.FirstOrDefault(Function(x) String.Compare(x, CStr(regKey.GetValue("Default")), True) = 0)
+        ' Found ignoring case: Mono lists the profile subkeys in lower case.
+        cbProfilo.SelectedIndex = cbProfilo.FindStringExact(CStr(regKey.GetValue("Default")))
 
         If appsleft.Length = 0 Then
 

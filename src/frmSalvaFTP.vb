@@ -23,7 +23,8 @@ Public Class frmSalvaFTP
     Private Sub frmCaricaFTP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim profilo() As String = regKey.GetSubKeyNames
         cbProfilo.DataSource = profilo
-        cbProfilo.SelectedItem = profilo.FirstOrDefault(Function(x) String.Compare(x, regKey.GetValue("Default").ToString, True) = 0)
+        ' Found ignoring case: Mono lists the profile subkeys in lower case.
+        cbProfilo.SelectedIndex = cbProfilo.FindStringExact(regKey.GetValue("Default").ToString)
 
         If profilo.Length = 0 Then
             Me.btSalva.Enabled = False
