@@ -91,11 +91,6 @@ Public Class FormatiTests
         Assert.Equal(prima, Liste())
     End Sub
 
-    ''' <summary>The folder the next dialog opens on, as its tree writes it ("\tmp\x").</summary>
-    Private Shared Sub Cartella(dir As String)
-        Registry.CurrentUser.OpenSubKey("eSettings+", True).SetValue("Filepath", Replace(dir, "/", "\"))
-    End Sub
-
     ''' <summary>File > Leggi da file; file is the one picked in frmSelezionaFile. No message may come.</summary>
     Private Sub Carica(dir As String, tipo As Integer, Optional file As String = Nothing)
         Cartella(dir)

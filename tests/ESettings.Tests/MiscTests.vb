@@ -13,12 +13,17 @@ Friend Module Utente
     ''' </summary>
     Function CartellaE2() As String
         Dim etc = Path.Combine(StandIns.DataDir, "receiver", "ftp", "etc")
-        Dim cartella = Path.Combine(StandIns.DataDir, "..", "campione-e2")
+        Dim cartella = Path.GetFullPath(Path.Combine(StandIns.DataDir, "..", "campione-e2"))
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
         StandIns.CopyTree(Path.Combine(etc, "enigma2"), cartella)
         File.Copy(Path.Combine(etc, "tuxbox", "satellites.xml"), Path.Combine(cartella, "satellites.xml"))
         Return cartella
     End Function
+
+    ''' <summary>The folder the next file dialog opens on, as its tree writes it ("\tmp\x").</summary>
+    Sub Cartella(dir As String)
+        Microsoft.Win32.Registry.CurrentUser.OpenSubKey("eSettings+", True).SetValue("Filepath", Replace(dir, "/", "\"))
+    End Sub
 
     ''' <summary>Answers frmCaricaFile: the format (Enigma2 v4 unless given), the folder selected, Carica.</summary>
     Sub ScegliCartella(d As Dialogs, cartella As String, Optional formato As Integer = SettingType.Enigma2_V4)

@@ -20,11 +20,6 @@ Public Class SettingsFileTests
         main.MenuStrip1_File.PerformClick()
     End Sub
 
-    ''' <summary>The folder the next dialog opens on, as its tree writes it ("\tmp\x").</summary>
-    Private Shared Sub Cartella(dir As String)
-        Registry.CurrentUser.OpenSubKey("eSettings+", True).SetValue("Filepath", Replace(dir, "/", "\"))
-    End Sub
-
     Private Sub Leggi(dir As String, formato As Integer)
         Cartella(dir)
         Using d As New Dialogs
@@ -92,18 +87,9 @@ Public Class SettingsFileTests
         If Directory.Exists(lavoro) Then Directory.Delete(lavoro, True)
     End Sub
 
-    ''' <summary>The Enigma2 sample of the receiver stand-in, satellites.xml beside lamedb.</summary>
-    Private Function CampioneE2() As String
-        Dim dir = Path.Combine(lavoro, "e2")
-        Dim etc = Path.Combine(StandIns.DataDir, "receiver", "ftp", "etc")
-        StandIns.CopyTree(Path.Combine(etc, "enigma2"), dir)
-        File.Copy(Path.Combine(etc, "tuxbox", "satellites.xml"), Path.Combine(dir, "satellites.xml"))
-        Return dir
-    End Function
-
     <Fact>
     Public Sub Enigma2V4LoadsSavesAndLoadsAgain()
-        Dim salvato = GiroCompleto(CampioneE2(), 0, 6, {"Favourites (TV)", "HD", "Favourites (Radio)"})
+        Dim salvato = GiroCompleto(CartellaE2(), 0, 6, {"Favourites (TV)", "HD", "Favourites (Radio)"})
         ' The DVB-S2 transponders keep system, modulation, roll-off and pilot in their places.
         Assert.Contains(vbTab & "s 11034000:27500000:1:3:130:2:0:1:2:0:2" & vbLf, File.ReadAllText(Path.Combine(salvato, "lamedb")))
         ' One index line per bouquet, each naming a file that was written.
@@ -117,7 +103,7 @@ Public Class SettingsFileTests
     ''' <summary>lamedb5 writes the namespace of 19.2E in lower case: its bouquet entries still find their channels.</summary>
     <Fact>
     Public Sub Enigma2V5LoadsSavesAndLoadsAgain()
-        GiroCompleto(CampioneE2(), 1, 6, {"Favourites (TV)", "HD", "Favourites (Radio)"})
+        GiroCompleto(CartellaE2(), 1, 6, {"Favourites (TV)", "HD", "Favourites (Radio)"})
         Assert.Equal({"Rai 4 HD", "Das Erste HD", "ZDF HD"}, tb_ListaPreferiti.Where(Function(p) p.BouquetName = "HD" And p.idChannel <> -1).Select(Function(p) p.CanaleName))
     End Sub
 
