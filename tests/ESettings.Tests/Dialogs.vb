@@ -1,3 +1,5 @@
+Imports System.Runtime.ExceptionServices
+
 ''' <summary>
 ''' Answers the modal dialogs that a handler opens, as a user would: while a Dialogs is alive, a
 ''' timer on the UI thread (it ticks inside ShowDialog's own message loop) hands each dialog of a
@@ -11,6 +13,7 @@ Public Class Dialogs
     Private ReadOnly answers As New Dictionary(Of Type, Action(Of Form))
     Private ReadOnly answered As New HashSet(Of Form)
     Public ReadOnly Texts As New List(Of String)
+    Private failure As ExceptionDispatchInfo
 
     Public Sub New()
         timer.Start()
@@ -31,7 +34,15 @@ Public Class Dialogs
             If f.Visible AndAlso Not answered.Contains(f) AndAlso answers.ContainsKey(f.GetType) Then
                 answered.Add(f)
                 If TypeOf f Is frmMessageBox Then Texts.Add(DirectCast(f, frmMessageBox).Testo)
-                answers(f.GetType)(f)
+                Try
+                    answers(f.GetType)(f)
+                Catch ex As Exception
+                    ' Thrown out of a tick, it would end the dialog's message loop without Mono
+                    ' restoring the loop before it, and break the tests that follow: the dialog is
+                    ' closed, and the exception thrown again when this Dialogs is disposed.
+                    If failure Is Nothing Then failure = ExceptionDispatchInfo.Capture(ex)
+                    f.Dispose()
+                End Try
             End If
         Next
     End Sub
@@ -39,5 +50,6 @@ Public Class Dialogs
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Stop()
         timer.Dispose()
+        failure?.Throw()
     End Sub
 End Class
