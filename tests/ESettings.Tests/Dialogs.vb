@@ -39,9 +39,10 @@ Public Class Dialogs
                 Catch ex As Exception
                     ' Thrown out of a tick, it would end the dialog's message loop without Mono
                     ' restoring the loop before it, and break the tests that follow: the dialog is
-                    ' closed, and the exception thrown again when this Dialogs is disposed.
+                    ' closed (its own loop ends on Close, also when the tick ran in a nested one),
+                    ' and the exception thrown again when this Dialogs is disposed.
                     If failure Is Nothing Then failure = ExceptionDispatchInfo.Capture(ex)
-                    f.Dispose()
+                    f.Close()
                 End Try
             End If
         Next

@@ -16,9 +16,8 @@ Public Class StandIns
     Public ReadOnly FtpRoot As String = Path.Combine(Path.GetTempPath(), "esettings-ftp-" & Guid.NewGuid.ToString("N"))
     Public ReadOnly LogFile As String = FtpRoot & ".log"
     Public ReadOnly HttpRoot As String = FtpRoot & ".http"
-    Public ReadOnly PortFtp As Integer = FreePort()
-    Public ReadOnly PortTelnet As Integer = FreePort()
-    Public ReadOnly PortHttp As Integer = FreePort()
+    Public ReadOnly PortFtp, PortTelnet, PortHttp As Integer
+    Private ReadOnly errori As New Text.StringBuilder
     Private ReadOnly processi As New List(Of Process)
     Private proxySet As Boolean
 
@@ -36,11 +35,18 @@ Public Class StandIns
         CopyTree(Path.Combine(DataDir, "receiver", "ftp"), FtpRoot)
         CopyTree(Path.Combine(DataDir, http), HttpRoot)
         File.WriteAllText(LogFile, "")
-        Avvia("/usr/bin/python3", $"-m pyftpdlib -i 127.0.0.1 -p {PortFtp} -w -d {FtpRoot} -u root -P root")
-        Avvia("mono", $"Receiver.exe {PortTelnet} {PortHttp} {HttpRoot} {LogFile}")
-        For Each porta In {PortFtp, PortTelnet, PortHttp}
-            WaitPort(porta)
+        ' A port found free can be taken before the stand-in binds it, which then ends: the
+        ' stand-ins start again on other ports.
+        For prova = 1 To 3
+            PortFtp = FreePort()
+            PortTelnet = FreePort()
+            PortHttp = FreePort()
+            Avvia("/usr/bin/python3", $"-m pyftpdlib -i 127.0.0.1 -p {PortFtp} -w -d {FtpRoot} -u root -P root")
+            Avvia("mono", $"Receiver.exe {PortTelnet} {PortHttp} {HttpRoot} {LogFile}")
+            If {PortFtp, PortTelnet, PortHttp}.All(AddressOf InAscolto) Then Return
+            Ferma()
         Next
+        Throw New TimeoutException("stand-ins not listening: " & errori.ToString)
     End Sub
 
     ''' <summary>Points the registry profile at the stand-ins (codSettings: SettingType of the profile).</summary>
@@ -85,6 +91,11 @@ Public Class StandIns
 
     Private Sub Avvia(programma As String, argomenti As String)
         Dim p As New Process With {.StartInfo = New ProcessStartInfo(programma, argomenti) With {.UseShellExecute = False, .RedirectStandardError = True}}
+        AddHandler p.ErrorDataReceived, Sub(o, e)
+                                            SyncLock errori
+                                                errori.AppendLine(e.Data)
+                                            End SyncLock
+                                        End Sub
         p.Start()
         p.BeginErrorReadLine()
         processi.Add(p)
@@ -97,24 +108,30 @@ Public Class StandIns
         l.Stop()
     End Function
 
-    Private Shared Sub WaitPort(porta As Integer)
+    Private Function InAscolto(porta As Integer) As Boolean
         For i = 1 To 100
             Try
                 Using c As New TcpClient("127.0.0.1", porta)
-                    Return
+                    Return True
                 End Using
             Catch ex As SocketException
+                If processi.Any(Function(p) p.HasExited) Then Return False
                 Threading.Thread.Sleep(100)
             End Try
         Next
-        Throw New TimeoutException("stand-in not listening on " & porta)
-    End Sub
+        Return False
+    End Function
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Private Sub Ferma()
         For Each p In processi
             If Not p.HasExited Then p.Kill()
             p.WaitForExit()
         Next
+        processi.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ferma()
         If proxySet Then Registry.CurrentUser.CreateSubKey("eSettings+").SetValue("Proxy", False)
         Directory.Delete(FtpRoot, True)
         Directory.Delete(HttpRoot, True)
