@@ -46,6 +46,7 @@ Public Class StandIns
             If {PortFtp, PortTelnet, PortHttp}.All(AddressOf InAscolto) Then Return
             Ferma()
         Next
+        Dispose()
         Throw New TimeoutException("stand-ins not listening: " & errori.ToString)
     End Sub
 
