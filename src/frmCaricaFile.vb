@@ -218,7 +218,7 @@ Public Class frmCaricaFile
         Dim xi As Integer = 0
 
         For i As Integer = 1 To x.Length - 1
-            TreeView1.SelectedNode = GetNode(x(i), tr.Nodes)
+            TreeView1.SelectedNode = GetNode(x(i), tr.Nodes(xi).Nodes)
 
             If TreeView1.SelectedNode Is Nothing Then
                 Exit For
@@ -940,7 +940,7 @@ Public Class frmCaricaFile
             For i As Integer = 1 To x.Length - 1
                 ' Assigning SelectedNode raises BeforeSelect, which updates currNode, the registry
                 ' Filepath and the Carica button for each folder along the path.
-                TreeView1.SelectedNode = GetNode(x(i), tr.Nodes)
+                TreeView1.SelectedNode = GetNode(x(i), tr.Nodes(xi).Nodes)
 
                 If TreeView1.SelectedNode Is Nothing Then
                     Exit For

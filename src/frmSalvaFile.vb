@@ -278,7 +278,7 @@ Public Class frmSalvaFile
 
         For i As Integer = 1 To strPath.Length - 1
 
-            TreeView1.SelectedNode = GetNode(strPath(i), Appn.Nodes)
+            TreeView1.SelectedNode = GetNode(strPath(i), Appn.Nodes(AppIndex).Nodes)
 
             If TreeView1.SelectedNode Is Nothing Then
                 Exit For
@@ -782,7 +782,7 @@ Public Class frmSalvaFile
 
             For i As Integer = 1 To strPath.Length - 1
 
-                Me.TreeView1.SelectedNode = Me.GetNode(strPath(i), Appn.Nodes)
+                Me.TreeView1.SelectedNode = Me.GetNode(strPath(i), Appn.Nodes(AppIndex).Nodes)
 
                 If TreeView1.SelectedNode Is Nothing Then
                     Exit For

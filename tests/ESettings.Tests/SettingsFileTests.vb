@@ -117,19 +117,26 @@ Public Class SettingsFileTests
         Assert.Equal("ARD ZDF", tb_ListaCanaliGenerali.First(Function(c) c.NomeCanale = "ZDF HD").Provider)
     End Sub
 
-    ''' <summary>Documenti opens both dialogs' trees on the home folder, from the root "/" down.</summary>
+    ''' <summary>
+    ''' Both dialogs' trees open on the saved folder, here named as its parent, and Documenti
+    ''' opens them on the home folder: each walked from the root "/" down one level at a time.
+    ''' </summary>
     <Fact>
-    Public Sub DocumentiReachesTheHomeFolderInBothDialogs()
+    Public Sub SavedFolderAndDocumentiReachedInBothDialogs()
         Dim casa = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Dim salvata = Directory.CreateDirectory(Path.Combine(lavoro, "e2", "e2")).FullName
+        Cartella(salvata)
         Dim visti As New List(Of String)
         Avvia()
         Using d As New Dialogs
             d.Answer(Of frmCaricaFile)(Sub(f)
+                                           visti.Add(f.TreeView1.SelectedNode.FullPath)
                                            f.btDocumenti.PerformClick()
                                            visti.Add(f.TreeView1.SelectedNode.FullPath)
                                            f.btChiudi.PerformClick()
                                        End Sub)
             d.Answer(Of frmSalvaFile)(Sub(f)
+                                          visti.Add(f.TreeView1.SelectedNode.FullPath)
                                           f.btDocumenti.PerformClick()
                                           visti.Add(f.TreeView1.SelectedNode.FullPath)
                                           f.btChiudi.PerformClick()
@@ -139,8 +146,9 @@ Public Class SettingsFileTests
             main.MenuStrip1_File_ScriviSuFile.PerformClick()
         End Using
         Application.RaiseIdle(EventArgs.Empty)
-        Assert.Equal({Replace(casa, "/", "\"), Replace(casa, "/", "\")}, visti)
-        Assert.True(Directory.Exists(visti(0)))
+        Dim attesi = {Replace(salvata, "/", "\"), Replace(casa, "/", "\")}
+        Assert.Equal(attesi.Concat(attesi), visti)
+        Assert.True(Directory.Exists(visti(1)))
     End Sub
 
 End Class
