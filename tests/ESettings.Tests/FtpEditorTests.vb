@@ -90,52 +90,42 @@ Public Class FtpEditorTests
 
     <Fact>
     Public Sub RemoteFoldersAreEnteredAndLeft()
-        Using s As New StandIns
-            Dim f = Editor(s)
-            Try
-                Apri(f.olvREMOTE, "etc")
-                Apri(f.olvREMOTE, "enigma2")
-                Assert.Equal("/etc/enigma2", f.txtInfoRemote.Text)
-                Assert.Contains("lamedb", Nomi(f.olvREMOTE))
-                f.TsMenuRemote_CartellaSuperiore.PerformClick()
-                Assert.Equal("/etc", f.txtInfoRemote.Text)
-                Assert.Contains("tuxbox", Nomi(f.olvREMOTE))
-                Apri(f.olvREMOTE, "..")
-                Assert.Equal("/", f.txtInfoRemote.Text)
-                Apri(f.olvREMOTE, "etc")
-                f.TsMenuRemote_Home.PerformClick()
-                Assert.Equal("/", f.txtInfoRemote.Text)
-                Assert.Contains("var", Nomi(f.olvREMOTE))
-            Finally
-                f.Dispose()
-            End Try
+        Using s As New StandIns, f As frmEditorFTP = Editor(s)
+            Apri(f.olvREMOTE, "etc")
+            Apri(f.olvREMOTE, "enigma2")
+            Assert.Equal("/etc/enigma2", f.txtInfoRemote.Text)
+            Assert.Contains("lamedb", Nomi(f.olvREMOTE))
+            f.TsMenuRemote_CartellaSuperiore.PerformClick()
+            Assert.Equal("/etc", f.txtInfoRemote.Text)
+            Assert.Contains("tuxbox", Nomi(f.olvREMOTE))
+            Apri(f.olvREMOTE, "..")
+            Assert.Equal("/", f.txtInfoRemote.Text)
+            Apri(f.olvREMOTE, "etc")
+            f.TsMenuRemote_Home.PerformClick()
+            Assert.Equal("/", f.txtInfoRemote.Text)
+            Assert.Contains("var", Nomi(f.olvREMOTE))
         End Using
     End Sub
 
     <Fact>
     Public Sub RemoteFoldersAndFilesAreCreatedRenamedAndDeleted()
-        Using s As New StandIns, d As New Dialogs
-            Dim f = Editor(s)
-            Try
-                d.Answer(Of frmInputBox)(Sub(i) Scrivi(i, "nuova"))
-                f.TsMenuRemote_CreaCartella.PerformClick()
-                Assert.True(Directory.Exists(Path.Combine(s.FtpRoot, "nuova")))
-                File.WriteAllText(Path.Combine(s.FtpRoot, "nuova", "dentro.txt"), "x")
-                File.WriteAllText(Path.Combine(s.FtpRoot, "file.txt"), "x")
-                f.TsMenuRemote_Refresh.PerformClick()
-                Seleziona(f.olvREMOTE, "nuova")
-                d.Answer(Of frmInputBox)(Sub(i) Scrivi(i, "rinominata"))
-                f.TsMenuRemote_Rinomina.PerformClick()
-                Assert.True(File.Exists(Path.Combine(s.FtpRoot, "rinominata", "dentro.txt")))
-                Seleziona(f.olvREMOTE, "rinominata", "file.txt")
-                d.Messages(True)
-                f.TsMenuRemote_Elimina.PerformClick()
-                Assert.False(Directory.Exists(Path.Combine(s.FtpRoot, "rinominata")))
-                Assert.False(File.Exists(Path.Combine(s.FtpRoot, "file.txt")))
-                Assert.DoesNotContain("rinominata", Nomi(f.olvREMOTE))
-            Finally
-                f.Dispose()
-            End Try
+        Using s As New StandIns, d As New Dialogs, f As frmEditorFTP = Editor(s)
+            d.Answer(Of frmInputBox)(Sub(i) Scrivi(i, "nuova"))
+            f.TsMenuRemote_CreaCartella.PerformClick()
+            Assert.True(Directory.Exists(Path.Combine(s.FtpRoot, "nuova")))
+            File.WriteAllText(Path.Combine(s.FtpRoot, "nuova", "dentro.txt"), "x")
+            File.WriteAllText(Path.Combine(s.FtpRoot, "file.txt"), "x")
+            f.TsMenuRemote_Refresh.PerformClick()
+            Seleziona(f.olvREMOTE, "nuova")
+            d.Answer(Of frmInputBox)(Sub(i) Scrivi(i, "rinominata"))
+            f.TsMenuRemote_Rinomina.PerformClick()
+            Assert.True(File.Exists(Path.Combine(s.FtpRoot, "rinominata", "dentro.txt")))
+            Seleziona(f.olvREMOTE, "rinominata", "file.txt")
+            d.Messages(True)
+            f.TsMenuRemote_Elimina.PerformClick()
+            Assert.False(Directory.Exists(Path.Combine(s.FtpRoot, "rinominata")))
+            Assert.False(File.Exists(Path.Combine(s.FtpRoot, "file.txt")))
+            Assert.DoesNotContain("rinominata", Nomi(f.olvREMOTE))
         End Using
     End Sub
 
@@ -194,50 +184,40 @@ Public Class FtpEditorTests
 
     <Fact>
     Public Sub PermissionsAreChanged()
-        Using s As New StandIns, d As New Dialogs
-            Dim f = Editor(s)
-            Try
-                Apri(f.olvREMOTE, "etc")
-                Apri(f.olvREMOTE, "enigma2")
-                Seleziona(f.olvREMOTE, "lamedb")
-                d.Answer(Of frmEditorFTP_Permessi)(Sub(p)
-                                                       p.txtOttale.Text = "600"
-                                                       Evento(p.txtOttale, "OnKeyUp", New KeyEventArgs(Keys.D0))
-                                                       p.btSalva.PerformClick()
-                                                   End Sub)
-                f.tsmREMOTE_AttributiFile.PerformClick()
-                Dim stat = Process.Start(New ProcessStartInfo("stat", "-c %a " & Path.Combine(s.FtpRoot, "etc", "enigma2", "lamedb")) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                Assert.Equal("600", stat.StandardOutput.ReadToEnd().Trim())
-            Finally
-                f.Dispose()
-            End Try
+        Using s As New StandIns, d As New Dialogs, f As frmEditorFTP = Editor(s)
+            Apri(f.olvREMOTE, "etc")
+            Apri(f.olvREMOTE, "enigma2")
+            Seleziona(f.olvREMOTE, "lamedb")
+            d.Answer(Of frmEditorFTP_Permessi)(Sub(p)
+                                                   p.txtOttale.Text = "600"
+                                                   Evento(p.txtOttale, "OnKeyUp", New KeyEventArgs(Keys.D0))
+                                                   p.btSalva.PerformClick()
+                                               End Sub)
+            f.tsmREMOTE_AttributiFile.PerformClick()
+            Dim stat = Process.Start(New ProcessStartInfo("stat", "-c %a " & Path.Combine(s.FtpRoot, "etc", "enigma2", "lamedb")) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.Equal("600", stat.StandardOutput.ReadToEnd().Trim())
         End Using
     End Sub
 
     <Fact>
     Public Sub SearchFindsFilesAndOpensTheirFolder()
-        Using s As New StandIns, d As New Dialogs
-            Dim f = Editor(s)
-            Try
-                Dim trovati As New List(Of String)
-                d.Answer(Of frmEditorFTP_Ricerca)(Sub(r)
-                                                      r.txtMask.Text = "*.tv"
-                                                      r.btStart.PerformClick()
-                                                      Do While r.bwRicerca.IsBusy OrElse Not r.olvRisultati.Enabled
-                                                          Application.DoEvents()
-                                                      Loop
-                                                      trovati.AddRange(r.olvRisultati.Objects.Cast(Of file_trasf_Ftp).Select(Function(x) x.pathremote))
-                                                      r.olvRisultati.SelectedIndex = 0
-                                                      Evento(r.olvRisultati, "OnDoubleClick", EventArgs.Empty)
-                                                  End Sub)
-                f.TsMenuRemote_Search.PerformClick()
-                Assert.Contains("/etc/enigma2/userbouquet.favourites.tv", trovati)
-                Assert.DoesNotContain("/etc/enigma2/lamedb", trovati)
-                Assert.Equal("/etc/enigma2", f.txtInfoRemote.Text)
-                Assert.Contains("bouquets.tv", Nomi(f.olvREMOTE))
-            Finally
-                f.Dispose()
-            End Try
+        Using s As New StandIns, d As New Dialogs, f As frmEditorFTP = Editor(s)
+            Dim trovati As New List(Of String)
+            d.Answer(Of frmEditorFTP_Ricerca)(Sub(r)
+                                                  r.txtMask.Text = "*.tv"
+                                                  r.btStart.PerformClick()
+                                                  Do While r.bwRicerca.IsBusy OrElse Not r.olvRisultati.Enabled
+                                                      Application.DoEvents()
+                                                  Loop
+                                                  trovati.AddRange(r.olvRisultati.Objects.Cast(Of file_trasf_Ftp).Select(Function(x) x.pathremote))
+                                                  r.olvRisultati.SelectedIndex = 0
+                                                  Evento(r.olvRisultati, "OnDoubleClick", EventArgs.Empty)
+                                              End Sub)
+            f.TsMenuRemote_Search.PerformClick()
+            Assert.Contains("/etc/enigma2/userbouquet.favourites.tv", trovati)
+            Assert.DoesNotContain("/etc/enigma2/lamedb", trovati)
+            Assert.Equal("/etc/enigma2", f.txtInfoRemote.Text)
+            Assert.Contains("bouquets.tv", Nomi(f.olvREMOTE))
         End Using
     End Sub
 
