@@ -108,6 +108,8 @@ Partial Public Class eSettings
         Dim selezionato As Integer = olvListaBouquet.SelectedIndex
         olvListaBouquet.SetObjects(bouquet)
         olvListaBouquet.SelectedIndex = selezionato
+        ' Selecting a row shows its favourites; a list left with none selected shows none.
+        If olvListaBouquet.SelectedIndex = -1 Then refresh_olvListaPreferiti()
         tss_Tot_Bouquet.Text = bouquet.Count.ToString
     End Sub
 

@@ -29,7 +29,7 @@ Public Class frmCaricaFile
             Dim filtro As String = ""
 
             ' These are positions in cbSettings, not table keys. New fills the list from
-            ' wtb_TipoSistema in its order, so reordering that table changes which filter
+            ' wtb_TipoSistema with key 6 left out, so reordering that table changes which filter
             ' applies here and which loader btApri_Click runs. The same mapping is repeated in
             ' treeView1_BeforeSelect, so the two must stay in step.
             If cbSettings.SelectedIndex = 0 Then filtro = "lamedb"
@@ -1013,7 +1013,7 @@ Public Class frmCaricaFile
         ' the guard in cbSettings_SelectedIndexChanged stops it from doing anything.
         RemoveHandler cbSettings.SelectedIndexChanged, AddressOf cbSettings_SelectedIndexChanged
 
-        Dim wtb As IEnumerable(Of tabellaDati) = From tbapp1 As tabellaDati In wtb_TipoSistema
+        Dim wtb As IEnumerable(Of tabellaDati) = From tbapp1 As tabellaDati In wtb_TipoSistema Where tbapp1.key <> 6
         ' Each DictionaryEntry holds the description in Key, which is what the list shows. Only
         ' SelectedIndex is ever read.
         cbSettings.DisplayMember = "key"

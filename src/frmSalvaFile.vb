@@ -25,10 +25,10 @@ Public Class frmSalvaFile
 
         cbSettings.DisplayMember = "key"
         cbSettings.ValueMember = "value"
-        ' Items are added in list order, and btSalva_Click branches on SelectedIndex,
+        ' Items are added in list order, minus key 6, and btSalva_Click branches on SelectedIndex,
         ' not on the key. The order of wtb_TipoSistema therefore decides which exporter a given
         ' entry runs.
-        For Each tbApp1 As tabellaDati In wtb_TipoSistema
+        For Each tbApp1 As tabellaDati In wtb_TipoSistema.Where(Function(t) t.key <> 6)
             Me.cbSettings.Items.Add(New DictionaryEntry(tbApp1.Descrizione, tbApp1.key))
         Next
 

@@ -44,7 +44,7 @@ Namespace BrightIdeasSoftware
             Return v.ToString()
         End Function
 
-        ''' <summary>An Integer index or a String key into the list's SmallImageList, or Nothing.</summary>
+        ''' <summary>An Integer index or a String key into the list's SmallImageList, an Image, or Nothing.</summary>
         Friend Function GetImage(rowObject As Object) As Object
             If rowObject Is Nothing Then Return Nothing
             If ImageGetter IsNot Nothing Then Return ImageGetter.Invoke(rowObject)

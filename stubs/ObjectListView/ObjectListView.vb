@@ -294,6 +294,11 @@ Namespace BrightIdeasSoftware
                     item.ImageKey = CStr(img)
                 ElseIf img IsNot Nothing AndAlso Not IsDBNull(img) AndAlso Type.GetTypeCode(img.GetType()) >= TypeCode.SByte AndAlso Type.GetTypeCode(img.GetType()) <= TypeCode.UInt64 Then
                     item.ImageIndex = Convert.ToInt32(img)
+                ElseIf TypeOf img Is Image Then
+                    ' An image itself joins the list's image list, made at its size when the list has none.
+                    If SmallImageList Is Nothing Then SmallImageList = New ImageList With {.ImageSize = CType(img, Image).Size, .ColorDepth = ColorDepth.Depth32Bit}
+                    SmallImageList.Images.Add(CType(img, Image))
+                    item.ImageIndex = SmallImageList.Images.Count - 1
                 End If
             End If
             item.UseItemStyleForSubItems = True

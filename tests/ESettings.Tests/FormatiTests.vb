@@ -3,7 +3,7 @@ Imports System.Text
 Imports Microsoft.Win32
 
 ''' <summary>
-''' File > Leggi da file and File > Scrivi su file for the Spark, Spark2, ALi3612 and ALi3516
+''' File > Leggi da file and File > Scrivi su file for the Spark, Spark2 and ALi3612
 ''' settings: each loads, saves and loads again with the same channels and bouquets. The dialogs
 ''' are answered as a user would; each opens on the folder kept in the registry (Filepath).
 ''' </summary>
@@ -65,11 +65,6 @@ Public Class FormatiTests
     <Fact>
     Public Sub ALi3612LoadSaveLoad()
         ALiLoadSaveLoad(SettingType.ALi3612, "M3612 prova", &H800000)
-    End Sub
-
-    <Fact>
-    Public Sub ALi3516LoadSaveLoad()
-        ALiLoadSaveLoad(SettingType.ALi3516, "M3516 prova", &H1000000)
     End Sub
 
     ''' <summary>

@@ -53,10 +53,15 @@ Public Class WebTests
 
     <Fact>
     Public Sub ImportFromKingOfSatReplacesTheLists()
+        AvviaConCampione().olvListaBouquet.SelectedIndex = 0
         Using s As New StandIns("web"), d As New Dialogs
             Dim f = Avvia(s)
+            Assert.NotEqual(0, f.olvListaPreferiti.Items.Count)
             Assert.Equal({6, 4}, Importa(f, d, Function(imp) imp.optKing))
             Assert.Empty(d.Texts)
+            ' No bouquet is left, so no favourites are shown.
+            Assert.Equal({0, 0}, {f.olvListaBouquet.Items.Count, f.olvListaPreferiti.Items.Count})
+            Assert.Equal("0", f.tss_Tot_CanaliPreferiti.Text)
             Assert.Contains("GET http://fr.kingofsat.net/pos-13E.php", s.Log())
             Assert.Equal(3, tb_ListaSatelliti.Count)
             Assert.Equal(6, f.OlvListaCanali.Items.Count)
