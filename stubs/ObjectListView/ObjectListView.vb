@@ -40,6 +40,8 @@ Namespace BrightIdeasSoftware
         Private tipRow As Integer = -1, tipColumn As Integer = -1
         Private tipTimer As Timer
         Private cellTip As ToolTipControl
+        ' The image list made for the Images an ImageGetter returns, when the list had none.
+        Private madeImages As ImageList
 
 #Region "Plain properties"
         Public ReadOnly Property AllColumns As New List(Of OLVColumn)
@@ -209,6 +211,8 @@ Namespace BrightIdeasSoftware
             Try
                 Items.Clear()
                 Groups.Clear()
+                ' The rows' images are fetched again below.
+                If madeImages IsNot Nothing AndAlso SmallImageList Is madeImages Then madeImages.Images.Clear()
                 Dim groupColumn = If(AlwaysGroupByColumn, PrimarySortColumn)
                 If ShowGroups AndAlso groupColumn IsNot Nothing AndAlso Not TypeOf Me Is TreeListView Then
                     MakeGroups(rows, groupColumn, newItems)
@@ -296,7 +300,10 @@ Namespace BrightIdeasSoftware
                     item.ImageIndex = Convert.ToInt32(img)
                 ElseIf TypeOf img Is Image Then
                     ' An image itself joins the list's image list, made at its size when the list has none.
-                    If SmallImageList Is Nothing Then SmallImageList = New ImageList With {.ImageSize = CType(img, Image).Size, .ColorDepth = ColorDepth.Depth32Bit}
+                    If SmallImageList Is Nothing Then
+                        madeImages = New ImageList With {.ImageSize = CType(img, Image).Size, .ColorDepth = ColorDepth.Depth32Bit}
+                        SmallImageList = madeImages
+                    End If
                     SmallImageList.Images.Add(CType(img, Image))
                     item.ImageIndex = SmallImageList.Images.Count - 1
                 End If
