@@ -62,20 +62,17 @@ Public Class FormatiTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ALi3612LoadSaveLoad()
-        ALiLoadSaveLoad(SettingType.ALi3612, "M3612 prova", &H800000)
-    End Sub
-
     ''' <summary>
     ''' The dump to load is written by the program itself from the Spark sample over a backup made
     ''' here; the second save goes beside the backup, so the load picks it in frmSelezionaFile.
     ''' </summary>
-    Private Sub ALiLoadSaveLoad(tipo As Integer, versione As String, dimensione As Integer)
+    <Fact>
+    Public Sub ALi3612LoadSaveLoad()
+        Dim tipo = SettingType.ALi3612
         Carica(Spark, SettingType.Spark)
-        Dim cartella = Backup(versione, dimensione)
+        Dim cartella = Backup("M3612 prova", &H800000)
         Dim primo = Salva(tipo, cartella)
-        Assert.Equal(dimensione, New FileInfo(Directory.GetFiles(primo).Single).Length)
+        Assert.Equal(&H800000, New FileInfo(Directory.GetFiles(primo).Single).Length)
         Carica(primo, tipo)
         Dim prima = Liste()
         Assert.Equal(8, main.OlvListaCanali.Items.Count)
