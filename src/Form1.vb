@@ -181,6 +181,7 @@ Public Class Form1
                                 New Buff(3, Me.des_passwordProxy, riga_chiave.passwordProxy, 0, Nothing, Me.tip_passwordProxy, flag_enable, 19)}
 
         olvProfiliSetting.ShowItemToolTips = True
+        RemoveHandler olvProfiliSetting.CellToolTipShowing, AddressOf olv_CellToolTipShowing
         AddHandler olvProfiliSetting.CellToolTipShowing, AddressOf olv_CellToolTipShowing
         olvProfiliSetting.Font = New Font(pfc.Families(0), 10, FontStyle.Regular)
         olvProfiliSetting.ShowGroups = True
@@ -481,6 +482,7 @@ Public Class Form1
             rsotto.settings = regSottoKey.GetValue("Settings")
             rsotto.codSetting = regSottoKey.GetValue("CodSettings")
             rsotto.impostDecoder = regSottoKey.GetValue("impostDecoder")
+            regSottoKey.Close()
             tb_Profili.Add(rsotto)
             j = j + 1
         Next
@@ -502,9 +504,9 @@ Public Class Form1
 
         Dim regkey2 As RegistryKey = Registry.CurrentUser.CreateSubKey("eSettings+")
 
-        ' With no default profile, the first profile becomes the default. tb_Profili must then
-        ' hold at least one profile.
-        If riga_chiave.profDefault = "" Then
+        ' With no default profile, or one no longer in tb_Profili, the first profile becomes the
+        ' default. tb_Profili must then hold at least one profile.
+        If riga_chiave.profDefault = "" OrElse Not tb_Profili.Exists(Function(f) String.Equals(f.Profilo, riga_chiave.profDefault, StringComparison.OrdinalIgnoreCase)) Then
             riga_chiave.profDefault = tb_Profili(0).Profilo
         End If
 
@@ -542,6 +544,7 @@ Public Class Form1
             regSottoKey.SetValue("impostDecoder", rsotto.impostDecoder)
             regSottoKey.SetValue("Settings", rsotto.settings)
             regSottoKey.SetValue("CodSettings", rsotto.codSetting)
+            regSottoKey.Close()
         Next
     End Sub
 
@@ -685,6 +688,7 @@ Public Class Form1
             Dim r_sottochiave As SottochiaveProfili = tb_Profili.Find(Function(f) f.Profilo = lbProfili.SelectedItem.ToString)
             ' The record was found by the name still shown in the list, so the lookup had to
             ' happen before Profilo is overwritten here.
+            If String.Equals(riga_chiave.profDefault, r_sottochiave.Profilo, StringComparison.OrdinalIgnoreCase) Then riga_chiave.profDefault = olvProfiliSetting.Items(ipg.Profilo).SubItems(2).Text
             r_sottochiave.Profilo = olvProfiliSetting.Items(ipg.Profilo).SubItems(2).Text
             r_sottochiave.user = olvProfiliSetting.Items(ipg.User).SubItems(2).Text
             r_sottochiave.password = olvProfiliSetting.Items(ipg.Password).SubItems(2).Text
@@ -699,6 +703,9 @@ Public Class Form1
             r_sottochiave.impostDecoder = olvProfiliSetting.Items(ipg.impostDecoder).SubItems(2).Text
             r_sottochiave.settings = wtb_TipoSistema.First(Function(f) f.Descrizione = olvProfiliSetting.Items(ipg.Settings).SubItems(2).Text).key
             r_sottochiave.codSetting = wtb_TipoSistema.First(Function(f) f.Descrizione = olvProfiliSetting.Items(ipg.Settings).SubItems(2).Text).key
+            RemoveHandler lbProfili.SelectedIndexChanged, AddressOf lbProfili_SelectedIndexChanged
+            lbProfili.Items(lbProfili.SelectedIndex) = r_sottochiave.Profilo
+            AddHandler lbProfili.SelectedIndexChanged, AddressOf lbProfili_SelectedIndexChanged
         End If
 
         ' The global rows are copied in both modes, whichever profile is shown.
