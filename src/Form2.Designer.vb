@@ -120,7 +120,7 @@ Partial Class Form2
         Me.Olvpicon.CellVerticalAlignment = System.Drawing.StringAlignment.Center
         Me.Olvpicon.FillsFreeSpace = True
         Me.Olvpicon.ImageAspectName = "picon"
-        Me.Olvpicon.MaximumWidth = 40
+        Me.Olvpicon.MaximumWidth = -1
         Me.Olvpicon.MinimumWidth = 100
         Me.Olvpicon.Text = "image"
         Me.Olvpicon.Width = 100
