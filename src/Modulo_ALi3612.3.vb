@@ -318,6 +318,9 @@ Partial Module Modulo_ALi3612
                              From canale In tbList1.DefaultIfEmpty
                              Select ch_tb = tb1, tp_tb = canale).Distinct
 
+            If canale1.tp_tb Is Nothing Then
+                Continue For
+            End If
             Dim objCanale As New ALi3612_PROG_node
             ' prog_id restarts at 1 whenever tp_id differs from the previous row, so numbering
             ' follows the sort order of the query.
@@ -411,6 +414,7 @@ Partial Module Modulo_ALi3612
 
         'elenco gruppi
         w_tb_ALi3612_Grup.Clear()
+        w_tb_ALi3612_Fav.Clear()
         'carico i preferiti gruppi
         For Each PrefUser As ListaPreferiti In w_tb_ListaPreferiti
             ' Rows with FavoriteType -1 and an empty channel name define a group. All other rows
@@ -427,6 +431,9 @@ Partial Module Modulo_ALi3612
                 ' tb_tempList keeps the channel id in id_gruppo, so this picks the first converted
                 ' channel with that id.
                 objAppoPref = tb_tempList.Find(Function(pref) pref.id_gruppo = idCanale)
+                If objAppoPref Is Nothing Then
+                    Continue For
+                End If
                 Dim objPref As New ALi3612_PREF_channel
                 objPref.prog_id = objAppoPref.prog_id
                 objPref.sat_id = objAppoPref.sat_id
