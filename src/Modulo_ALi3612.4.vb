@@ -392,7 +392,9 @@ Partial Module Modulo_ALi3612
                     Exit Do
                 End If
                 ' OFFSET is the distance to the next header, so the walk goes header by header
-                ' until a name containing userdb is found or a read past the end throws.
+                ' until a name containing userdb is found, an OFFSET of zero ends the chain, or a
+                ' read past the end throws.
+                If tbALi3612.OFFSET = 0 Then Return False
                 wOFFSET += tbALi3612.OFFSET
             Loop
             If InStr(Versione.ToUpper, "M3612") = 0 And tipoALI = 2 Then
