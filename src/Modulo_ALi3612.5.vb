@@ -365,9 +365,9 @@ Partial Module Modulo_ALi3612
             If (matched = value.Length) Then
                 Return pos
             Else
-                ' matched is at least 1 here because value(0) matched at pos, so each pass moves
-                ' forward.
-                pos = Array.IndexOf(list, value(0), pos + matched)
+                ' The next search starts at pos + 1, so each pass moves forward and no
+                ' overlapping start is skipped.
+                pos = Array.IndexOf(list, value(0), pos + 1)
             End If
         End While
 
