@@ -215,20 +215,20 @@ Partial Module Modulo_Enigma2
                                 Integer.TryParse(openRest_i, pilot)
                                 OneTrasponder.pilot = pilot
                             End If
-                            If openRest_s.Length > 11 Then
-                                Dim openRest_i As String = openRest_s(11)
+                            If openRest_s.Length > 10 Then
+                                Dim openRest_i As String = openRest_s(10)
                                 Dim input_stream As Integer = -1
                                 Integer.TryParse(openRest_i, input_stream)
                                 OneTrasponder.input_stream_id = input_stream
                             End If
-                            If openRest_s.Length > 12 Then
-                                Dim openRest_i As String = openRest_s(12)
+                            If openRest_s.Length > 11 Then
+                                Dim openRest_i As String = openRest_s(11)
                                 Dim pls_code As Integer = -1
                                 Integer.TryParse(openRest_i, pls_code)
                                 OneTrasponder.pls_code = pls_code
                             End If
-                            If openRest_s.Length > 13 Then
-                                Dim openRest_i As String = openRest_s(13)
+                            If openRest_s.Length > 12 Then
+                                Dim openRest_i As String = openRest_s(12)
                                 Dim pls_mode As Integer = -1
                                 Integer.TryParse(openRest_i, pls_mode)
                                 OneTrasponder.pls_mode = pls_mode
@@ -444,7 +444,7 @@ Partial Module Modulo_Enigma2
             Dim ListOfDecode_2 As String()
             Dim id_Trasp As Integer = 0
             Dim id_Serv As Integer = 0
-            Dim reader As New StreamReader(wpath + "/lamedb5")
+            Using reader As New StreamReader(wpath + "/lamedb5")
 
             Do Until reader.EndOfStream
                 StringDaRegLamedb5 = reader.ReadLine()
@@ -676,6 +676,7 @@ Partial Module Modulo_Enigma2
                 End If
 
             Loop
+            End Using
 
         End If
 
