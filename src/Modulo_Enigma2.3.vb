@@ -202,7 +202,7 @@ Partial Module Modulo_Enigma2
     End Sub
 
     Sub WriteLameDB(lameDBVersion As String, strFolder As String)
-        If lameDBVersion = "V4" Then
+        If lameDBVersion = "V3" Or lameDBVersion = "V4" Then
             Dim sb As StringBuilder = New StringBuilder
             If lameDBVersion = "V3" Then
                 sb.Append("eDVB services /3/" & vbLf)
@@ -317,7 +317,7 @@ Partial Module Modulo_Enigma2
                 ' ServiceNumber.
                 String_1 += "0"
                 String_1 += ",""" & I.NomeCanale & """"
-                If I.Provider IsNot String.Empty Then
+                If Not String.IsNullOrEmpty(I.Provider) Then
                     String_1 += ",p:" & I.Provider
                 End If
                 If I.VideoPID <> -1 Then
