@@ -184,11 +184,11 @@ Partial Module Modulo_Enigma2
                 .SID = tb.SID
                 .NameSpaces = "00000000"
                 .NomeSatellite = "IPTV"
-                ' Examples: ServiceType 1 gives 0, 2 gives 1, 3 or more gives 2.
-                .typeCanale = If(tb.ServiceType = 1, 0, If(tb.ServiceType > 2, 2, 1))
+                ' Examples: ServiceType 2, 7 or 10 gives 1, any other type gives 0.
+                .typeCanale = If(tb.ServiceType = 2 Or tb.ServiceType = 7 Or tb.ServiceType = 10, 1, 0)
                 '0 = Tv, 1 = radio, 2 = Data
-                .radio = IIf(tb.ServiceType = 2, True, False)
-                .TV = IIf(tb.ServiceType = 1, True, False)
+                .radio = IIf(tb.ServiceType = 2 Or tb.ServiceType = 7 Or tb.ServiceType = 10, True, False)
+                .TV = IIf(.radio = True, False, True)
                 .NomeCanale = tb.Description
                 .Servicetype = tb.ServiceType
                 .Audio_Lang = ";"
