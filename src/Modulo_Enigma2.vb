@@ -179,6 +179,7 @@ Partial Module Modulo_Enigma2
             ' stay in the list.
             Dim dlg As New frmMessageBox("Display", 5, msg034 + ControlChars.Lf + "file : SATELLITE.XML - " + Err.Description)
             dlg.ShowDialog()
+            myXml.Close()
             Return False
         End Try
 
