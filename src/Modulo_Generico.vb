@@ -719,7 +719,7 @@ Module Modulo_Generico
                     End If
                 End If
                 If cartella = 7 Then
-                    If filename = "antenna_list." OrElse filename.StartsWith("dvbs.") OrElse filename.StartsWith("dvbta.") OrElse filename.StartsWith("all_channel.") Then
+                    If filename.StartsWith("antenna_list.") OrElse filename.StartsWith("dvbs.") OrElse filename.StartsWith("dvbta.") OrElse filename.StartsWith("all_channel.") Then
                         file.Delete()
                     End If
                 End If
@@ -862,10 +862,11 @@ Module Modulo_Generico
 
                 ' RemotePath may be a local path or a URL; the resolver above decides whether the
                 ' proxy is used to fetch it.
-                Dim reader As XmlReader = XmlReader.Create(RemotePath, settings)
-                Dim serializerRemote As New XmlSerializer(GetType(List(Of importDati)))
-                xmlSetting = CType(serializerRemote.Deserialize(reader), List(Of importDati))
-                reader.Close()
+                Using reader As XmlReader = XmlReader.Create(RemotePath, settings)
+                    Dim serializerRemote As New XmlSerializer(GetType(List(Of importDati)))
+                    xmlSetting = CType(serializerRemote.Deserialize(reader), List(Of importDati))
+                    reader.Close()
+                End Using
             Catch
             End Try
 
@@ -889,10 +890,11 @@ Module Modulo_Generico
                     settings.XmlResolver = Nothing
                 End If
 
-                Dim reader As XmlReader = XmlReader.Create(RemotePath, settings)
-                Dim serializerRemote As New XmlSerializer(GetType(List(Of rec_setting)))
-                xmlSetting = CType(serializerRemote.Deserialize(reader), List(Of rec_setting))
-                reader.Close()
+                Using reader As XmlReader = XmlReader.Create(RemotePath, settings)
+                    Dim serializerRemote As New XmlSerializer(GetType(List(Of rec_setting)))
+                    xmlSetting = CType(serializerRemote.Deserialize(reader), List(Of rec_setting))
+                    reader.Close()
+                End Using
             Catch
             End Try
 
@@ -1069,6 +1071,8 @@ Module Modulo_Generico
                 If Not IsNumeric(defaultKey.GetValue("CodSettings")) Then
                     newKey.SetValue("CodSettings", CInt(0))
                 End If
+                newKey.Close()
+                defaultKey.Close()
 
             Next
             Return True
