@@ -54,14 +54,15 @@ Module Modulo_NeutrinoHD
         xrReader.WhitespaceHandling = WhitespaceHandling.None
         xrReader.XmlResolver = Nothing
 
+        Try
         While xrReader.EOF = False
             Try
-                ' Any exception from Read, such as malformed XML, closes the reader and returns
-                ' quietly. Services already added stay in the list.
+                ' Any exception from Read, such as malformed XML, closes the reader and is passed
+                ' to the caller. Services already added stay in the list.
                 xrReader.Read()
             Catch _error As Exception
                 xrReader.Close()
-                Exit Sub
+                Throw
             End Try
             ' Closing tags carry the same name as their opening tags but no attributes. Without
             ' this skip, a closing `sat` or `TS` would run the branches below again and reset the
@@ -85,8 +86,7 @@ Module Modulo_NeutrinoHD
                 Integer.TryParse(xrReader.GetAttribute("id"), NumberStyles.HexNumber, CultureInfo.InvariantCulture, wTID)
                 Integer.TryParse(xrReader.GetAttribute("on"), NumberStyles.HexNumber, CultureInfo.InvariantCulture, wNID)
                 ' Decimal attributes are converted implicitly. A missing attribute becomes 0,
-                ' while a non-numeric value throws out of the method, because only Read is inside
-                ' the Try.
+                ' while a non-numeric value closes the reader and throws out of the method.
                 wFrequenza = xrReader.GetAttribute("frq")
                 wFec = xrReader.GetAttribute("inv")
                 wSymbolRate = xrReader.GetAttribute("sr")
@@ -155,7 +155,9 @@ Module Modulo_NeutrinoHD
             End If
 
         End While
-        xrReader.Close()
+        Finally
+            xrReader.Close()
+        End Try
         xrReader = Nothing
     End Sub
 
@@ -173,9 +175,10 @@ Module Modulo_NeutrinoHD
             xrReader.WhitespaceHandling = WhitespaceHandling.None
             xrReader.XmlResolver = Nothing
 
+            Try
             While xrReader.EOF = False
-                ' There is no Try here, so malformed XML throws to the caller. Transponders read
-                ' before the error stay in the list.
+                ' There is no Catch here, so malformed XML closes the reader and throws to the
+                ' caller. Transponders read before the error stay in the list.
                 xrReader.Read()
                 If xrReader.NodeType = XmlNodeType.EndElement Then Continue While
                 If xrReader.Name = "sat" Then
@@ -202,7 +205,9 @@ Module Modulo_NeutrinoHD
                 End If
 
             End While
-            xrReader.Close()
+            Finally
+                xrReader.Close()
+            End Try
             xrReader = Nothing
         End If
 
@@ -222,6 +227,7 @@ Module Modulo_NeutrinoHD
             xrReader.WhitespaceHandling = WhitespaceHandling.None
             xrReader.XmlResolver = Nothing
 
+            Try
             While xrReader.EOF = False
                 xrReader.Read()
                 If xrReader.NodeType = XmlNodeType.EndElement Then Continue While
@@ -253,7 +259,9 @@ Module Modulo_NeutrinoHD
                 End If
 
             End While
-            xrReader.Close()
+            Finally
+                xrReader.Close()
+            End Try
             xrReader = Nothing
         End If
 
@@ -266,12 +274,14 @@ Module Modulo_NeutrinoHD
     Public Sub ReaduBouquetsNeutrino(wpath As String)
 
         Dim xrReader = New XmlTextReader(wpath & "UBouquets.xml")
+        Dim wLocked As Integer = 0
         xrReader.WhitespaceHandling = WhitespaceHandling.None
         xrReader.XmlResolver = Nothing
         Dim wPreferitiTV As Integer = -1
         Dim wSatFLag As Integer = -1
         Dim wBouqueName As String = String.Empty
         Dim wValue As Integer = 0
+        Try
         While xrReader.EOF = False
             Try
                 xrReader.Read()
@@ -285,10 +295,12 @@ Module Modulo_NeutrinoHD
                 wPreferitiTV += 1
                 wBouqueName = xrReader.GetAttribute("name")
                 wValue = CInt(xrReader.GetAttribute("hidden"))
-                wValue = CInt(xrReader.GetAttribute("locked"))
+                wLocked = CInt(xrReader.GetAttribute("locked"))
             End If
             If xrReader.Name = "S" Then
                 Dim wnewRichiesta As New NeutrinoHD_uBouquets
+                wnewRichiesta.hidden = wValue
+                wnewRichiesta.locked = wLocked
                 Integer.TryParse(xrReader.GetAttribute("i"), NumberStyles.HexNumber, CultureInfo.InvariantCulture, wnewRichiesta.SID)
                 wnewRichiesta.NomeCanale = xrReader.GetAttribute("n")
                 Integer.TryParse(xrReader.GetAttribute("t"), NumberStyles.HexNumber, CultureInfo.InvariantCulture, wnewRichiesta.TID)
@@ -308,7 +320,9 @@ Module Modulo_NeutrinoHD
 
             End If
         End While
-        xrReader.Close()
+        Finally
+            xrReader.Close()
+        End Try
         xrReader = Nothing
     End Sub
 
@@ -319,12 +333,14 @@ Module Modulo_NeutrinoHD
     Public Sub ReadBouquetsNeutrino(wpath As String)
 
         Dim xrReader = New XmlTextReader(wpath & "Bouquets.xml")
+        Dim wLocked As Integer = 0
         xrReader.WhitespaceHandling = WhitespaceHandling.None
         xrReader.XmlResolver = Nothing
         Dim wPreferitiTV As Integer = -1
         Dim wSatFLag As Integer = -1
         Dim wBouqueName As String = String.Empty
         Dim wValue As Integer = 0
+        Try
         While xrReader.EOF = False
             Try
                 xrReader.Read()
@@ -338,10 +354,12 @@ Module Modulo_NeutrinoHD
                 wPreferitiTV += 1
                 wBouqueName = xrReader.GetAttribute("name")
                 wValue = CInt(xrReader.GetAttribute("hidden"))
-                wValue = CInt(xrReader.GetAttribute("locked"))
+                wLocked = CInt(xrReader.GetAttribute("locked"))
             End If
             If xrReader.Name = "S" Then
                 Dim wnewRichiesta As New NeutrinoHD_Bouquets
+                wnewRichiesta.hidden = wValue
+                wnewRichiesta.locked = wLocked
                 Integer.TryParse(xrReader.GetAttribute("i"), NumberStyles.HexNumber, CultureInfo.InvariantCulture, wnewRichiesta.SID)
                 wnewRichiesta.NomeCanale = xrReader.GetAttribute("n")
                 Integer.TryParse(xrReader.GetAttribute("t"), NumberStyles.HexNumber, CultureInfo.InvariantCulture, wnewRichiesta.TID)
@@ -356,7 +374,9 @@ Module Modulo_NeutrinoHD
 
             End If
         End While
-        xrReader.Close()
+        Finally
+            xrReader.Close()
+        End Try
         xrReader = Nothing
 
     End Sub
@@ -1050,14 +1070,13 @@ Module Modulo_NeutrinoHD
             End If
             If tb4.tb_ch Is Nothing Then
 
-                If tb4.tb_pr.idBrodcaster = 9999 Then
+                If tb4.tb_pr.idBrodcaster = 9999 AndAlso w_tb_ListaCanaliGenerali.Exists(Function(f) f.url = tb4.tb_pr.url) Then
                     Dim n_recordP As New ListaPreferiti
                     wCountFavoriteC += 1
                     n_recordP.IDBouquet = wCountFavoriteS
                     n_recordP.IDPreferiti = wCountFavoriteC
-                    ' Find returns Nothing when no web TV channel has this URL, and reading `.id`
-                    ' then throws. Every URL entry in the user bouquets therefore needs a matching
-                    ' entry from webtv.xml.
+                    ' A URL entry with no web TV channel of the same URL is skipped by the test
+                    ' above, so Find always returns a channel here.
                     n_recordP.idChannel = w_tb_ListaCanaliGenerali.Find(Function(f) f.url = tb4.tb_pr.url).id
                     n_recordP.satPos = 9999
                     n_recordP.NomeSatellite = "IPTV"
