@@ -51,6 +51,7 @@ Module Modulo_Spark
                     xml.Read()
                 Catch
                     xml.Close()
+                    reader.Close()
                     Return False
                 End Try
 
@@ -176,6 +177,7 @@ Module Modulo_Spark
                     xml.Read()
                 Catch
                     xml.Close()
+                    reader.Close()
                     Return False
                 End Try
 
@@ -263,6 +265,7 @@ Module Modulo_Spark
 					xml.Read()
 				Catch
 					xml.Close()
+					reader.Close()
 					Return False
 				End Try
 
@@ -1425,13 +1428,13 @@ Module Modulo_Spark
 			' and 32 radio bouquets are kept. Each kept header resets its channel count.
 			If emp.FavoriteType = -1 And emp.CanaleName = "" Then
 				If emp.TypeBouquet = 0 Then
-					If w_Fav_Tv > 32 Then Continue For
+					If w_Fav_Tv > 32 Then w_Ch_Tv = 300 : Continue For
 					w_Fav_Tv += 1
 
 					w_Ch_Tv = 0
 					w_tb_ListaPreferiti.Add(emp)
 				Else
-					If w_Fav_Radio > 32 Then Continue For
+					If w_Fav_Radio > 32 Then w_Ch_Radio = 300 : Continue For
 					w_Fav_Radio += 1
 
 					w_Ch_Radio = 0
@@ -1484,7 +1487,7 @@ Module Modulo_Spark
 					From emp In w_tb_ListaPreferiti Where emp.TypeBouquet = 0 Select emp.idChannel)
 
 		Dim xNoDeleteRadio = (From cust In xAllCh Where cust.radio Or cust.TV Select cust.id).Intersect(
-					From emp In w_tb_ListaPreferiti Where emp.TypeBouquet = 1 Select emp.idChannel)
+					From emp In w_tb_ListaPreferiti Where emp.TypeBouquet = 1 Select emp.idChannel).Except(xNoDeleteTV)
 
 		' These are channels in no favourite. They are added only after all favourite channels, up
 		' to the caps below.
@@ -1600,7 +1603,13 @@ Module Modulo_Spark
 		' value 2 with a comma. The copy is always written, but it is opened only when a
 		' replacement happened. The caller owns the returned reader and must close it.
 		Dim MyFile As New FileStream(filepath, FileMode.Open)
-		Dim Elenco As New FileStream(Windows.Forms.Application.StartupPath & "\file.tmp", FileMode.Create)
+		Dim Elenco As FileStream
+		Try
+			Elenco = New FileStream(Windows.Forms.Application.StartupPath & "\file.tmp", FileMode.Create)
+		Catch
+			MyFile.Close()
+			Throw
+		End Try
 
 		Dim w_CorrettoHex As Boolean = False
 
