@@ -22,6 +22,7 @@ Public Class Telnet_Class
             risp = risp + "Telnet connection " + server.ToString + vbCrLf
         Catch
             risp = risp + "Telnet error connection " + server.ToString + vbCrLf
+            oTCP.Close()
             Return False
         End Try
         oTCPStream = oTCP.GetStream()
@@ -51,8 +52,8 @@ Public Class Telnet_Class
     Private Function ReadData() As String
         System.Threading.Thread.Sleep(300)
         ReDim bytReading(oTCP.ReceiveBufferSize)
-        oTCPStream.Read(bytReading, 0, oTCP.ReceiveBufferSize)
-        Dim value As String = Trim(Encoding.ASCII.GetString(bytReading))
+        Dim count As Integer = oTCPStream.Read(bytReading, 0, oTCP.ReceiveBufferSize)
+        Dim value As String = Trim(Encoding.ASCII.GetString(bytReading, 0, count))
         ReadData = CleanDisplay(value)
     End Function
 
