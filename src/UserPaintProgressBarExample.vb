@@ -14,19 +14,19 @@ Public Class UserPaintProgressBarExample
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         ' Find out the width, height, and adjusted width of 
         ' the progress bar. 
-        Dim W As Integer = e.ClipRectangle.Width
-        Dim H As Integer = e.ClipRectangle.Height
+        Dim W As Integer = ClientRectangle.Width
+        Dim H As Integer = ClientRectangle.Height
         Dim AdjWidth As Integer
 
         Dim Margin As Integer = 1
         Dim VertMargin As Integer = 2
-        ' Nothing is drawn when the clip area is no wider than both margins or no taller than both
+        ' Nothing is drawn when the client area is no wider than both margins or no taller than both
         ' vertical margins.
         If W > (2 * Margin) AndAlso (H > (2 * VertMargin)) Then
             ' Calculate the width of the progress bar. 
             Dim m As Double
             m = Maximum
-            ' Width follows the clip rectangle: W=200, Value=50, Maximum=100 gives 200*0.5-2 = 98.
+            ' Width follows the client rectangle: W=200, Value=50, Maximum=100 gives 200*0.5-2 = 98.
             AdjWidth = CInt((W * (Value / m)) - (2 * Margin))
 
             ' Adjust H for the margin. 
