@@ -7,6 +7,7 @@ Partial Public Class eSettings
     Inherits System.Windows.Forms.Form
 
     Const HTTOP As Integer = 12
+    Private rowFont As Font
 
     Private Function olvPosSatDelegate(ByVal rowObject As Object) As Object
         If rowObject Is Nothing Then Return ""
@@ -92,7 +93,8 @@ Partial Public Class eSettings
                 e.Item.ForeColor = Color.Blue
             End If
         End If
-        e.Item.Font = New Font(pfc.Families(0), 10)
+        If rowFont Is Nothing Then rowFont = New Font(pfc.Families(0), 10)
+        e.Item.Font = rowFont
     End Sub
 
     Private Sub olvListaBouquet_ModelCanDrop(sender As Object, e As ModelDropEventArgs) Handles olvListaBouquet.ModelCanDrop
@@ -124,8 +126,8 @@ Partial Public Class eSettings
                     tb_ListaPreferiti.InsertRange(newIndexDrop, indicePref)
                 Else
                     newIndexDrop = tb_ListaPreferiti.FindLastIndex(Function(k) k.IDBouquet = pos_ListaBouquet) + 1 + num_insert
-                    ' Each later bouquet dropped below the target is placed one step further on.
-                    num_insert += 1
+                    ' Each later bouquet dropped below the target is placed after the entries already inserted.
+                    num_insert += indicePref.Count
                     tb_ListaPreferiti.InsertRange(newIndexDrop, indicePref)
                 End If
             Next
