@@ -368,6 +368,7 @@ Partial Public Class eSettings
 
     Private Sub cmsListaCanali_Streaming_Click(sender As Object, e As EventArgs) Handles cmsListaCanali_Streaming.Click
         Dim riga As ListaCanali = OlvListaCanali.SelectedObject
+        If riga Is Nothing Then Exit Sub
         ' The VLC check comes before the player form is created. Without VLC only the message is
         ' shown and nothing else runs.
         If ControllaPresenzaVLC() = False Then
