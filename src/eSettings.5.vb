@@ -35,6 +35,7 @@ Partial Public Class eSettings
                     pos_ListaBouquet = olvListaBouquet.SelectedIndex
                 End If
             End With
+            frmInputBox.Dispose()
         End With
     End Sub
     ''' <summary>
@@ -42,7 +43,7 @@ Partial Public Class eSettings
     ''' after a single header line.
     ''' </summary>
     Private Sub cmsListaBouquet_Esporta_Click(sender As System.Object, e As System.EventArgs) Handles cmsListaBouquet_Esporta.Click
-        Dim outputFile As StreamWriter
+        Dim outputFile As StreamWriter = Nothing
         Dim saveFileDialog1 As New SaveFileDialog()
         saveFileDialog1.Filter = "eSettings+ import/export (*.dsc) |*.dsc;"
         Dim Righe As String
@@ -58,6 +59,7 @@ Partial Public Class eSettings
         ' begin.
         Application.DoEvents()
         Me.Cursor = Cursors.WaitCursor
+        Try
         ' False overwrites any existing file instead of appending to it.
         outputFile = My.Computer.FileSystem.OpenTextFileWriter(NomeFile, False)
         outputFile.WriteLine("eSettings+ - bouquet export")
@@ -78,7 +80,7 @@ Partial Public Class eSettings
                 ' the last, ends with "|".
                 Canale = cr.tb_pref.IDBouquet.ToString & "|"
                 Canale &= cr.tb_pref.IDPreferiti.ToString & "|"
-                Canale &= cr.tb_pref.idChannel.ToString & "|"
+                Canale &= If(cr.tb_chan Is Nothing, "-1", cr.tb_pref.idChannel.ToString) & "|"
                 Canale &= cr.tb_pref.satPos.ToString & "|"
                 ' Pipes in free-text names become spaces so a name cannot add columns to the line.
                 Canale &= Replace(cr.tb_pref.NomeSatellite, "|", " ") & "|"
@@ -88,8 +90,9 @@ Partial Public Class eSettings
                 Canale &= cr.tb_pref.SID.ToString & "|"
                 Canale &= cr.tb_pref.FavoriteType.ToString & "|"
                 ' Channel, tuning, stream and LNB fields are appended only when idChannel is not
-                ' -1, so those lines carry just the ten favourite fields.
-                If cr.tb_pref.idChannel <> -1 Then
+                ' -1 and the channel is found, else those lines carry just the ten favourite fields,
+                ' with -1 as the channel id of a favourite whose channel is gone.
+                If cr.tb_pref.idChannel <> -1 AndAlso cr.tb_chan IsNot Nothing Then
                     ' The satellite is matched on both position and name, and the LNB fields at
                     ' the end of the line come from that entry.
                     idxSatLista = tb_ListaSatelliti.FindIndex(Function(tb1) tb1.position = cr.tb_chan.satPos AndAlso tb1.SatName = cr.tb_chan.NomeSatellite)
@@ -169,9 +172,13 @@ Partial Public Class eSettings
                 outputFile.WriteLine(Canale)
             Next
         Next
-        Me.Cursor = Cursors.Default
-        outputFile.Close()
-        outputFile.Dispose()
+        Finally
+            Me.Cursor = Cursors.Default
+            If outputFile IsNot Nothing Then
+                outputFile.Close()
+                outputFile.Dispose()
+            End If
+        End Try
         Dim frmMessageBox = New frmMessageBox("Display", 2, msg033)
         frmMessageBox.ShowDialog()
         frmMessageBox.Dispose()
