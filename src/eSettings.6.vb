@@ -33,6 +33,7 @@ Partial Public Class eSettings
                 If NomeFileBouquet(0) <> "eSettings+ - bouquet export" Then
                     Dim frmeSetting_msg As New frmMessageBox("Display", 5, msg034)
                     frmeSetting_msg.ShowDialog()
+                    frmeSetting_msg.Dispose()
                     Me.Refresh()
                     Exit Sub
                 End If
@@ -261,6 +262,8 @@ Partial Public Class eSettings
                 Dim frmeSetting_msg As New frmMessageBox("Display", 5, msg034)
                 frmeSetting_msg.ShowDialog()
                 frmeSetting_msg.Dispose()
+            Finally
+                fread.Close()
             End Try
         End If
     End Sub
@@ -424,7 +427,7 @@ Partial Public Class eSettings
     End Sub
 
     Private Sub Form1_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_max_Click(sender As System.Object, e As System.EventArgs) Handles bt_max.Click
