@@ -307,7 +307,9 @@ Partial Public Class eSettings
         flag_numeri_canali_pref = regKey.GetValue("numerapreferiti")
         ' The Default value names a subkey whose Settings value is read here. CByte accepts only 0
         ' to 255.
-        s_Setting_Corrente = CByte(regKey.OpenSubKey(regKey.GetValue("Default").ToString).GetValue("Settings"))
+        Using subKeySetting As RegistryKey = regKey.OpenSubKey(regKey.GetValue("Default").ToString)
+            s_Setting_Corrente = CByte(subKeySetting.GetValue("Settings"))
+        End Using
 
         ImpostaProxy()
         ImpostaLingua()
