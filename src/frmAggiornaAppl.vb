@@ -56,6 +56,13 @@ Public Class frmAggiornaAppl
     End Sub
     Private Sub WC_DownloadFileCompleted(ByVal sender As System.Object, ByVal e As AsyncCompletedEventArgs) Handles WC.DownloadFileCompleted
         WC.Dispose()
+        If e.Cancelled OrElse e.Error IsNot Nothing Then
+            Me.Cursor = Cursors.Default
+            Dim msg As New frmMessageBox("Display", 5, msg039)
+            msg.ShowDialog()
+            msg.Dispose()
+            Exit Sub
+        End If
         If Directory.Exists(Path.GetTempPath & "eSettings+") Then
             Directory.Delete(Path.GetTempPath & "eSettings+", True)
         End If
@@ -67,8 +74,8 @@ Public Class frmAggiornaAppl
         Try
             SevenZip.SevenZipExtractor.SetLibraryPath(AppDomain.CurrentDomain.BaseDirectory & "7z.dll")
             Dim ext As New SevenZip.SevenZipExtractor(Path.GetTempPath & "update.zip")
-            ext.BeginExtractArchive(_archivePath)
             AddHandler ext.ExtractionFinished, AddressOf ext_ExtractionFinished
+            ext.BeginExtractArchive(_archivePath)
         Catch ex As Exception
             MessageBox.Show(String.Format("There's been a problem extracting that zip file.  {0}", ex.Message), "Error Extracting", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End Try
@@ -123,7 +130,7 @@ Public Class frmAggiornaAppl
         End If
     End Sub
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
     Private Sub ProgressBar1_Click(sender As System.Object, e As System.EventArgs) Handles ProgressBar1.Click
 
