@@ -78,10 +78,9 @@ Public Class frmAggiornaPID
                         If tb1.Audio_type = "" Or tb1.Audio_type = ";" Then tb1.Audio_type = PID_info.A_type
                         ''Codifica
                         If tb1.decodifica = "" Or tb1.decodifica = "NULL" Then tb1.decodifica = PID_info.Codifica
-                        ' Unlike the fields around it, the encryption flag is always overwritten
-                        ' whenever a published entry matches, even if the channel already had a
-                        ' value.
-                        tb1.criptato = If(PID_info.Codifica = "NULL", 0, 1)
+                        ' The encryption flag is set whenever a published entry matches, from the
+                        ' encoding kept above, so the two agree.
+                        tb1.criptato = If(tb1.decodifica = "NULL", 0, 1)
                         ''pmt
                         If tb1.PMTPID = 0 Or tb1.PMTPID = -1 Then tb1.PMTPID = PID_info.PMT
                         ''vpid
@@ -148,7 +147,7 @@ Public Class frmAggiornaPID
     End Sub
 
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
 
