@@ -43,6 +43,9 @@ Public Class frmAnalizer
             url_serv = "http://" + prof.GetValue("User").ToString + ":" + prof.GetValue("Password") + "@" + txtIP.Text + "/web/getservices"
 
             Try
+                ' The poll interval comes from txtmillsec, in milliseconds, which a profile change
+                ' sets to 1000.
+                Timer1.Interval = "0" & txtmillsec.Text
                 ' The tree is rebuilt on every start with a single "Decoder" root holding the
                 ' bouquets.
                 TreeView1.Nodes.Clear()
@@ -89,9 +92,6 @@ Public Class frmAnalizer
             txtIP.ReadOnly = True
             txtmillsec.ReadOnly = True
             btAvvia.Text = CercaTraduzione("ferma", s_Lingua)
-            ' The poll interval comes from txtmillsec, in milliseconds, which a profile change
-            ' sets to 1000.
-            Timer1.Interval = "0" & txtmillsec.Text
             Timer1.Start()
         Else
             btAvvia.Text = CercaTraduzione("avvia", s_Lingua)
@@ -122,11 +122,20 @@ Public Class frmAnalizer
             ' A single child means only the empty placeholder added at start is there, so the
             ' bouquet's services are fetched only on the first expand.
             If e.Node.Nodes.Count = 1 Then
-                ' This URL carries no user and password, unlike the ones built in btAvvia_Click.
-                url_servs = "http://" + txtIP.Text + "/web/getservices?sRef=" + e.Node.Name
+                ' This URL carries the user and password, like the ones built in btAvvia_Click.
+                url_servs = "http://" + prof.GetValue("User").ToString + ":" + prof.GetValue("Password") + "@" + txtIP.Text + "/web/getservices?sRef=" + e.Node.Name
                 '' avvio della lettura del xml
                 m_xmld = New XmlDocument()
-                m_xmld.Load(url_servs)
+                Try
+                    m_xmld.Load(url_servs)
+                Catch ex As Exception
+                    e.Cancel = True
+                    Dim d As New frmMessageBox("Display", 5, msg023)
+                    d.ShowDialog()
+                    d.Dispose()
+                    Me.Refresh()
+                    Exit Sub
+                End Try
                 m_nodelist = m_xmld.SelectNodes("e2servicelist")
                 Dim e2subnode As String
                 Dim e2subnode1 As String
@@ -155,14 +164,21 @@ Public Class frmAnalizer
         ' nothing.
         If TreeView1.SelectedNode.Name.ToString() <> "" Then
             Dim MyUrlC As String
-            MyUrlC = "http://" + txtIP.Text + "/web/zap?sRef=" + TreeView1.SelectedNode.Name.ToString()
+            MyUrlC = "http://" + prof.GetValue("User").ToString + ":" + prof.GetValue("Password") + "@" + txtIP.Text + "/web/zap?sRef=" + TreeView1.SelectedNode.Name.ToString()
             TextBox5.Text = TreeView1.SelectedNode.Text
 
             '' avvio della lettura del xml
             m_xmld = New XmlDocument()
             ' Loading the zap URL is what makes the receiver switch channel. The reply is not
             ' read.
-            m_xmld.Load(MyUrlC)
+            Try
+                m_xmld.Load(MyUrlC)
+            Catch ex As Exception
+                Dim d As New frmMessageBox("Display", 5, msg023)
+                d.ShowDialog()
+                d.Dispose()
+                Me.Refresh()
+            End Try
 
         End If
     End Sub
@@ -173,7 +189,11 @@ Public Class frmAnalizer
     ''' </summary>
     Private Sub Timer1_Tick(sender As Object, e As System.EventArgs) Handles Timer1.Tick
         m_xmld = New XmlDocument()
-        m_xmld.Load(url_sign)
+        Try
+            m_xmld.Load(url_sign)
+        Catch ex As Exception
+            Exit Sub
+        End Try
         m_nodelist = m_xmld.SelectNodes("e2frontendstatus")
         Dim xmlnode
         For Each xmlnode In m_nodelist
@@ -266,7 +286,7 @@ Public Class frmAnalizer
         testo = Replace(testo, "&amp;", Chr(38))
         testo = Replace(testo, "&lt;", Chr(60))
         testo = Replace(testo, "&gt;", Chr(62))
-        testo = Replace(testo, "&nbsp;", Chr(20))
+        testo = Replace(testo, "&nbsp;", Chr(32))
         testo = Replace(testo, "&iexcl;", Chr(161))
         testo = Replace(testo, "&cent;", Chr(162))
         testo = Replace(testo, "&pound;", Chr(163))
@@ -278,8 +298,8 @@ Public Class frmAnalizer
         testo = Replace(testo, "&copy;", Chr(169))
         testo = Replace(testo, "&ordf;", Chr(170))
         testo = Replace(testo, "&laquo;", Chr(171))
-        testo = Replace(testo, "&not", Chr(172))
-        testo = Replace(testo, "&shy;" + Chr(9), "¬")
+        testo = Replace(testo, "&not;", Chr(172))
+        testo = Replace(testo, "&shy;", Chr(173))
         testo = Replace(testo, "&reg;", Chr(174))
         testo = Replace(testo, "&macr;", Chr(175))
         testo = Replace(testo, "&deg;", Chr(176))
@@ -391,6 +411,7 @@ Public Class frmAnalizer
         ' Found ignoring case: Mono lists the profile subkeys in lower case.
         cbProfilo.SelectedIndex = cbProfilo.FindStringExact(regKey.GetValue("Default").ToString)
         If s_profilo.Length <> 0 Then
+            If prof IsNot Nothing Then prof.Close()
             prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
         End If
     End Sub
@@ -398,6 +419,7 @@ Public Class frmAnalizer
     Private Sub cbProfilo_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cbProfilo.SelectedIndexChanged
         ' The profile key is opened read only. Only "Indirizzo" and "portaHTTP" (the web interface)
         ' are read here, while "User", "Password" and "CodSettings" are read in btAvvia_Click.
+        If prof IsNot Nothing Then prof.Close()
         prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
         txtIP.Text = prof.GetValue("Indirizzo").ToString & ":" & prof.GetValue("portaHTTP").ToString
         txtmillsec.Text = 1000
@@ -439,10 +461,11 @@ Public Class frmAnalizer
     ''' With no window border, a gray frame is drawn instead.
     ''' </summary>
     Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, System.Windows.Forms.ButtonBorderStyle.Solid)
+        System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, System.Windows.Forms.ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As System.Object, e As System.EventArgs) Handles bt_close.Click
+        My.Computer.Audio.Stop()
         Me.Cursor = Cursors.Default
         Me.Tag = Nothing
         ' The form is disposed instead of closed, so it cannot be shown again.
@@ -450,6 +473,7 @@ Public Class frmAnalizer
     End Sub
 
     Private Sub btChiudi_Click(sender As System.Object, e As System.EventArgs) Handles btChiudi.Click
+        My.Computer.Audio.Stop()
         Me.Cursor = Cursors.Default
         Me.Tag = Nothing
         Me.Dispose()
