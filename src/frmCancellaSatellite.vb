@@ -158,7 +158,7 @@ Public Class frmCancellaSatellite
     Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
 
         ' FormBorderStyle is None, so the gray line is painted here.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As Object, e As EventArgs) Handles bt_close.Click
