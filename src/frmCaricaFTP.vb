@@ -10,6 +10,7 @@ Public Class frmCaricaFTP
 
     Dim regKey As Microsoft.Win32.RegistryKey = Registry.CurrentUser.OpenSubKey("eSettings+", True)
     Dim prof As RegistryKey
+    Dim inCaricamento As Boolean
 
     Private Sub frmCaricaFTP_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim appsleft() As String
@@ -24,6 +25,7 @@ Public Class frmCaricaFTP
             Exit Sub
         End If
 
+        If prof IsNot Nothing Then prof.Close()
         prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
 
 
@@ -31,8 +33,13 @@ Public Class frmCaricaFTP
 
     Private Sub cbProfilo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbProfilo.SelectedIndexChanged
 
+        If prof IsNot Nothing Then prof.Close()
         prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
 
+    End Sub
+
+    Private Sub frmCaricaFTP_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If prof IsNot Nothing Then prof.Close()
     End Sub
 
 
@@ -47,6 +54,7 @@ Public Class frmCaricaFTP
     End Sub
     Private Sub btChiudi_Click(sender As Object, e As EventArgs) Handles btChiudi.Click
 
+        If inCaricamento Then Exit Sub
         Me.Cursor = Cursors.Default
         Me.Tag = "OFF"
         Me.Dispose()
@@ -75,6 +83,8 @@ Public Class frmCaricaFTP
 
     Private Sub btSalva_Click(sender As Object, e As EventArgs) Handles btSalva.Click
 
+        inCaricamento = True
+        Try
         s_Setting_Corrente = prof.GetValue("CodSettings")
 
         nomefileAperto = cbProfilo.SelectedItem
@@ -289,7 +299,7 @@ Public Class frmCaricaFTP
             End If
 
             lblinfo.Text = "ReadLameDB"
-            tsProgressBar1.Increment(2)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -299,7 +309,7 @@ Public Class frmCaricaFTP
             End If
 
             lblinfo.Text = "ReadBlacklist"
-            tsProgressBar1.Increment(3)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -309,7 +319,7 @@ Public Class frmCaricaFTP
             End If
 
             lblinfo.Text = "ReadBouquets"
-            tsProgressBar1.Increment(4)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -319,14 +329,14 @@ Public Class frmCaricaFTP
             End If
 
             lblinfo.Text = "Covert to generic"
-            tsProgressBar1.Increment(5)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
             E2_to_Generic("V4")
 
             lblinfo.Text = "Layout"
-            tsProgressBar1.Increment(6)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -500,7 +510,7 @@ Public Class frmCaricaFTP
             End If
 
             lblinfo.Text = "ReadLameDB5"
-            tsProgressBar1.Increment(2)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -510,7 +520,7 @@ Public Class frmCaricaFTP
             End If
 
             lblinfo.Text = "ReadBlacklist"
-            tsProgressBar1.Increment(3)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -520,7 +530,7 @@ Public Class frmCaricaFTP
             End If
 
             lblinfo.Text = "ReadBouquets"
-            tsProgressBar1.Increment(4)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -530,14 +540,14 @@ Public Class frmCaricaFTP
             End If
 
             lblinfo.Text = "Covert to generic"
-            tsProgressBar1.Increment(5)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
             E2_to_Generic("V5")
 
             lblinfo.Text = "Layout"
-            tsProgressBar1.Increment(6)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -649,35 +659,35 @@ Public Class frmCaricaFTP
             Call ReadSatellitesNeutrino(CStr(tempdir))
 
             lblinfo.Text = "ReadTerrestrial"
-            tsProgressBar1.Increment(2)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
             Call ReadTerrestrialNeutrino(CStr(tempdir))
 
             lblinfo.Text = "ReadServices"
-            tsProgressBar1.Increment(3)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
             Call ReadServicesNeutrino(CStr(tempdir))
 
             lblinfo.Text = "ReaduBouquets"
-            tsProgressBar1.Increment(4)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
             Call ReaduBouquetsNeutrino(CStr(tempdir))
 
             lblinfo.Text = "ReadBouquets"
-            tsProgressBar1.Increment(5)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
             Call ReadBouquetsNeutrino(CStr(tempdir))
 
             lblinfo.Text = "ReadWebTV"
-            tsProgressBar1.Increment(6)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -685,7 +695,7 @@ Public Class frmCaricaFTP
 
 
             lblinfo.Text = "Covert to generic"
-            tsProgressBar1.Increment(7)
+            tsProgressBar1.Increment(1)
             'Update UI.
             System.Windows.Forms.Application.DoEvents()
 
@@ -713,6 +723,10 @@ Public Class frmCaricaFTP
         End If
 
         Me.Dispose()
+
+        Finally
+            inCaricamento = False
+        End Try
 
     End Sub
 
@@ -762,11 +776,12 @@ Public Class frmCaricaFTP
 
     Private Sub Form1_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
 
     End Sub
 
     Private Sub bt_close_Click(sender As Object, e As EventArgs) Handles bt_close.Click
+        If inCaricamento Then Exit Sub
         Me.Cursor = Cursors.Default
         Me.Tag = Nothing
         Me.Dispose()
