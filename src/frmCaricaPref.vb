@@ -25,7 +25,7 @@ Public Class frmCaricaPref
       If wCarica.Tag <> Nothing Then
          wPath = wCarica.typeSoloPath & "\sat.xml"
          Dim wRighe As String = ""
-         Dim Reader As Xml.XmlReader = Xml.XmlReader.Create(New IO.StreamReader(wPath, System.Text.Encoding.GetEncoding("UTF-8")))
+         Dim Reader As Xml.XmlReader = Xml.XmlReader.Create(New IO.StreamReader(wPath, System.Text.Encoding.GetEncoding("UTF-8")), New Xml.XmlReaderSettings With {.CloseInput = True})
          While Not Reader.EOF
             ' A malformed file closes the reader and leaves without a message, and this dialog
             ' stays open with buffer_setting unchanged.
@@ -173,7 +173,7 @@ Public Class frmCaricaPref
    End Sub
 
    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-      ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+      ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
    End Sub
    Private Sub bt_close_Click(sender As Object, e As EventArgs) Handles bt_close.Click
       Cursor = Cursors.Default
