@@ -149,6 +149,8 @@ Public Class frmConfrontaFile
 
         tb_ListaSatelliti_B = New List(Of ListaSatelliti)(w_tb_ListaSatelliti)
 
+        tb_ListaSatelliti_A = New List(Of ListaSatelliti)(tb_ListaSatelliti)
+
         confronta()
 
 
@@ -288,10 +290,9 @@ Public Class frmConfrontaFile
         tot_mod = 0
 
         ' New ids continue past the highest in use: with ids up to 250, the first added service
-        ' gets 251 and the next 252. Max throws on an empty list, so both general lists need at
-        ' least one entry here.
-        Dim newId As Integer = (From tb In tb_ListaCanaliGenerali Select tb.id).Max + 1
-        Dim newSatId As Integer = (From tb In tb_ListaSatelliti Select tb.id).Max + 1
+        ' gets 251 and the next 252. An empty list counts as highest id 0.
+        Dim newId As Integer = (From tb In tb_ListaCanaliGenerali Select tb.id).DefaultIfEmpty().Max + 1
+        Dim newSatId As Integer = (From tb In tb_ListaSatelliti Select tb.id).DefaultIfEmpty().Max + 1
 
         ' Checked rows are the anonymous objects built in confronta, read late-bound by name, so
         ' renaming a field there breaks these reads only at run time.
@@ -450,7 +451,7 @@ Public Class frmConfrontaFile
     ''' designer keeps docked controls off it.
     ''' </summary>
     Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As Object, e As EventArgs) Handles bt_close.Click
