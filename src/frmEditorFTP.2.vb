@@ -6,6 +6,7 @@ Partial Public Class frmEditorFTP
 
     Private l_source As System.Collections.IList   ' the listview we are dragging from
     Private r_source As System.Collections.IList
+    Private rowFont As Font   ' font shared by the rows of both lists
 
     Public Sub CaricaDrive()
         'getAvailable logical drives and add them to listView 
@@ -192,7 +193,8 @@ Partial Public Class frmEditorFTP
     Private Sub Olvgriglie_FormatRow(ByVal sender As Object, ByVal e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvLOCAL.FormatRow, _
     olvREMOTE.FormatRow
 
-        e.Item.Font = New Font(pfc.Families(0), 10)
+        If rowFont Is Nothing Then rowFont = New Font(pfc.Families(0), 10)
+        e.Item.Font = rowFont
     End Sub
 
 
@@ -259,6 +261,7 @@ Partial Public Class frmEditorFTP
             ' CUShort throws unless the stored port is in the range 0 to 65535.
             rec_profili.Port = CUShort(oregKeyType.GetValue("PortaFTP"))
             tb_Setting.Add(rec_profili)
+            oregKeyType.Close()
             cntProfili += 1
         Next
         Dim cntComboProfilo As Integer = 0
@@ -289,7 +292,9 @@ Partial Public Class frmEditorFTP
     End Sub
 
     Public Function caricaTabellaExplorer(ByVal path As String)
-        olvLOCAL.SetObjects(WINListDirectory(path))
+        Dim lista As List(Of directoryWIN_FTP) = WINListDirectory(path)
+        If lista Is Nothing Then Return Nothing
+        olvLOCAL.SetObjects(lista)
         olvLOCAL.Refresh()
         ' txtInfoLocal holds the current local folder. The drop, refresh and upload handlers read
         ' it back as the working path.
@@ -400,6 +405,9 @@ Partial Public Class frmEditorFTP
             Return _dir
 
         Catch excpt As System.Exception
+            Dim msgErr As New frmMessageBox("display", 2, excpt.Message)
+            msgErr.ShowDialog()
+            msgErr.Dispose()
         End Try
 
     End Function
@@ -512,7 +520,7 @@ Partial Public Class frmEditorFTP
 
             ' The download dialog works from the rows selected in the remote list, not from
             ' r_source.
-            If olvREMOTE.SelectedObjects Is Nothing Then Return
+            If olvREMOTE.SelectedObjects.Count = 0 Then Return
 
             Me.Cursor = Cursors.WaitCursor
             ' This form's status handler is detached while the modal download dialog shares the
@@ -528,6 +536,7 @@ Partial Public Class frmEditorFTP
                 .path_local = path_target
 
                 .ShowDialog()
+                .Dispose()
 
             End With
 
