@@ -23,6 +23,7 @@ Public Class frmEditorFTP_Download
     Dim startTimeDownload As DateTime
     Dim tb_file_download As New List(Of file_trasf_Ftp)
     Dim info_download_Progress As New trasf_Ftp_progress
+    Dim lockProgress As New Object
 #End Region
 
 
@@ -216,31 +217,32 @@ Public Class frmEditorFTP_Download
                         Return myerr
 
                     End If
-                    ' The write length comes from the listed size, not from the bytes read. For
-                    ' size 20000 the third write is 20000 - 16384 = 3616 bytes. A zero-size file
+                    ' The write length is the byte count returned by the read. A zero-size file
                     ' still does one read and writes 0 bytes, because Loop Until is tested after
                     ' the body.
-                    outStream.Write(DataBuffer, 0, If(size - datarecieved <= BUFFERSIZE, size - datarecieved, BUFFERSIZE))
+                    outStream.Write(DataBuffer, 0, total)
                     Application.DoEvents()
 
                     info_download_Progress.infoTotByte = size
-                    ' This grows by a full buffer each time, so after the last read it can pass
-                    ' size (24576 for 20000). The next lines clamp it to the stream length.
-                    datarecieved = datarecieved + DataBuffer.Length
-                    info_download_Progress.infoProgByte = If(datarecieved > outStream.Length, outStream.Length, datarecieved)
+                    ' This grows by the bytes actually read. The next line caps it at the listed
+                    ' size for the progress bar.
+                    datarecieved = datarecieved + total
+                    info_download_Progress.infoProgByte = If(datarecieved > size, size, datarecieved)
 
 
 
-                    ' On the last chunk this adds only the real bytes: 8192 - (24576 - 20000) =
-                    ' 3616.
-                    info_download_Progress.infoProgByteSecondo += If(datarecieved > outStream.Length, BUFFERSIZE - (datarecieved - outStream.Length), BUFFERSIZE)
-                    info_download_Progress.infoByteTrasferiti += If(datarecieved > outStream.Length, BUFFERSIZE - (datarecieved - outStream.Length), BUFFERSIZE)
+                    ' Each pass adds only the bytes actually read.
+                    SyncLock lockProgress
+                        info_download_Progress.infoProgByteSecondo += total
+                        info_download_Progress.infoByteTrasferiti += total
+                    End SyncLock
                     ' Abs is needed because start minus now is negative.
                     info_download_Progress.infoTempoTrascorso = Math.Abs(startTimeDownload.Subtract(Date.Now).TotalSeconds)
-                Loop Until datarecieved >= size
+                Loop Until total = 0
 
 
                 InternetCloseHandle(hRemoteFile)
+                hRemoteFile = 0
 
                 If bwDownload.CancellationPending = True Then
 
@@ -255,7 +257,7 @@ Public Class frmEditorFTP_Download
         Catch ex As Exception
 
             InternetCloseHandle(hRemoteFile)
-            Exit Function
+            Return ex.Message
         End Try
         InternetCloseHandle(hRemoteFile)
         Return ""
@@ -285,6 +287,7 @@ Public Class frmEditorFTP_Download
         lblFileDestinazione.Text = info_download_Progress.infoFileDestinazione
         lblFileOrigine.Text = info_download_Progress.infoFileOrigine
 
+        SyncLock lockProgress
         lblVelocita.Text = GetFileSize(info_download_Progress.infoProgByteSecondo) & "/s"
         lblByteTrasferiti.Text = GetFileSize(info_download_Progress.infoByteTrasferiti)
         lblTempoTrascorso.Text = System.TimeSpan.FromSeconds(info_download_Progress.infoTempoTrascorso).ToString("hh\:mm\:ss")
@@ -298,6 +301,7 @@ Public Class frmEditorFTP_Download
         ' per-tick count reads as bytes per second.
         info_download_Progress.infoProgByteSecondo = 0
         info_download_Progress.infoByteTrasferitiPrec = info_download_Progress.infoByteTrasferiti
+        End SyncLock
 
         Application.DoEvents()
 
@@ -393,7 +397,7 @@ Public Class frmEditorFTP_Download
 
     Private Sub Form1_Paint(ByVal sender As Object, _
      ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
 End Class
