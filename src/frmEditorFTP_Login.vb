@@ -60,12 +60,15 @@ Public Class frmEditorFTP_Login
                 btEdit.Visible = False
             End If
         Catch ex As Exception
-
+            Dim frm As New frmMessageBox("Display", CInt(e_messageType.errore), ex.Message)
+            frm.ShowDialog()
+            frm.Dispose()
         End Try
 
     End Sub
 
     Private Sub lbProfili_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lbProfili.SelectedIndexChanged
+        If lbProfili.SelectedIndex < 0 Then Exit Sub
         indice = lbProfili.SelectedIndex - 1
         If indice = -1 Then
             txtProfilo.Text = "Nuovo profilo"
@@ -164,6 +167,7 @@ Public Class frmEditorFTP_Login
     Private Sub btPreferenze_Click(sender As Object, e As EventArgs) Handles btPreferenze.Click
         Dim preference As New frmEditorFTP_Preferenze
         preference.ShowDialog()
+        preference.Dispose()
     End Sub
 
 #End Region
@@ -192,7 +196,7 @@ Public Class frmEditorFTP_Login
         End If
     End Sub
     Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As Object, e As EventArgs)
