@@ -179,22 +179,23 @@ Public Class frmEditorFTP_Permessi
                             (If(chb_AW.CheckState = CheckState.Checked, "w", "-")) +
                             (If(chb_AX.CheckState = CheckState.Checked And chb_STICKY.CheckState = CheckState.Checked, "t", If(chb_AX.CheckState = CheckState.Unchecked And chb_STICKY.CheckState = CheckState.Checked, "T", If(chb_AX.CheckState = CheckState.Checked And chb_STICKY.CheckState = CheckState.Unchecked, "x", "-")))) 'RWXRWXRWX
         lblPermessi.Text = stringaPermessi
-        ' The leading "0" makes empty text convert to 0 rather than fail; "0755" becomes 755, so
-        ' the mode's digits are kept as a decimal integer.
-        valoreOttale = "0" & txtOttale.Text
+        ' The value is built from the same trimmed digits the boxes show, each cut to its three
+        ' bits; "0755" becomes 755, so the mode's digits are kept as a decimal integer.
+        valoreOttale = (d_special And 7) * 1000 + (d_user And 7) * 100 + (d_group And 7) * 10 + (d_other And 7)
     End Sub
 
     Private Sub btSalva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSalva.Click
         ' This switches off the cross-thread check for the whole process. DoWork depends on that,
-        ' because it reads chkRicorsivo and sets Me.Cursor from the worker thread.
+        ' because it reads chkRicorsivo from the worker thread.
         Control.CheckForIllegalCrossThreadCalls = False
+        If bwPermessi.IsBusy Then Exit Sub
         bwPermessi.RunWorkerAsync(tbdati.SelectedObjects)
     End Sub
 
     Private Sub bwPermessi_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwPermessi.DoWork
         Dim listapermessi As New List(Of file_trasf_Ftp)
         Dim msgErrore As String = ""
-        Me.Cursor = Cursors.WaitCursor
+        Me.Invoke(New MethodInvoker(Sub() Me.Cursor = Cursors.WaitCursor))
 
         For Each files In e.Argument
             Dim app As New file_trasf_Ftp
@@ -222,14 +223,16 @@ Public Class frmEditorFTP_Permessi
                 ' The first server error shows a message and ends the whole run, and the remaining
                 ' entries keep their old mode.
                 If msgErrore <> "" Then
-                    Dim ferr As New frmMessageBox("Display", 0, msgErrore)
-                    ferr.ShowDialog()
+                    Me.Invoke(New MethodInvoker(Sub()
+                                                    Dim ferr As New frmMessageBox("Display", 0, msgErrore)
+                                                    ferr.ShowDialog(Me)
+                                                End Sub))
                     e.Cancel = True
                     Exit Sub
                 End If
             End If
         Next
-        Me.Cursor = Cursors.Default
+        Me.Invoke(New MethodInvoker(Sub() Me.Cursor = Cursors.Default))
     End Sub
 
     Private Sub bwPermessi_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwPermessi.RunWorkerCompleted
@@ -238,8 +241,9 @@ Public Class frmEditorFTP_Permessi
     End Sub
 
     Private Sub btChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btChiudi.Click
-        If bwPermessi.IsBusy AndAlso bwPermessi.WorkerSupportsCancellation Then
+        If bwPermessi.IsBusy Then
             bwPermessi.CancelAsync()
+            Exit Sub
         End If
         Me.Dispose()
     End Sub
@@ -347,7 +351,7 @@ Public Class frmEditorFTP_Permessi
 
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
         ' The form has FormBorderStyle None, so the border is drawn here.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
