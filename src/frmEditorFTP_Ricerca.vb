@@ -8,6 +8,7 @@ Public Class frmEditorFTP_Ricerca
     Public wPath As String
     Dim tb_ris As New List(Of file_trasf_Ftp)
     Private info_progr As New info_progress
+    Private fontRiga As Font
 
     Private Sub frmEditorFTP_Ricerca_Load(sender As Object, e As EventArgs) Handles Me.Load
         txtPathDir.Text = wPath
@@ -18,7 +19,8 @@ Public Class frmEditorFTP_Ricerca
         olvRisultati.HeaderFormatStyle = stile
     End Sub
     Private Sub Olvgriglie_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvRisultati.FormatRow
-        e.Item.Font = New Font(pfc.Families(0), 10)
+        If fontRiga Is Nothing Then fontRiga = New Font(pfc.Families(0), 10)
+        e.Item.Font = fontRiga
 
     End Sub
     Private Sub btStart_Click(sender As Object, e As EventArgs) Handles btStart.Click
@@ -39,7 +41,7 @@ Public Class frmEditorFTP_Ricerca
         olvRisultati.Enabled = False
     End Sub
     Private Sub btStop_Click(sender As Object, e As EventArgs) Handles btStop.Click
-        btStart.Visible = True
+        btStart.Visible = Not bwRicerca.IsBusy
         btStop.Visible = False
         btChiudi.Enabled = True
         pbinfoEstraz.Visible = False
@@ -91,6 +93,7 @@ Public Class frmEditorFTP_Ricerca
     End Sub
 
     Private Sub olvRisultati_DoubleClick(sender As Object, e As EventArgs) Handles olvRisultati.DoubleClick
+        If olvRisultati.SelectedObject Is Nothing Then Return
         wPath = olvRisultati.SelectedObject.pathremote
         ' Keeps only the folder, e.g. "/dati/conf/a.ini" gives "/dati/conf"; a file at the root
         ' gives an empty string.
@@ -141,6 +144,6 @@ Public Class frmEditorFTP_Ricerca
     End Sub
 #End Region
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 End Class
