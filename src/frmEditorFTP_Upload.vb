@@ -31,6 +31,7 @@ Public Class frmEditorFTP_Upload
     End Sub
     Dim tb_file_update As New List(Of file_trasf_Ftp)
     Dim info_upload_Progress As New trasf_Ftp_progress
+    Private ReadOnly lockProgress As New Object
     Private Sub bwUpload_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwUpload.DoWork
         Dim data As DateTime = DateTime.Now
         tb_file_update.Clear()
@@ -107,8 +108,8 @@ Public Class frmEditorFTP_Upload
                 info_upload_Progress.infoProgByte = 0
                 info_upload_Progress.infoProgFile += 1
                 Dim result As String = FTPUploadFile(infotrasf.pathLocal, infotrasf.pathremote, infotrasf.size, e)
-                ' A non-empty result is the error text for a failed open, and it stops the whole
-                ' upload.
+                ' A non-empty result is the error text for a failed open or transfer, and it stops
+                ' the whole upload.
                 If Not result = "" Then
                     Dim frm As New frmMessageBox("display", 2, result)
                     frm.ShowDialog()
@@ -217,8 +218,10 @@ Public Class frmEditorFTP_Upload
                             info_upload_Progress.infoProgByte = If(TotBytes > fileStream.Length, fileStream.Length, TotBytes)
                             ' Only the bytes actually in the final chunk are counted toward speed
                             ' and total sent.
-                            info_upload_Progress.infoProgByteSecondo += If(TotBytes > fileStream.Length, BUFFERSIZE - (TotBytes - fileStream.Length), BUFFERSIZE)
-                            info_upload_Progress.infoByteTrasferiti += If(TotBytes > fileStream.Length, BUFFERSIZE - (TotBytes - fileStream.Length), BUFFERSIZE)
+                            SyncLock lockProgress
+                                info_upload_Progress.infoProgByteSecondo += If(TotBytes > fileStream.Length, BUFFERSIZE - (TotBytes - fileStream.Length), BUFFERSIZE)
+                                info_upload_Progress.infoByteTrasferiti += If(TotBytes > fileStream.Length, BUFFERSIZE - (TotBytes - fileStream.Length), BUFFERSIZE)
+                            End SyncLock
                             info_upload_Progress.infoTempoTrascorso = Math.Abs(startTimeDownload.Subtract(DateTime.Now).TotalSeconds)
 
                             ' The last chunk is shorter: for a 20,000-byte file TotBytes reaches
@@ -227,13 +230,15 @@ Public Class frmEditorFTP_Upload
                             ' by reference so the call gets the start of the buffer.
                             res = InternetWriteFile(hFile, fileBytes(0), If(TotBytes - fileStream.Length >= 0, BUFFERSIZE - (TotBytes - fileStream.Length), BUFFERSIZE), lastbyte)
                             If res = 0 Then
+                                Dim sErr As String = clientUpload.GetECode(Err.LastDllError)
                                 InternetCloseHandle(hFile)
-                                Exit Function
+                                Return sErr
                             End If
                         Loop While TotBytes < fileStream.Length
 
 
                         InternetCloseHandle(hFile)
+                        hFile = 0
                         If bwUpload.CancellationPending Then
                             e.Cancel = True
                             Exit Function
@@ -243,7 +248,7 @@ Public Class frmEditorFTP_Upload
                     End Using
                 Catch ex As Exception
                     InternetCloseHandle(hFile)
-                    Exit Function
+                    Return ex.Message
                 End Try
             End If
         End If
@@ -269,6 +274,7 @@ Public Class frmEditorFTP_Upload
         pbinfoEstraz.Visible = info_upload_Progress.infoEstrazione <> ""
         lblFileDestinazione.Text = info_upload_Progress.infoFileDestinazione
         lblFileOrigine.Text = info_upload_Progress.infoFileOrigine
+        SyncLock lockProgress
         lblVelocita.Text = GetFileSize(info_upload_Progress.infoProgByteSecondo) + "/s"
         lblByteTrasferiti.Text = GetFileSize(info_upload_Progress.infoByteTrasferiti)
         lblTempoTrascorso.Text = TimeSpan.FromSeconds(info_upload_Progress.infoTempoTrascorso).ToString("hh\:mm\:ss")
@@ -281,6 +287,7 @@ Public Class frmEditorFTP_Upload
         ' progress.
         info_upload_Progress.infoProgByteSecondo = 0
         info_upload_Progress.infoByteTrasferitiPrec = info_upload_Progress.infoByteTrasferiti
+        End SyncLock
         Application.DoEvents()
     End Sub
 
@@ -338,6 +345,6 @@ Public Class frmEditorFTP_Upload
 
     Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         ' The form has no border style, so a border is drawn by hand.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 End Class
