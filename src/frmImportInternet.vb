@@ -55,6 +55,7 @@ Public Class frmImportInternet
                 tabimport.Add(tabt)
             End If
         End While
+        xmlPrefissi.Close()
 
         Dim customHeaderStyle As New BrightIdeasSoftware.HeaderFormatStyle()
         customHeaderStyle.SetFont(New System.Drawing.Font(pfc.Families(0), 10))
@@ -193,8 +194,13 @@ Public Class frmImportInternet
 
     End Sub
 
+    Private fontRiga As System.Drawing.Font
+
     Private Sub olvListaServizi_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvListaServizi.FormatRow
-        e.Item.Font = New System.Drawing.Font(pfc.Families(0), e.Item.Font.Size)
+        If fontRiga Is Nothing Then
+            fontRiga = New System.Drawing.Font(pfc.Families(0), e.Item.Font.Size)
+        End If
+        e.Item.Font = fontRiga
 
     End Sub
 
@@ -281,10 +287,9 @@ Public Class frmImportInternet
                 ' At least 17 cells are required, because fields up to index 12 are read.
                 If listafr.Length > 16 Then
                     Dim supplier = NormalizzaSTR(EstraiTestoDaHTML("<td" & listafr(1).ToLower))
-                    ' The decimal point is swapped for a comma, and the String to Integer
-                    ' conversion then uses the current culture. With a comma decimal separator,
-                    ' "11766.5" reads as 11766.5 and is rounded to a whole number.
-                    Dim frequency As Integer = Replace(NormalizzaSTR(EstraiTestoDaHTML("<td" & listafr(3).ToLower)), ".", ",")
+                    ' The text is read with the invariant culture, so "11766.5" reads as 11766.5
+                    ' and is rounded to a whole number.
+                    Dim frequency As Integer = CInt(Double.Parse(NormalizzaSTR(EstraiTestoDaHTML("<td" & listafr(3).ToLower)), CultureInfo.InvariantCulture))
                     Dim polarization As String = NormalizzaSTR(EstraiTestoDaHTML("<td" & listafr(4).ToLower)).ToUpper
 
                     Dim sistema = NormalizzaSTR(EstraiTestoDaHTML("<td" & listafr(5).ToLower))
@@ -387,6 +392,7 @@ Public Class frmImportInternet
                                 ' The number of cells in a row decides its type: 12 is a data
                                 ' service, 13 or a radio.gif icon is radio, and 15 is TV. A TV row
                                 ' whose video cell contains "high" is HD (type 25).
+                                SID_Ch = 0
                                 Dim listafr3 As String() = Split(listafr2(K).ToUpper, "<TD ")
 
                                 'Dettaglio canale
@@ -497,11 +503,11 @@ Public Class frmImportInternet
                                         ' so the next pass starts on that numeric token. For
                                         ' example {"101","102","eng"} gives pids "101;102;" and
                                         ' langs ";eng;". Pairing then resumes from the new index.
-                                        For j = 0 To APID.Length - 2 Step 2
+                                        For j = 0 To APID.Length - 1 Step 2
                                             Dim Listaaudio As String() = Split(APID(j) & ":", ":")
 
                                             richiesta.Audio_pid &= Listaaudio(0) & ";"
-                                            If IsNumeric(APID(j + 1)) Then
+                                            If j + 1 >= APID.Length OrElse IsNumeric(APID(j + 1)) Then
                                                 richiesta.Audio_Lang &= ";"
                                                 j -= 1
                                             Else
@@ -943,11 +949,11 @@ Public Class frmImportInternet
                         aLang &= ";"
                         aType &= If(Listaaudio(1) = "", "MPEG2", "AC3") & ";"
                     Else
-                        For k = 0 To extraApid.Length - 2 Step 2
+                        For k = 0 To extraApid.Length - 1 Step 2
                             Dim Listaaudio As String() = Split(extraApid(k) & ":", ":")
 
                             aPID &= Listaaudio(0) & ";"
-                            If IsNumeric(extraApid(k + 1)) Then
+                            If k + 1 >= extraApid.Length OrElse IsNumeric(extraApid(k + 1)) Then
                                 aLang &= ";"
                                 k -= 1
                             Else
@@ -1007,11 +1013,11 @@ Public Class frmImportInternet
                             richiesta3.Audio_Lang &= ";"
                             richiesta3.Audio_type &= If(Listaaudio(1) = "", "MPEG2", "AC3") & ";"
                         Else
-                            For x = 0 To extraApid.Length - 2 Step 2
+                            For x = 0 To extraApid.Length - 1 Step 2
                                 Dim Listaaudio As String() = Split(extraApid(x) & ":", ":")
 
                                 richiesta3.Audio_pid &= Listaaudio(0) & ";"
-                                If IsNumeric(extraApid(x + 1)) Then
+                                If x + 1 >= extraApid.Length OrElse IsNumeric(extraApid(x + 1)) Then
                                     richiesta3.Audio_Lang &= ";"
                                     x -= 1
                                 Else
@@ -1254,13 +1260,17 @@ Public Class frmImportInternet
 
             ' prendo la risposta
             myWebResponse = myWebRequest.GetResponse()
+            Using myWebResponse
 
-            ' prendo la pagina
-            mystream = myWebResponse.GetResponseStream()
-            mySourceReader = New StreamReader(mystream)
+                ' prendo la pagina
+                mystream = myWebResponse.GetResponseStream()
+                mySourceReader = New StreamReader(mystream)
 
-            ' leggo il contenuto 
-            Return mySourceReader.ReadToEnd()
+                ' leggo il contenuto 
+                Using mySourceReader
+                    Return mySourceReader.ReadToEnd()
+                End Using
+            End Using
         Catch
             ' Every error returns this marker text, which the callers compare against. An empty
             ' page is not treated as a failure.
@@ -1428,7 +1438,7 @@ Public Class frmImportInternet
     Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' The form has no border style, so a gray line is drawn here. The form's Padding of 1
         ' keeps docked controls off that line.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
 
     End Sub
 
