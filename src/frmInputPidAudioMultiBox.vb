@@ -4,6 +4,7 @@ Public Class frmInputPidAudioMultiBox
     Public wLangAudio As String
     Private tb_PidAudio As New List(Of structurePidAudio)
     Dim flag_modificato As Boolean = False
+    Private rowFont As Drawing.Font
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -17,9 +18,9 @@ Public Class frmInputPidAudioMultiBox
         For i As Integer = 0 To FieldPid.Length - 2
             Dim itemplus As New structurePidAudio
             itemplus.LangAudio = FieldLang(i)
-            ' The round trip through CShort turns numeric text such as "007" into "7". Non-numeric
+            ' The round trip through CInt turns numeric text such as "007" into "7". Non-numeric
             ' text throws here.
-            itemplus.PidAudio = CStr(CShort(FieldPid(i)))
+            itemplus.PidAudio = CStr(CInt(FieldPid(i)))
             itemplus.TypeAudio = FieldType(i)
             tb_PidAudio.Add(itemplus)
         Next
@@ -57,10 +58,17 @@ Public Class frmInputPidAudioMultiBox
 
     Private Sub olvListaField_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvListaField.FormatRow
         ' Assumes exactly four columns, the hidden first one included.
-        CType(e.Item, ListViewItem).SubItems(0).Font = New Drawing.Font(pfc.Families(0), CType(e.Item, ListViewItem).Font.Size)
-        CType(e.Item, ListViewItem).SubItems(1).Font = New Drawing.Font(pfc.Families(0), CType(e.Item, ListViewItem).Font.Size)
-        CType(e.Item, ListViewItem).SubItems(2).Font = New Drawing.Font(pfc.Families(0), CType(e.Item, ListViewItem).Font.Size)
-        CType(e.Item, ListViewItem).SubItems(3).Font = New Drawing.Font(pfc.Families(0), CType(e.Item, ListViewItem).Font.Size)
+        Dim rowSize As Single = CType(e.Item, ListViewItem).Font.Size
+        If rowFont Is Nothing OrElse rowFont.Size <> rowSize Then rowFont = New Drawing.Font(pfc.Families(0), rowSize)
+        CType(e.Item, ListViewItem).SubItems(0).Font = rowFont
+        CType(e.Item, ListViewItem).SubItems(1).Font = rowFont
+        CType(e.Item, ListViewItem).SubItems(2).Font = rowFont
+        CType(e.Item, ListViewItem).SubItems(3).Font = rowFont
+    End Sub
+
+    Private Sub frmInputPidAudioMultiBox_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If rowFont IsNot Nothing Then rowFont.Dispose()
+        rowFont = Nothing
     End Sub
 
     Private Sub ObjectListView1_CellEditStarting(ByVal sender As Object, ByVal e As BrightIdeasSoftware.CellEditEventArgs) Handles olvListaField.CellEditStarting
@@ -225,7 +233,7 @@ Public Class frmInputPidAudioMultiBox
     End Sub
 
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As Object, e As EventArgs) Handles bt_close.Click
