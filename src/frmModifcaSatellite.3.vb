@@ -153,12 +153,41 @@ Partial Public Class frmModifcaSatellite
                             tbapp1.polarization = wPolarization_orig And
                             tbapp1.fec_inner = wFEC_orig
 
+            ' Numeric and boolean rows are converted before any entry is changed, so text that does
+            ' not convert leaves every record as it was.
+            Dim vFreq, vSymRateCh, vTID, vNID, vIsi, vPlsMode As Integer
+            Dim vSymRate, vPlsCode As Long
+            Dim vLnbPower As Byte
+            Dim vTone, vK22, vV12 As Boolean
+            Dim vLnbLow, vLnbHigh As UShort
+            Try
+                vFreq = CInt(ObjectListView1.Items(3).SubItems(2).Text)
+                vSymRate = CLng(ObjectListView1.Items(4).SubItems(2).Text)
+                vSymRateCh = CInt(ObjectListView1.Items(4).SubItems(2).Text)
+                vLnbPower = CByte(ObjectListView1.Items(12).SubItems(2).Text)
+                ' CBool accepts "True", "False" or numeric text. Any other text throws
+                ' InvalidCastException and stops the save before any row is changed.
+                vTone = CBool(ObjectListView1.Items(14).SubItems(2).Text)
+                vK22 = CBool(ObjectListView1.Items(15).SubItems(2).Text)
+                vV12 = CBool(ObjectListView1.Items(16).SubItems(2).Text)
+                vLnbLow = CUShort(ObjectListView1.Items(17).SubItems(2).Text)
+                vLnbHigh = CUShort(ObjectListView1.Items(18).SubItems(2).Text)
+                vTID = CInt(ObjectListView1.Items(19).SubItems(2).Text)
+                vNID = CInt(ObjectListView1.Items(20).SubItems(2).Text)
+                vIsi = CInt(ObjectListView1.Items(21).SubItems(2).Text)
+                vPlsCode = CLng(ObjectListView1.Items(22).SubItems(2).Text)
+                vPlsMode = CInt(ObjectListView1.Items(23).SubItems(2).Text)
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
+
             For Each tb As ListaSatelliti In queryLinq
 
                 ' Grid rows are read by fixed index, with the value in subitem 2. The row order
                 ' must stay in step with the layout loaded by CaricaTPPropertyGrid.
-                tb.frequency = CInt(ObjectListView1.Items(3).SubItems(2).Text)
-                tb.symbol_rate = CLng(ObjectListView1.Items(4).SubItems(2).Text)
+                tb.frequency = vFreq
+                tb.symbol_rate = vSymRate
 
                 tb.polarization = ObjectListView1.Items(5).SubItems(2).Text
                 tb.fec_inner = ObjectListView1.Items(6).SubItems(2).Text
@@ -167,21 +196,18 @@ Partial Public Class frmModifcaSatellite
                 tb.system = ObjectListView1.Items(9).SubItems(2).Text
                 tb.pilot = ObjectListView1.Items(10).SubItems(2).Text
                 tb.rolloff = ObjectListView1.Items(11).SubItems(2).Text
-                tb.lnb_power = CByte(ObjectListView1.Items(12).SubItems(2).Text)
+                tb.lnb_power = vLnbPower
                 tb.lnb_type = ObjectListView1.Items(13).SubItems(2).Text
-                ' CBool accepts "True", "False" or numeric text. Any other text throws
-                ' InvalidCastException and stops the save partway, leaving earlier rows already
-                ' changed.
-                tb.toneburst = CBool(ObjectListView1.Items(14).SubItems(2).Text)
-                tb.k22 = CBool(ObjectListView1.Items(15).SubItems(2).Text)
-                tb.v12 = CBool(ObjectListView1.Items(16).SubItems(2).Text)
-                tb.lnb_low = CUShort(ObjectListView1.Items(17).SubItems(2).Text)
-                tb.lnb_high = CUShort(ObjectListView1.Items(18).SubItems(2).Text)
-                tb.TID = CInt(ObjectListView1.Items(19).SubItems(2).Text)
-                tb.NID = CInt(ObjectListView1.Items(20).SubItems(2).Text)
-                tb.input_stream_id = CInt(ObjectListView1.Items(21).SubItems(2).Text)
-                tb.pls_code = CLng(ObjectListView1.Items(22).SubItems(2).Text)
-                tb.pls_mode = CInt(ObjectListView1.Items(23).SubItems(2).Text)
+                tb.toneburst = vTone
+                tb.k22 = vK22
+                tb.v12 = vV12
+                tb.lnb_low = vLnbLow
+                tb.lnb_high = vLnbHigh
+                tb.TID = vTID
+                tb.NID = vNID
+                tb.input_stream_id = vIsi
+                tb.pls_code = vPlsCode
+                tb.pls_mode = vPlsMode
 
             Next
 
@@ -198,8 +224,8 @@ Partial Public Class frmModifcaSatellite
             ' 21 to 23) are not copied here.
             For Each el In query2Linq
 
-                el.frequency = CInt(ObjectListView1.Items(3).SubItems(2).Text)
-                el.SymRate = CInt(ObjectListView1.Items(4).SubItems(2).Text)
+                el.frequency = vFreq
+                el.SymRate = vSymRateCh
 
                 el.Polarization = ObjectListView1.Items(5).SubItems(2).Text
                 el.FEC = ObjectListView1.Items(6).SubItems(2).Text
@@ -208,8 +234,8 @@ Partial Public Class frmModifcaSatellite
                 el.StandardTrasm = ObjectListView1.Items(9).SubItems(2).Text
                 el.pilot = ObjectListView1.Items(10).SubItems(2).Text
                 el.RollOff = ObjectListView1.Items(11).SubItems(2).Text
-                el.TID = CInt(ObjectListView1.Items(19).SubItems(2).Text)
-                el.NID = CInt(ObjectListView1.Items(20).SubItems(2).Text)
+                el.TID = vTID
+                el.NID = vNID
 
             Next
 
@@ -227,12 +253,23 @@ Partial Public Class frmModifcaSatellite
                             tbapp1.fec_inner = wFEC_orig
 
 
+            ' The frequency and MODD rows are converted before any entry is changed, so text that
+            ' does not convert leaves every record as it was.
+            Dim vFreq, vModd As Integer
+            Try
+                vFreq = CInt(ObjectListView1.Items(1).SubItems(2).Text)
+                vModd = CInt(ObjectListView1.Items(8).SubItems(2).Text)
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
+
             For Each tb As ListaSatelliti In queryLinq
 
                 ' In this layout, row 1 is the frequency and rows 2 to 9 hold bandwidth, code
                 ' rates, mode, guard interval, hierarchy, MODD and the FTA flag. There are no
                 ' symbol rate or polarization rows.
-                tb.frequency = CInt(ObjectListView1.Items(1).SubItems(2).Text)
+                tb.frequency = vFreq
 
                 tb.BandWidth = ObjectListView1.Items(2).SubItems(2).Text
                 tb.CodeRateHP = ObjectListView1.Items(3).SubItems(2).Text
@@ -240,7 +277,7 @@ Partial Public Class frmModifcaSatellite
                 tb.TrasmissionMode = ObjectListView1.Items(5).SubItems(2).Text
                 tb.GuardInterval = ObjectListView1.Items(6).SubItems(2).Text
                 tb.HierarchyInformation = ObjectListView1.Items(7).SubItems(2).Text
-                tb.MODD = CInt(ObjectListView1.Items(8).SubItems(2).Text)
+                tb.MODD = vModd
                 tb.TpFTAflag = ObjectListView1.Items(9).SubItems(2).Text
 
             Next
@@ -254,14 +291,14 @@ Partial Public Class frmModifcaSatellite
 
             For Each el In query2Linq
 
-                el.frequency = CInt(ObjectListView1.Items(1).SubItems(2).Text)
+                el.frequency = vFreq
                 el.BandWidth = ObjectListView1.Items(2).SubItems(2).Text
                 el.CodeRateHP = ObjectListView1.Items(3).SubItems(2).Text
                 el.CodeRateLP = ObjectListView1.Items(4).SubItems(2).Text
                 el.TrasmissionMode = ObjectListView1.Items(5).SubItems(2).Text
                 el.GuardInterval = ObjectListView1.Items(6).SubItems(2).Text
                 el.HierarchyInformation = ObjectListView1.Items(7).SubItems(2).Text
-                el.MODD = CInt(ObjectListView1.Items(8).SubItems(2).Text)
+                el.MODD = vModd
                 el.TpFTAflag = ObjectListView1.Items(9).SubItems(2).Text
 
             Next
@@ -280,10 +317,10 @@ Partial Public Class frmModifcaSatellite
             ' A bare satellite entry is stored with frequency 0 and flags 0.
             tbApp.frequency = 0
 
-            ' The new id is the largest existing id plus one, so ids 1, 4, 7 give 8. Max throws
-            ' InvalidOperationException if tb_ListaSatelliti is empty.
-            tbApp.id = tb_ListaSatelliti.Select(Function(tb As ListaSatelliti)(tb.id)). _
-                           Max() + 1
+            ' The new id is the largest existing id plus one, so ids 1, 4, 7 give 8, and 1 when
+            ' tb_ListaSatelliti is empty.
+            tbApp.id = If(tb_ListaSatelliti.Count = 0, 1, tb_ListaSatelliti.Select(Function(tb As ListaSatelliti)(tb.id)). _
+                           Max() + 1)
             tbApp.flags = 0
 
             tb_ListaSatelliti.Add(tbApp)
@@ -297,8 +334,8 @@ Partial Public Class frmModifcaSatellite
 
             Dim tbApp As New ListaSatelliti
 
-            tbApp.id = tb_ListaSatelliti.Select(Function(tb As ListaSatelliti)(tb.id)). _
-                          Max() + 1
+            tbApp.id = If(tb_ListaSatelliti.Count = 0, 1, tb_ListaSatelliti.Select(Function(tb As ListaSatelliti)(tb.id)). _
+                          Max() + 1)
 
             tbApp.SatName = ObjectListView1.Items(0).SubItems(2).Text
             tbApp.position = wPosSat
