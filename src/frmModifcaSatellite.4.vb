@@ -253,6 +253,7 @@ Partial Public Class frmModifcaSatellite
 		' The new transponder takes SatName and position from the selected node. Root and tp nodes
 		' both carry these members.
 		tbsat_orig = TreeListView1.SelectedObject
+		If tbsat_orig Is Nothing OrElse tbsat_orig.typenode = "ch" Then Exit Sub
 		wsatName_orig = tbsat_orig.SatName
 		wposSat_orig = tbsat_orig.position
 
