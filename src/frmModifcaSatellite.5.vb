@@ -154,6 +154,7 @@ Partial Public Class frmModifcaSatellite
                     rf.ShowDialog()
                     e.NewValue = rf.valore
                     lb.Text = rf.valore
+                    rf.Dispose()
                     e.Control = lb
                 End If
                 If modificato.tipo = TipoVal._string Then
