@@ -160,9 +160,9 @@ Partial Public Class frmModifcaSatellite
     End Sub
 
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ' The border is drawn around e.ClipRectangle, the area being repainted, rather than always
-        ' around the full client area.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ' The border is always drawn around the full client area, not around e.ClipRectangle,
+        ' the area being repainted.
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As System.Object, e As System.EventArgs) Handles bt_close.Click
