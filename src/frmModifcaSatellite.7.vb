@@ -31,14 +31,14 @@ Partial Public Class frmModifcaSatellite
         For Each r In re
             Dim Tpchiave = tb_ListaSatelliti.Find(Function(f) f.position = r.satPos And f.frequency = r.frequency _
                      And f.fec_inner = r.FEC And f.symbol_rate = r.SymRate And f.input_stream_id = r.input_stream_id _
-                     And f.pls_code = r.pls_code And f.pls_mode = r.pls_mode)
+                     And f.pls_code = r.pls_code And f.pls_mode = r.pls_mode And f.polarization = r.Polarization)
 
             If (Tpchiave Is Nothing) Then
                 'aggiungo 
                 aggiunti += 1
                 Dim T As New ListaSatelliti
                 With T
-                    .id = tb_ListaSatelliti.Select(Function(tb) tb.id).Max + 1
+                    .id = If(tb_ListaSatelliti.Count = 0, 1, tb_ListaSatelliti.Select(Function(tb) tb.id).Max + 1)
                     .SatName = r.NomeSatellite
                     .flags = 0
                     .position = r.satPos
