@@ -195,6 +195,7 @@ Public Class frmModificaCanale
             If msg.Risposta = True Then
                 btSalva_Click(sender, e)
             End If
+            msg.Dispose()
         End If
 
         Me.Cursor = Cursors.Default
@@ -372,6 +373,7 @@ Public Class frmModificaCanale
                     olvListaField.Items(18).SubItems(2).Text = ff.wPidAudio
                     olvListaField.Items(19).SubItems(2).Text = ff.wtypeAudio
                     olvListaField.Items(20).SubItems(2).Text = ff.wLangAudio
+                    ff.Dispose()
 
 
                     ' The label only shows the chosen value in place. Nothing is typed into it.
@@ -422,7 +424,7 @@ Public Class frmModificaCanale
                 tb_buff(28).valore = False
                 tb_buff(29).valore = True
                 tb_buff(30).valore = False
-                tb_buff(36).valore = If(tb_buff(21).valore = True, 25, 1)
+                tb_buff(36).valore = 2
 
             End If
             If sender.selectedindex = 0 Then
@@ -430,7 +432,7 @@ Public Class frmModificaCanale
                 olvListaField.Items(28).SubItems(2).Text = True
                 olvListaField.Items(29).SubItems(2).Text = False
                 olvListaField.Items(30).SubItems(2).Text = False
-                olvListaField.Items(36).SubItems(2).Text = If(tb_buff(21).valore = True, 25, 1)
+                olvListaField.Items(36).SubItems(2).Text = 1
                 tb_buff(21).valore = False
                 tb_buff(28).valore = True
                 tb_buff(29).valore = False
@@ -657,12 +659,19 @@ Public Class frmModificaCanale
 
     End Sub
 
+    Private fontRiga As Font
+
     Private Sub olvListaField_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvListaField.FormatRow
 
         ' All three cells use the first private font family and keep the item's size.
-        e.Item.SubItems(0).Font = New Font(pfc.Families(0), e.Item.Font.Size)
-        e.Item.SubItems(1).Font = New Font(pfc.Families(0), e.Item.Font.Size)
-        e.Item.SubItems(2).Font = New Font(pfc.Families(0), e.Item.Font.Size)
+        If fontRiga Is Nothing OrElse fontRiga.Size <> e.Item.Font.Size Then fontRiga = New Font(pfc.Families(0), e.Item.Font.Size)
+        e.Item.SubItems(0).Font = fontRiga
+        e.Item.SubItems(1).Font = fontRiga
+        e.Item.SubItems(2).Font = fontRiga
+    End Sub
+
+    Private Sub frmModificaCanale_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        fontRiga?.Dispose()
     End Sub
 
     ''' <summary>
@@ -698,7 +707,7 @@ Public Class frmModificaCanale
     ''' Draws a gray border, since the form has no border of its own.
     ''' </summary>
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_close.Click
