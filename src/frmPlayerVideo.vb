@@ -35,7 +35,7 @@ Public Class frmPlayerVideo
     End Sub
 
     Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
 #End Region
@@ -64,6 +64,7 @@ Public Class frmPlayerVideo
         If f.ConnessioneInternet = False Then
             Dim m As New frmMessageBox("Display", 2, msg024)
             m.ShowDialog()
+            m.Dispose()
             Refresh()
             Cursor = Cursors.Default
             Exit Sub
@@ -94,10 +95,10 @@ Public Class frmPlayerVideo
                 xmlnodlist = xmldocument.GetElementsByTagName("e2eventtitle")
                 ' Only the first event is shown. If the receiver returns none, this throws and the
                 ' catch shows msg022 without playing.
-                lblEpgTitolo.Text = xmlnodlist(0).ChildNodes.Item(0).InnerText.Trim
+                lblEpgTitolo.Text = xmlnodlist(0).InnerText.Trim
 
                 xmlnodlist = xmldocument.GetElementsByTagName("e2eventdescriptionextended")
-                lblEpgDescrizione.Text = xmlnodlist(0).ChildNodes.Item(0).InnerText.Trim
+                lblEpgDescrizione.Text = xmlnodlist(0).InnerText.Trim
 
                 ' The zap reply is loaded only so the request completes; its content is never
                 ' read.
@@ -117,6 +118,7 @@ Public Class frmPlayerVideo
         Catch ex As Exception
             Dim m As New frmMessageBox("Display", 2, msg022)
             m.ShowDialog()
+            m.Dispose()
             Refresh()
         End Try
 
@@ -150,8 +152,20 @@ Public Class frmPlayerVideo
     End Sub
 
     Private Sub cbProfilo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbProfilo.SelectedIndexChanged
+        If prof IsNot Nothing Then prof.Close()
         prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
+        If prof.GetValue("CodSettings") <> SettingType.Enigma2_V4 Then
+            Dim m As New frmMessageBox("Display", 5, msg053)
+            m.ShowDialog()
+            m.Dispose()
+            Refresh()
+            Exit Sub
+        End If
         PlayerVideoStreaming()
+    End Sub
+
+    Private Sub frmPlayerVideo_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If prof IsNot Nothing Then prof.Close()
     End Sub
 
 #End Region
