@@ -2,7 +2,7 @@ Public Class frmSelezionaFile
     'Aggiungere proprietà da passare al form
     Private m_Icona As Integer
     Private m_lista As System.Array
-    Private m_Risposta As String
+    Private m_Risposta As String = Boolean.FalseString
     Private m_fileSelect As String
 
     Public Property Icona() As Integer
@@ -147,7 +147,7 @@ Public Class frmSelezionaFile
         End If
     End Sub
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
     ''' <summary>
     ''' This close path sets neither Risposta nor fileSelect.
