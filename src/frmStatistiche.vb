@@ -10,7 +10,7 @@ Public Class frmStatistiche
         ' must match the AspectName of each designer column (for example "tot_canaleTV"), or that
         ' column shows nothing. A row with satPos 8888 is labelled "DVB-T". A channel can count in
         ' several columns: an encrypted HD TV row adds 1 to TV, encrypted, HD and total.
-        Dim dst = tb_ListaCanaliGenerali.OrderBy(Function(tb1) tb1.satPos).GroupBy(Function(tb1) New With {Key .gr1 = tb1.satPos, Key tb1.NomeSatellite}, Function(k, do1) New With {k.gr1, k.NomeSatellite, .NumCanaliTotali = do1}).Select(Function(f) New With {.NomeSatellite = If(f.NumCanaliTotali(0).satPos = 8888, "DVB-T", f.NumCanaliTotali(0).NomeSatellite), .tot_canaleTV = (f.NumCanaliTotali.Count(Function(f0) f0.TV)), .tot_canaleTVcod = (f.NumCanaliTotali.Count(Function(f0) f0.criptato)), .tot_canaleTVhd = (f.NumCanaliTotali.Count(Function(f0) f0.HD)), .tot_canaleTV4k = (f.NumCanaliTotali.Count(Function(f0) f0.u4K)), .tot_canaleRADIO = (f.NumCanaliTotali.Count(Function(f0) f0.radio)), .tot_canaleRADIOcod = (f.NumCanaliTotali.Count(Function(f0) f0.radio And f0.criptato)), .tot_canale = (f.NumCanaliTotali.Count)})
+        Dim dst = tb_ListaCanaliGenerali.OrderBy(Function(tb1) tb1.satPos).GroupBy(Function(tb1) New With {Key .gr1 = tb1.satPos, Key tb1.NomeSatellite}, Function(k, do1) New With {k.gr1, k.NomeSatellite, .NumCanaliTotali = do1}).Select(Function(f) New With {.NomeSatellite = If(f.NumCanaliTotali(0).satPos = 8888, "DVB-T", f.NumCanaliTotali(0).NomeSatellite), .tot_canaleTV = (f.NumCanaliTotali.Count(Function(f0) f0.TV)), .tot_canaleTVcod = (f.NumCanaliTotali.Count(Function(f0) f0.TV And f0.criptato)), .tot_canaleTVhd = (f.NumCanaliTotali.Count(Function(f0) f0.HD)), .tot_canaleTV4k = (f.NumCanaliTotali.Count(Function(f0) f0.u4K)), .tot_canaleRADIO = (f.NumCanaliTotali.Count(Function(f0) f0.radio)), .tot_canaleRADIOcod = (f.NumCanaliTotali.Count(Function(f0) f0.radio And f0.criptato)), .tot_canale = (f.NumCanaliTotali.Count)})
 
         Dim headerStyle = New HeaderFormatStyle()
         headerStyle.SetFont(New Font(pfc.Families(0), 10))
@@ -70,8 +70,15 @@ Public Class frmStatistiche
         sender.PrimarySortOrder = SortOrder.None
     End Sub
 
+    Private fontRighe As Font
+
+    Private Sub frmStatistiche_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If fontRighe IsNot Nothing Then fontRighe.Dispose()
+    End Sub
+
     Private Sub ObjectListView1_FormatRow(sender As Object, e As FormatRowEventArgs) Handles ObjectListView1.FormatRow
-        e.Item.Font = New Font(pfc.Families(0), e.Item.Font.Size)
+        If fontRighe Is Nothing Then fontRighe = New Font(pfc.Families(0), e.Item.Font.Size)
+        e.Item.Font = fontRighe
         If e.Item.SubItems(1).Text = "Tot canali" Then
             e.Item.ForeColor = Color.Red
             e.Item.SubItems(1).Text = "                  " & e.Item.SubItems(1).Text
@@ -121,7 +128,7 @@ Public Class frmStatistiche
 
     Private Sub Form1_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' The form has no border, so this paints a gray frame inside its 1-pixel padding.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As System.Object, e As System.EventArgs) Handles bt_close.Click
