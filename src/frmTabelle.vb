@@ -111,10 +111,12 @@ Public Class frmTabelle
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim F As New Form3
         F.ShowDialog()
+        F.Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim F As New Form2
         F.ShowDialog()
+        F.Dispose()
     End Sub
 End Class
