@@ -20,7 +20,8 @@ Public Class RichConsole
     End Sub
 
     Protected Overloads Overrides Function ProcessCmdKey(ByRef m As Message, ByVal keyData As Keys) As Boolean
-        If (keyData = Keys.Back OrElse keyData = Keys.Left) AndAlso InputStart = Me.SelectionStart Then Return True
+        If (keyData = Keys.Back AndAlso Me.SelectionStart <= InputStart) OrElse (keyData = Keys.Left AndAlso InputStart = Me.SelectionStart) Then Return True
+        If keyData = Keys.Delete AndAlso Me.SelectionStart < InputStart Then Return True
         If keyData = Keys.Up OrElse keyData = Keys.Down Then Return True
 
         If keyData = Keys.Enter Then
