@@ -77,7 +77,7 @@ Partial Public Class frmEditorFTP
     End Sub
 
     Public Sub EliminaFileLOCAL()
-        If olvLOCAL.SelectedObjects Is Nothing Then Exit Sub
+        If olvLOCAL.SelectedObjects.Count = 0 Then Exit Sub
         Dim confirmButton = New frmMessageBox("Input", 2, msg055)
         confirmButton.ShowDialog()
         Me.Refresh()
@@ -161,7 +161,7 @@ Partial Public Class frmEditorFTP
     End Sub
 
     Public Sub UploadFile(ByVal pathDirDest As String)
-        If olvLOCAL.SelectedObjects Is Nothing Then Exit Sub
+        If olvLOCAL.SelectedObjects.Count = 0 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
 
         RemoveHandler client.ftpStatusChanged, AddressOf client_StatusChanged
@@ -378,7 +378,7 @@ Partial Public Class frmEditorFTP
             Else
                 path_remoto = txtInfoRemote.Text
             End If
-            If olvLOCAL.SelectedObjects Is Nothing Then Exit Sub
+            If olvLOCAL.SelectedObjects.Count = 0 Then Exit Sub
 
             Me.Cursor = Cursors.WaitCursor
             RemoveHandler client.ftpStatusChanged, AddressOf client_StatusChanged
@@ -467,7 +467,7 @@ Partial Public Class frmEditorFTP
     End Sub
 
     Private Sub tsmREMOTE_AttributiFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmREMOTE_AttributiFile.Click
-        If olvREMOTE.SelectedObjects Is Nothing Then Exit Sub
+        If olvREMOTE.SelectedObjects.Count = 0 Then Exit Sub
         Dim frm_app = New frmEditorFTP_Permessi With {.tbdati = olvREMOTE, .clientPermessi = client, .path_remote = txtInfoRemote.Text}
         frm_app.ShowDialog()
         frm_app.Dispose()

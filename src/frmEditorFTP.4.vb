@@ -129,7 +129,7 @@ Partial Public Class frmEditorFTP
     ' Elimina i file remoti selezionati
     '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
     Public Sub EliminaFileREMOTE()
-        If olvREMOTE.SelectedObjects IsNot Nothing Then
+        If olvREMOTE.SelectedObjects.Count > 0 Then
             ' msg055 is the confirmation text loaded by ImpostaLingua.
             Dim conferma As New frmMessageBox("Input", 2, msg055)
             conferma.ShowDialog()
@@ -152,7 +152,7 @@ Partial Public Class frmEditorFTP
     ' Scarica i file remoti selezionati nella cartella locale
     '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
     Public Sub downloadFile(ByVal pathDirDest As String)
-        If olvREMOTE.SelectedObjects IsNot Nothing Then
+        If olvREMOTE.SelectedObjects.Count > 0 Then
             Me.Cursor = Cursors.WaitCursor
             ' The status handler is detached while the download dialog owns the client, so its
             ' status events do not land in this form's log. It is re-attached once the dialog
