@@ -1016,7 +1016,7 @@ Public Class frmConfigura
 
     Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         ' Draws the gray outline a borderless form would otherwise lack.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As System.Object, e As System.EventArgs) Handles bt_close.Click

@@ -200,7 +200,7 @@ Partial Public Class frmEditorFTP
     '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
     Private Sub Form1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Draws the gray outline that a frameless form does not get from the system.
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
     '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
     ' Permette il bypass della procedura standard di windows,

@@ -48,7 +48,7 @@ Public Class frmInfo
 
     Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         'bordo grigio su ogni lato del Form
-        System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Gray, ButtonBorderStyle.Solid)
+        System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 
     Private Sub bt_close_Click(sender As Object, e As EventArgs) Handles bt_close.Click
