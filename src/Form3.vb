@@ -258,7 +258,7 @@ Public Class Form3
             strSave &= se.Servicetype.ToString & ":"
             strSave &= "0"
             strSave &= ",""" & se.NomeCanale & """"
-            If se.Provider IsNot String.Empty Then strSave &= ",p:" & se.Provider
+            If Not String.IsNullOrEmpty(se.Provider) Then strSave &= ",p:" & se.Provider
             If se.VideoPID <> -1 Then strSave &= ",c:00" & String.Format("{0:x4}", se.VideoPID).ToUpper
             If se.AudioPID <> -1 Then strSave &= ",c:01" & String.Format("{0:x4}", se.AudioPID).ToUpper
             If se.TeletextPID <> -1 Then strSave &= ",c:02" & String.Format("{0:x4}", se.TeletextPID).ToUpper
