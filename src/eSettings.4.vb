@@ -255,6 +255,7 @@ Partial Public Class eSettings
     Private Sub cmsListaPreferiti_Streaming_Click(sender As System.Object, e As System.EventArgs) Handles cmsListaPreferiti_Streaming.Click
 
         Dim rec = olvListaPreferiti.SelectedObject
+        If rec Is Nothing Then Exit Sub
         If ControllaPresenzaVLC() = False Then
             Dim f As New frmMessageBox("Display", 2, msg054)
             f.ShowDialog()
