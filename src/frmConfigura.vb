@@ -512,8 +512,11 @@ Public Class frmConfigura
     ''' <summary>
     ''' The default profile is found by its displayed name and shown in red.
     ''' </summary>
+    Private fontProfili As System.Drawing.Font
+
     Private Sub olvProfili_FormatRow(ByVal sender As Object, ByVal e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvProfili.FormatRow
-        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(0).Font = New System.Drawing.Font(pfc.Families(0), CType(e.Item, System.Windows.Forms.ListViewItem).Font.Size)
+        If fontProfili Is Nothing Then fontProfili = New System.Drawing.Font(pfc.Families(0), CType(e.Item, System.Windows.Forms.ListViewItem).Font.Size)
+        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(0).Font = fontProfili
 
         If CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(0).Text = riga_chiave.profDefault Then
 
@@ -1026,11 +1029,14 @@ Public Class frmConfigura
         Me.Dispose()
     End Sub
 
+    Private fontProfiliSetting As System.Drawing.Font
+
     Private Sub olvProfiliSetting_FormatRow(ByVal sender As Object, ByVal e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvProfiliSetting.FormatRow
         ' Cambia il font del controllo ObjectlistObject
-        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(0).Font = New System.Drawing.Font(pfc.Families(0), CType(e.Item, System.Windows.Forms.ListViewItem).Font.Size)
-        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(1).Font = New System.Drawing.Font(pfc.Families(0), CType(e.Item, System.Windows.Forms.ListViewItem).Font.Size)
-        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(2).Font = New System.Drawing.Font(pfc.Families(0), CType(e.Item, System.Windows.Forms.ListViewItem).Font.Size)
+        If fontProfiliSetting Is Nothing Then fontProfiliSetting = New System.Drawing.Font(pfc.Families(0), CType(e.Item, System.Windows.Forms.ListViewItem).Font.Size)
+        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(0).Font = fontProfiliSetting
+        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(1).Font = fontProfiliSetting
+        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(2).Font = fontProfiliSetting
     End Sub
 
 End Class

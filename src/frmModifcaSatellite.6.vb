@@ -172,25 +172,30 @@ Partial Public Class frmModifcaSatellite
         Me.Dispose()
     End Sub
 
+    Private fontRiga As System.Drawing.Font
+
     Private Sub ObjectListView1_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles ObjectListView1.FormatRow
 
         With CType(e.Item, ListViewItem)
             ' Each row needs at least three subitems, and pfc needs at least one font family, or
-            ' this indexing throws. A new Font is created for every subitem on every formatted
-            ' row.
-            .SubItems.Item(0).Font = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
+            ' this indexing throws. One Font is made for the first formatted row and kept.
+            If fontRiga Is Nothing Then fontRiga = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
+            .SubItems.Item(0).Font = fontRiga
 
-            .SubItems.Item(1).Font = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
-            .SubItems.Item(2).Font = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
+            .SubItems.Item(1).Font = fontRiga
+            .SubItems.Item(2).Font = fontRiga
 
         End With
 
     End Sub
 
+    Private fontAlbero As System.Drawing.Font
+
     Private Sub TreeListView1_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles TreeListView1.FormatRow
         With CType(e.Item, ListViewItem)
             ' Only the first column of the tree view gets the private font.
-            .SubItems.Item(0).Font = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
+            If fontAlbero Is Nothing Then fontAlbero = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
+            .SubItems.Item(0).Font = fontAlbero
         End With
     End Sub
 
