@@ -49,4 +49,32 @@ Public Class ConfrontaTests
         Assert.Equal(7, f.OlvListaCanali.Items.Count)
     End Sub
 
+    ''' <summary>The same with nothing loaded yet: every row is added, ids start at 1.</summary>
+    <Fact>
+    Public Sub ComparesWithAFolderWhenNothingIsLoaded()
+        Dim f = Programma.Principale
+        PulisciTabelleServizio()
+        Using d As New Dialogs
+            d.Messages(False)
+            ScegliCartella(d, CartellaE2())
+            ' Closed with Chiudi if Apply left it open (an error there is lost in BeginInvoke).
+            d.Answer(Of frmConfrontaFile)(
+                Sub(c) c.BeginInvoke(
+                    Sub()
+                        Try
+                            c.btDaFile.PerformClick()
+                            Application.RaiseIdle(EventArgs.Empty)
+                            c.cmsSelezionaServiziNonPresenti.PerformClick()
+                            Clic(c.btApplica)
+                        Finally
+                            If Not c.IsDisposed Then c.btChiudi.PerformClick()
+                        End Try
+                    End Sub))
+            Menu(f.MenuStrip1_Strumenti, f.MenuStrip1_Strumenti_Confronta)
+            Assert.Equal({Replace(Replace(Replace(Replace(msg050, "{", vbLf), "XXX", "0"), "YYY", "0"), "ZZZ", "6")}, d.Texts)
+        End Using
+        Assert.Equal({1, 2, 3, 4, 5, 6}, tb_ListaCanaliGenerali.Select(Function(c) c.id).OrderBy(Function(i) i))
+        Assert.Equal(6, f.OlvListaCanali.Items.Count)
+    End Sub
+
 End Class

@@ -83,6 +83,36 @@ Public Class FormatiTests
         Assert.Equal(prima, Liste())
     End Sub
 
+    ''' <summary>A dump whose only header is not "userdb" and has OFFSET 0 is refused, not walked forever.</summary>
+    <Fact>
+    Public Sub ALi3612DumpWithoutUserdbIsRefused()
+        Dim dump(&HFFFF) As Byte
+        Intestazione(dump, 0, 0, "boot", "M3612 prova")
+        ' Disposing the reader ends a walk that does not stop by itself.
+        Using lettore As New BinaryReader(New MemoryStream(dump))
+            Dim lettura = Task.Run(Function() leggiPosBloccoUSERDB(lettore, SettingType.ALi3612))
+            Assert.True(lettura.Wait(5000), "leggiPosBloccoUSERDB did not end")
+            Assert.False(lettura.Result)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A cable channel (no ALi transponder: satPos 7777 gets none) and its favourite are left out;
+    ''' a second conversion gives the same favourites.
+    ''' </summary>
+    <Fact>
+    Public Sub ALi3612LeavesOutAChannelWithNoTransponder()
+        Carica(Spark, SettingType.Spark)
+        Dim cavo As New ListaCanali With {.id = tb_ListaCanaliGenerali.Max(Function(c) c.id) + 1, .NomeCanale = "Cavo", .satPos = 7777, .frequency = 346000, .SymRate = 6900000, .TID = 1, .NID = 1, .SID = 1}
+        w_tb_ListaCanaliGenerali = tb_ListaCanaliGenerali.Append(cavo).ToList
+        w_tb_ListaPreferiti = tb_ListaPreferiti.Append(New ListaPreferiti With {.IDBouquet = 0, .idChannel = cavo.id, .CanaleName = "Cavo", .FavoriteType = 1}).ToList
+        w_tb_ListaSatelliti = tb_ListaSatelliti.ToList
+        Generic_to_ALi3612()
+        Generic_to_ALi3612()
+        Assert.Equal(tb_ListaCanaliGenerali.Count, w_tb_ALi3612_Ch.Count)
+        Assert.Equal(tb_ListaPreferiti.Where(Function(p) p.CanaleName <> "").Count, w_tb_ALi3612_Fav.Count)
+    End Sub
+
     ''' <summary>File > Leggi da file; file is the one picked in frmSelezionaFile. No message may come.</summary>
     Private Sub Carica(dir As String, tipo As Integer, Optional file As String = Nothing)
         Cartella(dir)

@@ -155,6 +155,27 @@ Public Class FtpEditorTests
     End Sub
 
     <Fact>
+    Public Sub DownloadTakesAllTheBytesOfAFileThatGrewAfterItWasListed()
+        Using s As New StandIns
+            Dim f = Editor(s)
+            Dim locale = Cartella()
+            Dim remoto = Path.Combine(s.FtpRoot, "cresce.bin")
+            Try
+                File.WriteAllBytes(remoto, {CByte(1)})
+                f.TsMenuRemote_Refresh.PerformClick()
+                File.Copy(Path.Combine(locale, "su", "sotto", "b.bin"), remoto, True)
+                f.caricaTabellaExplorer(locale)
+                Seleziona(f.olvREMOTE, "cresce.bin")
+                f.downloadFile(f.txtInfoLocal.Text)
+                Assert.Equal(File.ReadAllBytes(remoto), File.ReadAllBytes(Path.Combine(locale, "cresce.bin")))
+            Finally
+                f.Dispose()
+                Directory.Delete(locale, True)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DragAndDropUploadsDownloadsAndMoves()
         Using s As New StandIns
             Dim f = Editor(s)

@@ -351,6 +351,24 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub BouquetWithAFavouriteWhoseChannelIsGoneExportedAndImported()
+        Dim dsc = Path.Combine(cartella, "preferiti.dsc")
+        Using d = Risposte(), fd As New FileDialogs(dsc, dsc)
+            Dim f = Carica()
+            ' Das Erste HD is gone from the channels but still in Preferiti.
+            tb_ListaCanaliGenerali.RemoveAt(2)
+            f.olvListaBouquet.SelectedIndex = 0
+            f.cmsListaBouquet_Esporta.PerformClick()
+            Assert.Equal(5, File.ReadAllLines(dsc).Length)
+            Assert.Equal(msg033, d.Texts.Last)
+            Application.RaiseIdle(EventArgs.Empty)
+            f.cmsListaBouquet_Importa.PerformClick()
+            Assert.Equal({"Preferiti", "Radio", "Preferiti"}, Bouquet(f))
+            Assert.Equal(msg036, d.Texts.Last)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BouquetsReorderedByDrag()
         Using d = Risposte()
             Dim f = Carica()
@@ -375,6 +393,20 @@ Public Class MainWindowTests
             Assert.Equal({"Sport", "Radio", "Radio", "Preferiti", "Preferiti", "Preferiti", "Preferiti"}, tb_ListaPreferiti.Select(Function(p) p.BouquetName))
             Assert.Equal({0, 1, 1, 2, 2, 2, 2}, tb_ListaPreferiti.Select(Function(p) p.IDBouquet))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TwoBouquetsDraggedBelowAThirdKeepTheirFavouritesApart()
+        Dim f = Carica()
+        tb_ListaPreferiti.Add(Preferito(2, "Sport", 0, 6))
+        tb_ListaPreferiti.Add(Preferito(2, "Sport", 0, 7, tb_ListaCanaliGenerali(3)))
+        f.CaricaGrigliaCanali()
+        ' Preferiti (four entries) and Radio (two) below Sport.
+        f.olvListaBouquet.SelectedIndex = 0
+        f.olvListaBouquet.SelectedIndices.Add(1)
+        Rilascia(f.olvListaBouquet, f.olvListaBouquet, f.olvListaBouquet.SelectedObjects, 2, DropTargetLocation.BelowItem)
+        Assert.Equal({"Sport", "Sport", "Preferiti", "Preferiti", "Preferiti", "Preferiti", "Radio", "Radio"}, tb_ListaPreferiti.Select(Function(p) p.BouquetName))
+        Assert.Equal({"Sport", "Preferiti", "Radio"}, Bouquet(f))
     End Sub
 
     <Fact>

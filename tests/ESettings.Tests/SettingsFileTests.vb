@@ -117,6 +117,18 @@ Public Class SettingsFileTests
         Assert.Equal("ARD ZDF", tb_ListaCanaliGenerali.First(Function(c) c.NomeCanale = "ZDF HD").Provider)
     End Sub
 
+    ''' <summary>Without webtv.xml the URL entry of the user bouquet "Preferiti" has no channel: it is left out.</summary>
+    <Fact>
+    Public Sub NeutrinoAPI4LoadsWithoutWebTV()
+        Dim dir = Path.Combine(lavoro, "neutrino")
+        StandIns.CopyTree(Path.Combine(StandIns.DataDir, "neutrino"), dir)
+        File.Delete(Path.Combine(dir, "webtv.xml"))
+        Avvia()
+        Leggi(dir, 5)
+        Assert.Equal({"Preferiti", "HD"}, tb_ListaPreferiti.Select(Function(p) p.BouquetName).Distinct)
+        Assert.DoesNotContain(tb_ListaPreferiti, Function(p) p.CanaleName = "News Web")
+    End Sub
+
     ''' <summary>
     ''' Both dialogs' trees open on the saved folder, here named as its parent, and Documenti
     ''' opens them on the home folder: each walked from the root "/" down one level at a time.

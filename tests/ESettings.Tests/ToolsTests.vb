@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Reflection
 Imports Microsoft.Win32
 
@@ -63,6 +64,16 @@ Public Class ToolsTests
             Assert.Equal(2, f.current_sound)
             f.btAvvia.PerformClick()
             Assert.Equal({0, -1}, {f.ProgressBar2.Value, f.current_sound})
+            ' With the interval box empty, Avvia says it cannot start and leaves the form stopped.
+            Using d As New Dialogs
+                d.Messages(False)
+                f.txtmillsec.Text = ""
+                f.btAvvia.PerformClick()
+                Assert.Equal({msg023}, d.Texts)
+                Assert.False(f.Timer1.Enabled)
+                Assert.False(f.txtmillsec.ReadOnly)
+                Assert.Equal(CercaTraduzione("avvia", s_Lingua), f.btAvvia.Text)
+            End Using
         End Using
     End Sub
 
@@ -104,6 +115,21 @@ Public Class ToolsTests
                 Const rai1Url = "Rai 1 - http://127.0.0.1:8001/1:0:1:D49:1388:13E:820000:0:0:0"
                 Assert.Equal({rai1Url, "TG1", "90 90", "0", "90", rai1Url & " (paused)", "True"}, visto)
                 Assert.Contains("HTTP GET /web/zap?sRef=1:0:1:D49:1388:13E:820000:0:0:0 ", s.Log())
+
+                ' An event with an empty extended description still plays, with no msg022.
+                Dim epg = Path.Combine(s.HttpRoot, "web", "epgservice_sRef_1_0_1_D49_1388_13E_820000_0_0_0")
+                File.WriteAllText(epg, File.ReadAllText(epg).Replace("<e2eventdescriptionextended>News of the day.</e2eventdescriptionextended>", "<e2eventdescriptionextended/>"))
+                visto.Clear()
+                d.Messages(False).Answer(Of frmPlayerVideo)(
+                    Sub(p)
+                        visto.Add(p.AxVLCPlugin21.Text)
+                        ' Posted: a msg022 opened in the player's Load brings this answer before the Load ends.
+                        p.BeginInvoke(Sub() p.bt_close.PerformClick())
+                    End Sub)
+                Dim errore = Record.Exception(Sub() main.cmsListaCanali_Streaming.PerformClick())
+                Assert.Empty(d.Texts)
+                Assert.Equal({rai1Url}, visto)
+                Assert.Null(errore)
 
                 ' The favourites menu plays the favourite's channel; an IPTV channel plays its own URL.
                 Dim preferito = New With {.idchannel = 1, .NomeCanale = "Rai 1", .possat = "", .freq = "", .SID = &HD49, .idpreferiti = 1, .FavoriteType = 0,

@@ -70,7 +70,11 @@ Public Class WebTests
             Dim rai4 = tb_ListaCanaliGenerali.Single(Function(c) c.SID = 12003)
             Assert.Equal({"5201;5202;", "ITA;ENG;", "MPEG2;AC3;"}, {rai4.Audio_pid, rai4.Audio_Lang, rai4.Audio_type})
             Assert.Equal({5200, 5210, 5200}, {rai4.VPID, rai4.PMTPID, rai4.PCRPID})
-            Assert.Equal("0x0900", tb_ListaCanaliGenerali.Single(Function(c) c.SID = 12004).decodifica)
+            ' A frequency with decimals is rounded; two audio PIDs with no language both kept.
+            Dim sky = tb_ListaCanaliGenerali.Single(Function(c) c.SID = 12004)
+            Assert.Equal("0x0900", sky.decodifica)
+            Assert.Equal(11034000, sky.frequency)
+            Assert.Equal({"5301;5302;", ";;", "MPEG2;MPEG2;"}, {sky.Audio_pid, sky.Audio_Lang, sky.Audio_type})
         End Using
     End Sub
 
