@@ -657,7 +657,7 @@ Public Class Form1
             ' Rejects a new profile whose name is already in the list. XXX in msg045 is replaced
             ' by that name.
             If tb_Profili.Where(Function(tb1) tb1.Profilo = olvProfiliSetting.Items(ipg.Profilo).SubItems(2).Text).Count = 1 Then
-                Dim form As New frmMessageBox("Display", 4, Replace(msg045, "XXX", olvProfiliSetting.Items(ipg.Profilo).SubItems(2).Text))
+                Dim form As New frmMessageBox("Display", messageIcon.Errore, Replace(msg045, "XXX", olvProfiliSetting.Items(ipg.Profilo).SubItems(2).Text))
                 form.ShowDialog()
                 Me.Refresh()
                 Exit Sub

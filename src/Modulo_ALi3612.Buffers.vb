@@ -5,7 +5,7 @@ Partial Module Modulo_ALi3612
 
     Public Function Adeguamento_ALi3612() As Boolean
         'controllo se numero canali e prodotti < massimo ****************************************************
-        Dim miamsg As New frmMessageBox("Input", 2, Replace(Replace(Replace(Replace(Replace(msg031, "XXX", wtb_TipoSistema.First(Function(cc) cc.key = 2).Descrizione), "YYY", (32).ToString), "ZZZ", (300).ToString), "WWW", (6000).ToString), "{", vbLf))
+        Dim miamsg As New frmMessageBox("Input", messageIcon.info, Replace(Replace(Replace(Replace(Replace(msg031, "XXX", wtb_TipoSistema.First(Function(cc) cc.key = 2).Descrizione), "YYY", (32).ToString), "ZZZ", (300).ToString), "WWW", (6000).ToString), "{", vbLf))
         miamsg.ShowDialog()
         ' If the user declines, the lists are not touched and False is returned.
         If miamsg.Risposta = False Then Return False

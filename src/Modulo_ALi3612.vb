@@ -98,7 +98,7 @@ Partial Module Modulo_ALi3612
         tot_fav = 0
 
         If leggiPosBloccoUSERDB(binaryreader, tipoAli) = False Then
-            Dim fMsg As New frmMessageBox("Display", 5, Replace(msg028, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
+            Dim fMsg As New frmMessageBox("Display", messageIcon.Critical, Replace(msg028, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
             fMsg.ShowDialog()
             binaryreader.BaseStream.Flush()
             binaryreader.Close()
@@ -108,7 +108,7 @@ Partial Module Modulo_ALi3612
         wOffset = wOFFSET_userdb
         ' Offsets below 1 are rejected before any seek.
         If wOffset < 1 Then
-            Dim fMsg As New frmMessageBox("Display", 4, msg046)
+            Dim fMsg As New frmMessageBox("Display", messageIcon.Errore, msg046)
             fMsg.ShowDialog()
             fMsg.Dispose()
             Return False
@@ -140,7 +140,7 @@ Partial Module Modulo_ALi3612
             ' and ch nonzero a channel.
             If wch = 0 And wtp = 0 Then
                 If buffer_SAT(binaryreader, wcodice_ch, Blocco_START_userdb) = False Then
-                    Dim fMsg As New frmMessageBox("Display", 5, Replace(msg030, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
+                    Dim fMsg As New frmMessageBox("Display", messageIcon.Critical, Replace(msg030, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
                     fMsg.ShowDialog()
                     binaryreader.BaseStream.Flush()
                     binaryreader.Close()
@@ -152,7 +152,7 @@ Partial Module Modulo_ALi3612
 
             If wch = 0 And wtp <> 0 Then
                 If buffer_TP(binaryreader, wcodice_ch, Blocco_START_userdb) = False Then
-                    Dim fMsg As New frmMessageBox("Display", 5, Replace(msg030, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
+                    Dim fMsg As New frmMessageBox("Display", messageIcon.Critical, Replace(msg030, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
                     fMsg.ShowDialog()
                     binaryreader.BaseStream.Flush()
                     binaryreader.Close()
@@ -164,7 +164,7 @@ Partial Module Modulo_ALi3612
 
             If wch <> 0 Then
                 If buffer_Ch(binaryreader, wcodice_ch, Blocco_START_userdb) = False Then
-                    Dim fMsg As New frmMessageBox("Display", 5, Replace(msg030, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
+                    Dim fMsg As New frmMessageBox("Display", messageIcon.Critical, Replace(msg030, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
                     fMsg.ShowDialog()
                     binaryreader.BaseStream.Flush()
                     binaryreader.Close()
@@ -219,7 +219,7 @@ Partial Module Modulo_ALi3612
 
             End If
         Catch Ex As Exception
-            Dim fMsg As New frmMessageBox("Display", 5, Replace(msg030, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
+            Dim fMsg As New frmMessageBox("Display", messageIcon.Critical, Replace(msg030, "XXX", wtb_TipoSistema(tipoAli).Descrizione))
             fMsg.ShowDialog()
             binaryreader.BaseStream.Flush()
             binaryreader.Close()

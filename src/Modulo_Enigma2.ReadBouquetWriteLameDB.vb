@@ -147,7 +147,7 @@ Partial Module Modulo_Enigma2
             Next
             Return True
         Catch ex As Exception
-            Dim fm As New frmMessageBox("Display", 5, msg034 & vbLf & "file : blacklist" & " - " & Err.Description)
+            Dim fm As New frmMessageBox("Display", messageIcon.Critical, msg034 & vbLf & "file : blacklist" & " - " & Err.Description)
             fm.ShowDialog()
             Return False
         End Try

@@ -738,7 +738,7 @@ Partial Module Modulo_Enigma2
             Return True
 
         Catch ex As Exception
-            Dim _f As New frmMessageBox("Display", 5, msg034 & vbLf & "file : buoquet - " & Err.Description)
+            Dim _f As New frmMessageBox("Display", messageIcon.Critical, msg034 & vbLf & "file : buoquet - " & Err.Description)
             _f.ShowDialog()
             Return False
         End Try

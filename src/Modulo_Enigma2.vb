@@ -177,7 +177,7 @@ Partial Module Modulo_Enigma2
 
             ' Any conversion or XML error stops the whole read, and rows added before the failure
             ' stay in the list.
-            Dim dlg As New frmMessageBox("Display", 5, msg034 + ControlChars.Lf + "file : SATELLITE.XML - " + Err.Description)
+            Dim dlg As New frmMessageBox("Display", messageIcon.Critical, msg034 + ControlChars.Lf + "file : SATELLITE.XML - " + Err.Description)
             dlg.ShowDialog()
             myXml.Close()
             Return False

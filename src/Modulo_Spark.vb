@@ -149,7 +149,7 @@ Module Modulo_Spark
                 Return True
             End If
 
-            Dim frmMsg As New frmMessageBox("Display", 5, msg034 + vbLf + "file : " + wpath + " - " + Err.Description)
+            Dim frmMsg As New frmMessageBox("Display", messageIcon.Critical, msg034 + vbLf + "file : " + wpath + " - " + Err.Description)
             frmMsg.ShowDialog()
             Return False
         End Try
@@ -232,7 +232,7 @@ Module Modulo_Spark
             Return True
 
         Catch e As Exception
-            Dim frmMsg As New frmMessageBox("Display", 5, msg034 + vbLf + "file : " + wpath + " - " + Err.Description)
+            Dim frmMsg As New frmMessageBox("Display", messageIcon.Critical, msg034 + vbLf + "file : " + wpath + " - " + Err.Description)
             frmMsg.ShowDialog()
             Return False
         End Try
@@ -328,7 +328,7 @@ Module Modulo_Spark
 			Return True
 
 		Catch e As Exception
-			Dim frmMsg As New frmMessageBox("Display", 5, msg034 + vbLf + "file : " + wpath + " - " + Err.Description)
+			Dim frmMsg As New frmMessageBox("Display", messageIcon.Critical, msg034 + vbLf + "file : " + wpath + " - " + Err.Description)
 			frmMsg.ShowDialog()
 			Return False
 		End Try
@@ -1392,7 +1392,7 @@ Module Modulo_Spark
 
 		' Fills msg031's placeholders with the model name and the 32, 300 and 15000 limits, and
 		' turns "{" into line breaks. Declining returns False before any list is touched.
-		Dim altroMod As frmMessageBox = New frmMessageBox("Input", 2,
+		Dim altroMod As frmMessageBox = New frmMessageBox("Input", messageIcon.info,
 														  Replace(Replace(
 																	 Replace(Replace(
 																			 Replace(msg031, "XXX", "Spark/Spark2", 1,

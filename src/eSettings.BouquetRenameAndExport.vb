@@ -179,7 +179,7 @@ Partial Public Class eSettings
                 outputFile.Dispose()
             End If
         End Try
-        Dim frmMessageBox = New frmMessageBox("Display", 2, msg033)
+        Dim frmMessageBox = New frmMessageBox("Display", messageIcon.info, msg033)
         frmMessageBox.ShowDialog()
         frmMessageBox.Dispose()
         Me.Refresh()

@@ -77,7 +77,7 @@ Partial Public Class eSettings
     'PREFERITI - CANCELLA -----------------------
     Private Sub cmsListaPreferiti_CancellaPreferiti_Click(sender As System.Object, e As System.EventArgs) Handles cmsListaPreferiti_CancellaPreferiti.Click
         Dim Indexcanale As Integer = 0
-        Dim finput As New frmMessageBox("Input", 2, msg014)
+        Dim finput As New frmMessageBox("Input", messageIcon.info, msg014)
         finput.ShowDialog()
         Me.Refresh()
         If finput.Risposta = False Then Exit Sub
@@ -257,7 +257,7 @@ Partial Public Class eSettings
         Dim rec = olvListaPreferiti.SelectedObject
         If rec Is Nothing Then Exit Sub
         If ControllaPresenzaVLC() = False Then
-            Dim f As New frmMessageBox("Display", 2, msg054)
+            Dim f As New frmMessageBox("Display", messageIcon.info, msg054)
             f.ShowDialog()
             Exit Sub
         End If
@@ -300,7 +300,7 @@ Partial Public Class eSettings
         If limiti IsNot Nothing Then
             Dim perTipo As Boolean = s_Setting_Corrente = SettingType.Spark OrElse s_Setting_Corrente = SettingType.Spark2
             If olvListaBouquet.Objects.Cast(Of Object).Where(Function(b) Not perTipo OrElse b.typeBouquet = tipoB).Count >= limiti(0) Then
-                Dim f As New frmMessageBox("Display", 5, Replace(msg008, "XXX", limiti(0).ToString))
+                Dim f As New frmMessageBox("Display", messageIcon.Critical, Replace(msg008, "XXX", limiti(0).ToString))
                 f.ShowDialog()
                 Me.Refresh()
                 Exit Sub
@@ -356,7 +356,7 @@ Partial Public Class eSettings
 
     Private Sub cmsListaBouquet_Cancella_Click(sender As System.Object, e As System.EventArgs) Handles cmsListaBouquet_Cancella.Click
         If olvListaBouquet.SelectedObjects.Count = 0 Then Exit Sub
-        Dim finput As New frmMessageBox("Input", 2, msg009)
+        Dim finput As New frmMessageBox("Input", messageIcon.info, msg009)
         Dim IDBouquet As Integer = 0
         finput.ShowDialog()
         Me.Refresh()
@@ -379,7 +379,7 @@ Partial Public Class eSettings
         refresh_olvListaBouquet()
         olvListaBouquet.SelectedIndex = 0
         pos_ListaBouquet = olvListaBouquet.SelectedIndex
-        Dim f As New frmMessageBox("display", 2, Replace(msg010, "XXX", cont.ToString))
+        Dim f As New frmMessageBox("display", messageIcon.info, Replace(msg010, "XXX", cont.ToString))
         f.ShowDialog()
         Me.Refresh()
     End Sub

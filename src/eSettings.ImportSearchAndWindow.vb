@@ -31,7 +31,7 @@ Partial Public Class eSettings
                 ' The first line must begin with the export header text, and anything after its
                 ' first ";" is ignored.
                 If NomeFileBouquet(0) <> "eSettings+ - bouquet export" Then
-                    Dim frmeSetting_msg As New frmMessageBox("Display", 5, msg034)
+                    Dim frmeSetting_msg As New frmMessageBox("Display", messageIcon.Critical, msg034)
                     frmeSetting_msg.ShowDialog()
                     frmeSetting_msg.Dispose()
                     Me.Refresh()
@@ -250,7 +250,7 @@ Partial Public Class eSettings
 
                 End While
 
-                Dim frmeSetting_msg1 As New frmMessageBox("Display", 2, msg036)
+                Dim frmeSetting_msg1 As New frmMessageBox("Display", messageIcon.info, msg036)
                 frmeSetting_msg1.ShowDialog()
                 frmeSetting_msg1.Dispose()
                 Me.Refresh()
@@ -259,7 +259,7 @@ Partial Public Class eSettings
                 Cursor = Cursors.Default
             Catch ex As Exception
                 Cursor = Cursors.Default
-                Dim frmeSetting_msg As New frmMessageBox("Display", 5, msg034)
+                Dim frmeSetting_msg As New frmMessageBox("Display", messageIcon.Critical, msg034)
                 frmeSetting_msg.ShowDialog()
                 frmeSetting_msg.Dispose()
             Finally

@@ -210,7 +210,7 @@ Partial Public Class eSettings
                     messaggio = Replace(msg004, "XXX", limiti(2).ToString)
                 End If
                 If messaggio <> "" Then
-                    Dim f As New frmMessageBox("Display", 5, messaggio)
+                    Dim f As New frmMessageBox("Display", messageIcon.Critical, messaggio)
                     f.ShowDialog()
                     Me.Refresh()
                     Exit Sub

@@ -74,7 +74,7 @@ Partial Public Class eSettings
         ' is replaced with the matching Descrizione.
         If frmSalva.Tag <> Nothing Then
             'text message
-            Dim f As New frmMessageBox("Display", 2, Replace(msg027, "XXX", wtb_TipoSistema.First(Function(x) x.ID = frmSalva.Tag).Descrizione))
+            Dim f As New frmMessageBox("Display", messageIcon.info, Replace(msg027, "XXX", wtb_TipoSistema.First(Function(x) x.ID = frmSalva.Tag).Descrizione))
             f.ShowDialog()
             Me.Refresh()
             frmSalva = Nothing
@@ -161,7 +161,7 @@ Partial Public Class eSettings
     ''' The guide is not written: Guida says so (msg042).
     ''' </summary>
     Private Sub MenuStrip1_Help_Guida_Click(sender As Object, e As EventArgs) Handles MenuStrip1_Help_Guida.Click
-        Dim f As New frmMessageBox("Display", 2, msg042)
+        Dim f As New frmMessageBox("Display", messageIcon.info, msg042)
         f.ShowDialog()
     End Sub
 
@@ -191,7 +191,7 @@ Partial Public Class eSettings
         frmSalva.ShowDialog()
         If frmSalva.Tag <> Nothing Then
             'text message
-            Dim f As New frmMessageBox("Display", 2, Replace(msg027, "XXX", wtb_TipoSistema.First(Function(x) x.ID = frmSalva.Tag).Descrizione))
+            Dim f As New frmMessageBox("Display", messageIcon.info, Replace(msg027, "XXX", wtb_TipoSistema.First(Function(x) x.ID = frmSalva.Tag).Descrizione))
             f.ShowDialog()
             Me.Refresh()
             frmSalva = Nothing
@@ -230,7 +230,7 @@ Partial Public Class eSettings
     End Sub
 
     Private Sub cmsListaCanali_CancellaCanale_Click(sender As Object, e As EventArgs) Handles cmsListaCanali_CancellaCanale.Click
-        Dim f As New frmMessageBox("input", 2, msg006)
+        Dim f As New frmMessageBox("input", messageIcon.info, msg006)
         f.ShowDialog()
         Me.Refresh()
         If f.Risposta = True Then
@@ -253,7 +253,7 @@ Partial Public Class eSettings
             OlvListaCanali.SelectedIndex = 0
             cbSatelliti_SelectedIndexChanged(sender, e)
             Me.Cursor = Cursors.Default
-            Dim f2 As New frmMessageBox("display", 2, Replace(msg007, "XXX", cont.ToString))
+            Dim f2 As New frmMessageBox("display", messageIcon.info, Replace(msg007, "XXX", cont.ToString))
             f2.ShowDialog()
             Me.Refresh()
         End If
@@ -372,7 +372,7 @@ Partial Public Class eSettings
         ' The VLC check comes before the player form is created. Without VLC only the message is
         ' shown and nothing else runs.
         If ControllaPresenzaVLC() = False Then
-            Dim f As New frmMessageBox("Display", 2, msg054)
+            Dim f As New frmMessageBox("Display", messageIcon.info, msg054)
             f.ShowDialog()
             Exit Sub
         End If
@@ -552,7 +552,7 @@ Partial Public Class eSettings
 
             Next
             ostream.Close()
-            Dim f21 As New frmMessageBox("Display", 2, msg033)
+            Dim f21 As New frmMessageBox("Display", messageIcon.info, msg033)
             f21.ShowDialog()
             Me.Refresh()
             Me.Cursor = Cursors.Default

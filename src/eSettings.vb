@@ -232,7 +232,7 @@ Partial Public Class eSettings
             f = New frmAggiornaAppl
         Catch ex As Exception
             If flag Then
-                Dim fMsg As New frmMessageBox("Display", 4, msg018)
+                Dim fMsg As New frmMessageBox("Display", messageIcon.Errore, msg018)
                 fMsg.ShowDialog()
             End If
             Exit Sub
@@ -240,7 +240,7 @@ Partial Public Class eSettings
         If f.Tag = "ON" Then
             f.ShowDialog()
         ElseIf flag Then
-            Dim fMsg As New frmMessageBox("Display", 2, msg040)
+            Dim fMsg As New frmMessageBox("Display", messageIcon.info, msg040)
             fMsg.ShowDialog()
         End If
         f.Dispose()

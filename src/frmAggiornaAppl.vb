@@ -45,7 +45,7 @@ Public Class frmAggiornaAppl
             WC.DownloadFileAsync(New System.Uri("http://updates.example/update_prod/update.zip"), System.IO.Path.GetTempPath() + "/update.zip")
 
         Catch ex As Exception
-            Dim msg As New frmMessageBox("Display", 5, msg039)
+            Dim msg As New frmMessageBox("Display", messageIcon.Critical, msg039)
             msg.ShowDialog()
             Me.Refresh()
 
@@ -58,7 +58,7 @@ Public Class frmAggiornaAppl
         WC.Dispose()
         If e.Cancelled OrElse e.Error IsNot Nothing Then
             Me.Cursor = Cursors.Default
-            Dim msg As New frmMessageBox("Display", 5, msg039)
+            Dim msg As New frmMessageBox("Display", messageIcon.Critical, msg039)
             msg.ShowDialog()
             msg.Dispose()
             Exit Sub

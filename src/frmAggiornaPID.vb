@@ -23,7 +23,7 @@ Public Class frmAggiornaPID
         Dim Cls_ftp As New ftp
         ' Without internet the dialog closes with risposta False before any channel is changed.
         If Cls_ftp.ConnessioneInternet() = False Then
-            Dim _frmmsg As New frmMessageBox("Display", 4, msg024)
+            Dim _frmmsg As New frmMessageBox("Display", messageIcon.Errore, msg024)
             _frmmsg.ShowDialog()
             risposta = False
             Me.Refresh()

@@ -27,7 +27,7 @@ Public Class frmAnalizer
         ' Only profiles of type Enigma2_V4 can be analysed. Any other type shows a message and
         ' leaves start unchanged.
         If prof.GetValue("CodSettings") <> SettingType.Enigma2_V4 Then
-            Dim d As New frmMessageBox("Display", 5, msg053)
+            Dim d As New frmMessageBox("Display", messageIcon.Critical, msg053)
             d.ShowDialog()
             d.Dispose()
             Me.Refresh()
@@ -77,7 +77,7 @@ Public Class frmAnalizer
                     Next
                 Next
             Catch ex As Exception
-                Dim d As New frmMessageBox("Display", 5, msg023)
+                Dim d As New frmMessageBox("Display", messageIcon.Critical, msg023)
                 d.ShowDialog()
                 d.Dispose()
                 Me.Refresh()
@@ -130,7 +130,7 @@ Public Class frmAnalizer
                     m_xmld.Load(url_servs)
                 Catch ex As Exception
                     e.Cancel = True
-                    Dim d As New frmMessageBox("Display", 5, msg023)
+                    Dim d As New frmMessageBox("Display", messageIcon.Critical, msg023)
                     d.ShowDialog()
                     d.Dispose()
                     Me.Refresh()
@@ -174,7 +174,7 @@ Public Class frmAnalizer
             Try
                 m_xmld.Load(MyUrlC)
             Catch ex As Exception
-                Dim d As New frmMessageBox("Display", 5, msg023)
+                Dim d As New frmMessageBox("Display", messageIcon.Critical, msg023)
                 d.ShowDialog()
                 d.Dispose()
                 Me.Refresh()

@@ -158,7 +158,7 @@ Public Class frmCaricaFTP
 
             If Not blah.isSystemOK(prof.GetValue("Dir2").ToString) Then
 
-                Dim msg As New frmMessageBox("Display", 0, msg020)
+                Dim msg As New frmMessageBox("Display", messageIcon.Warning, msg020)
                 msg.ShowDialog()
                 Call Me.Refresh()
 
@@ -364,7 +364,7 @@ Public Class frmCaricaFTP
             'se ci sono impianti a pay tv o componenti criptate non farlo.
             If Not blah.isSystemOK(prof.GetValue("Dir2").ToString) Then
 
-                Dim msg As New frmMessageBox("Display", 0, msg020)
+                Dim msg As New frmMessageBox("Display", messageIcon.Warning, msg020)
                 msg.ShowDialog()
                 Call Me.Refresh()
 
@@ -574,7 +574,7 @@ Public Class frmCaricaFTP
 
             If Not blah.isSystemOK(prof.GetValue("Dir2").ToString) Then
 
-                Dim msg As New frmMessageBox("Display", 0, msg020)
+                Dim msg As New frmMessageBox("Display", messageIcon.Warning, msg020)
                 msg.ShowDialog()
 
                 blah.CloseFTP()

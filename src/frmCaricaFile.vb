@@ -666,7 +666,7 @@ Public Class frmCaricaFile
                 Application.DoEvents()
                 ' A conversion failure shows msg034 and closes with Tag unset.
                 If Spark_to_Generic() = False Then
-                    Dim MsgBoxs As New frmMessageBox("Display", 5, msg034)
+                    Dim MsgBoxs As New frmMessageBox("Display", messageIcon.Critical, msg034)
                     MsgBoxs.ShowDialog()
                     Me.Refresh()
                     Me.Cursor = Cursors.Default
@@ -768,7 +768,7 @@ Public Class frmCaricaFile
                 tsProgressBar1.Increment(1)
                 Application.DoEvents()
                 If Spark_to_Generic() = False Then
-                    Dim MsgBoxs As New frmMessageBox("Display", 5, msg034)
+                    Dim MsgBoxs As New frmMessageBox("Display", messageIcon.Critical, msg034)
                     MsgBoxs.ShowDialog()
                     Me.Refresh()
                     Me.Cursor = Cursors.Default

@@ -116,7 +116,7 @@ Public Class frmCaricaPref
          End While
          Reader.Close()
 
-         Dim f As New frmMessageBox("Display", 2, msg047)
+         Dim f As New frmMessageBox("Display", messageIcon.info, msg047)
          f.ShowDialog()
 
 

@@ -539,7 +539,7 @@ Public Class frmConfigura
         ' Rejects a name already used by a different profile id and keeps the edits in the grid
         ' unsaved. msg045 has its "XXX" placeholder replaced by the clashing name.
         If tb_Profili.Where(Function(tb1) tb1.Profilo = olvProfiliSetting.Items(0).SubItems(2).Text And tb1.idProfilo <> olvProfili.SelectedItem.RowObject.idprofilo).Count = 1 Then
-            Dim f As New frmMessageBox("Display", 4, Replace(msg045, "XXX", olvProfiliSetting.Items(0).SubItems(2).Text))
+            Dim f As New frmMessageBox("Display", messageIcon.Errore, Replace(msg045, "XXX", olvProfiliSetting.Items(0).SubItems(2).Text))
             f.ShowDialog()
             Me.Refresh()
             flag_modificato = False
@@ -613,7 +613,7 @@ Public Class frmConfigura
         If olvProfili.SelectedObject IsNot Nothing Then
             If flag_modificato Then
 
-                Dim f As New frmMessageBox("input", 2, msg016)
+                Dim f As New frmMessageBox("input", messageIcon.info, msg016)
                 f.ShowDialog()
                 Me.Refresh()
 
@@ -730,7 +730,7 @@ Public Class frmConfigura
             ' Only one "New profile" can exist at a time; it must be renamed before another is
             ' added.
             If tb_Profili.Where(Function(tb1) tb1.Profilo = "New profile").Count = 1 Then 'profilo esistente
-                Dim f As New frmMessageBox("Display", 4, Replace(msg045, "XXX", "New profile"))
+                Dim f As New frmMessageBox("Display", messageIcon.Errore, Replace(msg045, "XXX", "New profile"))
                 f.ShowDialog()
                 Me.Refresh()
 
@@ -760,7 +760,7 @@ Public Class frmConfigura
             ' The last profile cannot be deleted. Form2_Load and btChiudi_Click both read
             ' tb_Profili(0).
             If tb_Profili.Count = 1 Then
-                Dim f As New frmMessageBox("display", 2, msg017)
+                Dim f As New frmMessageBox("display", messageIcon.info, msg017)
                 f.ShowDialog()
                 Me.Refresh()
 
@@ -889,7 +889,7 @@ Public Class frmConfigura
         Dim testPing As New PingTest 'Classe di controllo file
         ' An invalid address stops the test before any network check.
         If testPing.IsAddressValid(Me.olvProfiliSetting.Items.Item(3).SubItems(2).Text) = False Then
-            Dim f As New frmMessageBox("Display", 4, msg023)
+            Dim f As New frmMessageBox("Display", messageIcon.Errore, msg023)
             f.ShowDialog()
             Me.Refresh()
             Exit Sub

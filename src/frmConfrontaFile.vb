@@ -210,7 +210,7 @@ Public Class frmConfrontaFile
         ' With nothing to apply, the form stays open and Apply stays disabled.
         If x5.Count = 0 Then
             '- nessun elemento ...
-            Dim ff As New frmMessageBox("Display", 5, msg051)
+            Dim ff As New frmMessageBox("Display", messageIcon.Critical, msg051)
             ff.ShowDialog()
             Me.Refresh()
 
@@ -374,7 +374,7 @@ Public Class frmConfrontaFile
         ' and added counts.
         msgapp = Replace(Replace(Replace(Replace(msg050, "{", vbLf), "XXX", tot_mod.ToString), "YYY", tot_del.ToString), "ZZZ", tot_add.ToString)
 
-        Dim ff As New frmMessageBox("Display", 2, msgapp)
+        Dim ff As New frmMessageBox("Display", messageIcon.info, msgapp)
         ff.ShowDialog()
         Me.Refresh()
 

@@ -30,7 +30,7 @@ Public Class frmConsoleTelnet
             _sendbuffer = System.Text.Encoding.UTF8.GetBytes(Text & vbLf)
             _stream.Write(_sendbuffer, 0, _sendbuffer.Length)
         Catch ex As Exception
-            Dim MsgBox As frmMessageBox = New frmMessageBox("Display", 0, Err.Description)
+            Dim MsgBox As frmMessageBox = New frmMessageBox("Display", messageIcon.Warning, Err.Description)
             MsgBox.ShowDialog()
             MsgBox.Dispose()
             Me.Refresh()
@@ -51,7 +51,7 @@ Public Class frmConsoleTelnet
                 ' console as a single line feed.
                 _data = Replace(CleanDisplay(_data), vbCr, "")
             Catch ex As Exception
-                Dim MsgBox As frmMessageBox = New frmMessageBox("Display", 0, Err.Description)
+                Dim MsgBox As frmMessageBox = New frmMessageBox("Display", messageIcon.Warning, Err.Description)
                 MsgBox.ShowDialog()
                 MsgBox.Dispose()
                 Me.Refresh()
@@ -69,7 +69,7 @@ Public Class frmConsoleTelnet
                 _port = CType(txtPort.Text, Integer)
                 _client = New TcpClient(_hostname, _port)
             Catch ex As Exception
-                Dim MsgBox As frmMessageBox = New frmMessageBox("Display", 0, Err.Description)
+                Dim MsgBox As frmMessageBox = New frmMessageBox("Display", messageIcon.Warning, Err.Description)
                 MsgBox.ShowDialog()
                 MsgBox.Dispose()
                 Me.Refresh()

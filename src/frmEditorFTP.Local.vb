@@ -405,7 +405,7 @@ Partial Public Class frmEditorFTP
             Return _dir
 
         Catch excpt As System.Exception
-            Dim msgErr As New frmMessageBox("display", 2, excpt.Message)
+            Dim msgErr As New frmMessageBox("display", messageIcon.info, excpt.Message)
             msgErr.ShowDialog()
             msgErr.Dispose()
         End Try

@@ -78,7 +78,7 @@ Partial Public Class frmEditorFTP
 
     Public Sub EliminaFileLOCAL()
         If olvLOCAL.SelectedObjects.Count = 0 Then Exit Sub
-        Dim confirmButton = New frmMessageBox("Input", 2, msg055)
+        Dim confirmButton = New frmMessageBox("Input", messageIcon.info, msg055)
         confirmButton.ShowDialog()
         Me.Refresh()
         If confirmButton.Risposta Then
@@ -98,7 +98,7 @@ Partial Public Class frmEditorFTP
                     End If
                 Next
             Catch ex As Exception
-                Dim msgg = New frmMessageBox("display", 2, Err.Description)
+                Dim msgg = New frmMessageBox("display", messageIcon.info, Err.Description)
                 msgg.ShowDialog()
             End Try
             Me.Cursor = Cursors.Default
@@ -127,7 +127,7 @@ Partial Public Class frmEditorFTP
                         Rename(path_cartella + "\" + vecchio_nome, path_cartella + "\" + frm_app.Tag)
                     End If
                 Catch ex As Exception
-                    Dim msgg = New frmMessageBox("display", 2, Err.Description)
+                    Dim msgg = New frmMessageBox("display", messageIcon.info, Err.Description)
                     msgg.ShowDialog()
                 End Try
                 caricaTabellaExplorer(txtInfoLocal.Text)
@@ -504,7 +504,7 @@ Partial Public Class frmEditorFTP
             ' The name is converted with UTF8toDefault before it is sent. On failure the list is
             ' left unchanged.
             If client.FtpDirectoryCreate(UTF8toDefault(nome_cartella)) = False Then
-                Dim myFrmApp = New frmMessageBox("display", 2, Err.Description)
+                Dim myFrmApp = New frmMessageBox("display", messageIcon.info, Err.Description)
                 myFrmApp.ShowDialog()
                 myFrmApp.Dispose()
             Else
@@ -545,7 +545,7 @@ Partial Public Class frmEditorFTP
         Dim lastwrite = fileinfo.LastWriteTime
         Dim appPath As String = CStr(regKey.GetValue("FTP_pathEditor"))
         If System.IO.File.Exists(appPath) = False Then
-            Dim myFrmApp = New frmMessageBox("display", 4, msg057)
+            Dim myFrmApp = New frmMessageBox("display", messageIcon.Errore, msg057)
             myFrmApp.ShowDialog()
             myFrmApp.Dispose()
             Exit Sub

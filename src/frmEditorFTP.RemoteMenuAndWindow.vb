@@ -131,7 +131,7 @@ Partial Public Class frmEditorFTP
     Public Sub EliminaFileREMOTE()
         If olvREMOTE.SelectedObjects.Count > 0 Then
             ' msg055 is the confirmation text loaded by ImpostaLingua.
-            Dim conferma As New frmMessageBox("Input", 2, msg055)
+            Dim conferma As New frmMessageBox("Input", messageIcon.info, msg055)
             conferma.ShowDialog()
             Me.Refresh()
             If conferma.Risposta Then

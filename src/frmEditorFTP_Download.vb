@@ -131,7 +131,7 @@ Public Class frmEditorFTP_Download
                     Dim rit As String = FTPDownloadFile(el.pathLocal, el.pathremote, el.size, e)
 
                     If rit <> "" Then
-                        Dim mytb As New frmMessageBox("display", 2, rit)
+                        Dim mytb As New frmMessageBox("display", messageIcon.info, rit)
                         mytb.ShowDialog()
                         mytb.Dispose()
 
@@ -152,7 +152,7 @@ Public Class frmEditorFTP_Download
             Timer1.Stop()
 
         Catch ex As Exception
-            Dim mytb As New frmMessageBox("display", 2, Err.Description)
+            Dim mytb As New frmMessageBox("display", messageIcon.info, Err.Description)
             mytb.ShowDialog()
             mytb.Dispose()
             e.Cancel = True

@@ -224,7 +224,7 @@ Public Class frmEditorFTP_Permessi
                 ' entries keep their old mode.
                 If msgErrore <> "" Then
                     Me.Invoke(New MethodInvoker(Sub()
-                                                    Dim ferr As New frmMessageBox("Display", 0, msgErrore)
+                                                    Dim ferr As New frmMessageBox("Display", messageIcon.Warning, msgErrore)
                                                     ferr.ShowDialog(Me)
                                                 End Sub))
                     e.Cancel = True

@@ -111,7 +111,7 @@ Public Class frmEditorFTP_Upload
                 ' A non-empty result is the error text for a failed open or transfer, and it stops
                 ' the whole upload.
                 If Not result = "" Then
-                    Dim frm As New frmMessageBox("display", 2, result)
+                    Dim frm As New frmMessageBox("display", messageIcon.info, result)
                     frm.ShowDialog()
                     frm.Dispose()
                     e.Cancel = True
@@ -158,7 +158,7 @@ Public Class frmEditorFTP_Upload
                 WinRecursiveDirectory_ciclo(dr, e)
             Next
         Catch ex As Exception
-            Dim frm As New frmMessageBox("display", 2, Err.Description)
+            Dim frm As New frmMessageBox("display", messageIcon.info, Err.Description)
             frm.ShowDialog()
             frm.Dispose()
             ' Any error listing a folder cancels the whole job before anything is sent.

@@ -97,7 +97,7 @@ Public Class frmImportIPTV
                 Me.Cursor = Cursors.Default
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
-                Dim MessageBoxVB As New frmMessageBox("Display", 2, msg034)
+                Dim MessageBoxVB As New frmMessageBox("Display", messageIcon.info, msg034)
                 MessageBoxVB.ShowDialog()
                 Me.Refresh()
             End Try
@@ -110,7 +110,7 @@ Public Class frmImportIPTV
         'CONTROLLI VARI
         If olvListaCanaliIPTV.CheckedObjects.Count = 0 Then
             ' Nothing is added when no channel is checked.
-            Dim MessageBoxVB As New frmMessageBox("Display", 2, msg052)
+            Dim MessageBoxVB As New frmMessageBox("Display", messageIcon.info, msg052)
             MessageBoxVB.ShowDialog()
             Me.Refresh()
             Exit Sub

@@ -84,7 +84,7 @@ Public Class frmImportInternet
         Dim oftp As New ftp
 
         If oftp.ConnessioneInternet() = False Then
-            Dim om As New frmMessageBox("Display", 2, msg024)
+            Dim om As New frmMessageBox("Display", messageIcon.info, msg024)
             om.ShowDialog()
             Me.Refresh()
             Me.Cursor = System.Windows.Forms.Cursors.Default

@@ -23,7 +23,7 @@ Public Class frmInputMultiBox
                     ' Only Tipo 10 requires numbers. The first non-numeric entry keeps the dialog
                     ' open.
                     If IsNumeric(valori(indice001)) = False And Tipo = 10 Then
-                        Dim NewClass As New frmMessageBox("Display", 5, msg002)
+                        Dim NewClass As New frmMessageBox("Display", messageIcon.Critical, msg002)
                         NewClass.ShowDialog()
                         Me.Refresh()
                         Exit Sub

@@ -169,7 +169,7 @@ Public Class frmInputPidAudioMultiBox
                 ' On rejection the dialog stays open, but the three fields already hold the rows
                 ' before this one. They are rebuilt from empty on the next Ok.
                 If z.LangAudio = "" Or z.TypeAudio = "" Then
-                    Dim frm As New frmMessageBox("Display", 5, msg002)
+                    Dim frm As New frmMessageBox("Display", messageIcon.Critical, msg002)
                     frm.ShowDialog()
                     Refresh()
                     Exit Sub

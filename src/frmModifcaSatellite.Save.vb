@@ -377,7 +377,7 @@ Partial Public Class frmModifcaSatellite
         If Not (TreeListView1.SelectedObject Is Nothing) Then
 
             If flag_modificato = True Then
-                Dim fMessage As New frmMessageBox("input", 2, msg016)
+                Dim fMessage As New frmMessageBox("input", messageIcon.info, msg016)
                 fMessage.ShowDialog()
                 Me.Refresh()
 

@@ -69,7 +69,7 @@ Partial Public Class frmModifcaSatellite
             End If
         Next
 
-        Dim frmApp As New ESettings_.frmMessageBox("display", 2, "Record già presenti in lista SATELLITE : " & r_a_a.ToString & vbLf & _
+        Dim frmApp As New ESettings_.frmMessageBox("display", messageIcon.info, "Record già presenti in lista SATELLITE : " & r_a_a.ToString & vbLf & _
                                                     "Record scartati in lista canali : " & scartati.ToString & vbLf & "Record da aggiungere : " & aggiunti.ToString)
         frmApp.ShowDialog()
     End Sub

@@ -278,7 +278,7 @@ Partial Public Class frmModifcaSatellite
             End With
             tb_ListaSatelliti.Add(Rec)
         Next
-        Dim frmgenericmessage As New frmMessageBox("display", 2, "Record inseriti : " & iIndice.ToString)
+        Dim frmgenericmessage As New frmMessageBox("display", messageIcon.info, "Record inseriti : " & iIndice.ToString)
         frmgenericmessage.ShowDialog()
     End Sub
 

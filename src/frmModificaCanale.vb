@@ -189,7 +189,7 @@ Public Class frmModificaCanale
     ''' </summary>
     Private Sub btChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btChiudi.Click
         If flag_modificato = True Then
-            Dim msg As New frmMessageBox("input", 2, msg016)
+            Dim msg As New frmMessageBox("input", messageIcon.info, msg016)
             msg.ShowDialog()
             Refresh()
             If msg.Risposta = True Then

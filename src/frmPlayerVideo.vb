@@ -62,7 +62,7 @@ Public Class frmPlayerVideo
 
         Dim f As New ftp
         If f.ConnessioneInternet = False Then
-            Dim m As New frmMessageBox("Display", 2, msg024)
+            Dim m As New frmMessageBox("Display", messageIcon.info, msg024)
             m.ShowDialog()
             m.Dispose()
             Refresh()
@@ -116,7 +116,7 @@ Public Class frmPlayerVideo
             AxVLCPlugin21.video.deinterlace.enable("linear")
             AxVLCPlugin21.playlist.play()
         Catch ex As Exception
-            Dim m As New frmMessageBox("Display", 2, msg022)
+            Dim m As New frmMessageBox("Display", messageIcon.info, msg022)
             m.ShowDialog()
             m.Dispose()
             Refresh()
@@ -142,7 +142,7 @@ Public Class frmPlayerVideo
         prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
         ' Only Enigma2_V4 profiles are played; any other type shows msg053 and stops here.
         If prof.GetValue("CodSettings") <> SettingType.Enigma2_V4 Then
-            Dim m As New frmMessageBox("Display", 5, msg053)
+            Dim m As New frmMessageBox("Display", messageIcon.Critical, msg053)
             m.ShowDialog()
             m.Dispose()
             Refresh()
@@ -155,7 +155,7 @@ Public Class frmPlayerVideo
         If prof IsNot Nothing Then prof.Close()
         prof = regKey.OpenSubKey(cbProfilo.SelectedItem)
         If prof.GetValue("CodSettings") <> SettingType.Enigma2_V4 Then
-            Dim m As New frmMessageBox("Display", 5, msg053)
+            Dim m As New frmMessageBox("Display", messageIcon.Critical, msg053)
             m.ShowDialog()
             m.Dispose()
             Refresh()

@@ -206,7 +206,7 @@ Public Class frmSalvaFTP
             ' isSystemOK is checked against Dir2. On failure the buttons are re-enabled so the
             ' user can retry or close.
             If Not myftp.isSystemOK(prof.GetValue("Dir2").ToString) Then
-                Dim generica As frmMessageBox = New frmMessageBox("Display", 0, Modulo_Generico.msg020)
+                Dim generica As frmMessageBox = New frmMessageBox("Display", messageIcon.Warning, Modulo_Generico.msg020)
                 generica.ShowDialog()
 
                 Me.Refresh()
@@ -381,7 +381,7 @@ Public Class frmSalvaFTP
             End If
 
             If Not myftp.isSystemOK(prof.GetValue("Dir2").ToString) Then
-                Dim generica As frmMessageBox = New frmMessageBox("Display", 0, Modulo_Generico.msg020)
+                Dim generica As frmMessageBox = New frmMessageBox("Display", messageIcon.Warning, Modulo_Generico.msg020)
                 generica.ShowDialog()
 
                 Me.Refresh()
@@ -575,7 +575,7 @@ Public Class frmSalvaFTP
             End If
 
             If Not myftp.isSystemOK(prof.GetValue("Dir2").ToString) Then
-                Dim generica As frmMessageBox = New frmMessageBox("Display", 0, Modulo_Generico.msg020)
+                Dim generica As frmMessageBox = New frmMessageBox("Display", messageIcon.Warning, Modulo_Generico.msg020)
                 generica.ShowDialog()
 
                 Me.Refresh()
