@@ -159,7 +159,7 @@ Partial Public Class eSettings
         ElseIf e.SourceListView.Name <> olvListaPreferiti.Name Then
             ' With this setting, channels whose id is already in the favourites are listed in the
             ' message and the drop is refused.
-            If s_Setting_Corrente = 8 Then
+            If s_Setting_Corrente = SettingType.GIFly Then
                 indiceCanale = -1
                 Dim stringa As String = ""
                 For Each canale As Object In OlvListaCanali.SelectedObjects

@@ -1031,7 +1031,7 @@ Public Class frmCaricaFile
         regKey = Me.regKey.OpenSubKey(Me.regKey.GetValue("Default").ToString)
         ' A stored index of 0 cannot be told apart from "not set", so index 0 always falls back to
         ' the registry's CodSettings.
-        If s_Setting_Corrente = 0 Then
+        If s_Setting_Corrente = SettingType.Enigma2_V4 Then
             cbSettings.SelectedIndex = regKey.GetValue("CodSettings")
         Else
             cbSettings.SelectedIndex = s_Setting_Corrente

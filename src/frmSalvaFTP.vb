@@ -129,7 +129,7 @@ Public Class frmSalvaFTP
 
         ' Branches 0 and 1 differ only in the "V4"/"V5" format passed to the Enigma2 writers and
         ' the tipoSistema passed to CancellaFileDecoder.
-        If Modulo_Generico.s_Setting_Corrente = 0 Then
+        If Modulo_Generico.s_Setting_Corrente = SettingType.Enigma2_V4 Then
 
             '*****************************************************************************************
             '     COPPA V4 ENIGMA 2
@@ -312,7 +312,7 @@ Public Class frmSalvaFTP
             ' returns and keeps it open with the log visible.
             Me.Dispose()
 
-        ElseIf Modulo_Generico.s_Setting_Corrente = 1 Then
+        ElseIf Modulo_Generico.s_Setting_Corrente = SettingType.Enigma2_V5 Then
 
             '*****************************************************************************************
             '     VUDUO V5 ENIGMA 2
@@ -476,7 +476,7 @@ Public Class frmSalvaFTP
             Me.Cursor = Cursors.Default
             Me.Dispose()
 
-        ElseIf Modulo_Generico.s_Setting_Corrente = 5 Then
+        ElseIf Modulo_Generico.s_Setting_Corrente = SettingType.NeutrinoAPI4 Then
 
             '*****************************************************************************************
             '     VUDUX4 NEUTRINO HD

@@ -37,7 +37,7 @@ Public Class frmSalvaFile
         prof = regKey.OpenSubKey(regKey.GetValue("Default").ToString)
         ' A current setting of 0 falls back to the profile's saved index. Any other value is used
         ' directly as a list position.
-        If s_Setting_Corrente = 0 Then
+        If s_Setting_Corrente = SettingType.Enigma2_V4 Then
             Me.cbSettings.SelectedIndex = prof.GetValue("CodSettings")
         Else
             Me.cbSettings.SelectedIndex = s_Setting_Corrente
