@@ -515,12 +515,12 @@ Public Class frmConfigura
     Private fontProfili As System.Drawing.Font
 
     Private Sub olvProfili_FormatRow(ByVal sender As Object, ByVal e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvProfili.FormatRow
-        If fontProfili Is Nothing Then fontProfili = New System.Drawing.Font(pfc.Families(0), CType(e.Item, System.Windows.Forms.ListViewItem).Font.Size)
-        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(0).Font = fontProfili
+        If fontProfili Is Nothing Then fontProfili = New System.Drawing.Font(pfc.Families(0), e.Item.Font.Size)
+        e.Item.SubItems(0).Font = fontProfili
 
-        If CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(0).Text = riga_chiave.profDefault Then
+        If e.Item.SubItems(0).Text = riga_chiave.profDefault Then
 
-            CType(e.Item, System.Windows.Forms.ListViewItem).ForeColor = Color.Red
+            e.Item.ForeColor = Color.Red
         End If
 
     End Sub
@@ -1033,10 +1033,10 @@ Public Class frmConfigura
 
     Private Sub olvProfiliSetting_FormatRow(ByVal sender As Object, ByVal e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvProfiliSetting.FormatRow
         ' Cambia il font del controllo ObjectlistObject
-        If fontProfiliSetting Is Nothing Then fontProfiliSetting = New System.Drawing.Font(pfc.Families(0), CType(e.Item, System.Windows.Forms.ListViewItem).Font.Size)
-        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(0).Font = fontProfiliSetting
-        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(1).Font = fontProfiliSetting
-        CType(e.Item, System.Windows.Forms.ListViewItem).SubItems(2).Font = fontProfiliSetting
+        If fontProfiliSetting Is Nothing Then fontProfiliSetting = New System.Drawing.Font(pfc.Families(0), e.Item.Font.Size)
+        e.Item.SubItems(0).Font = fontProfiliSetting
+        e.Item.SubItems(1).Font = fontProfiliSetting
+        e.Item.SubItems(2).Font = fontProfiliSetting
     End Sub
 
 End Class

@@ -58,12 +58,12 @@ Public Class frmInputPidAudioMultiBox
 
     Private Sub olvListaField_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvListaField.FormatRow
         ' Assumes exactly four columns, the hidden first one included.
-        Dim rowSize As Single = CType(e.Item, ListViewItem).Font.Size
+        Dim rowSize As Single = e.Item.Font.Size
         If rowFont Is Nothing OrElse rowFont.Size <> rowSize Then rowFont = New Drawing.Font(pfc.Families(0), rowSize)
-        CType(e.Item, ListViewItem).SubItems(0).Font = rowFont
-        CType(e.Item, ListViewItem).SubItems(1).Font = rowFont
-        CType(e.Item, ListViewItem).SubItems(2).Font = rowFont
-        CType(e.Item, ListViewItem).SubItems(3).Font = rowFont
+        e.Item.SubItems(0).Font = rowFont
+        e.Item.SubItems(1).Font = rowFont
+        e.Item.SubItems(2).Font = rowFont
+        e.Item.SubItems(3).Font = rowFont
     End Sub
 
     Private Sub frmInputPidAudioMultiBox_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed

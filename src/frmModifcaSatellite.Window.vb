@@ -176,7 +176,7 @@ Partial Public Class frmModifcaSatellite
 
     Private Sub ObjectListView1_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles ObjectListView1.FormatRow
 
-        With CType(e.Item, ListViewItem)
+        With e.Item
             ' Each row needs at least three subitems, and pfc needs at least one font family, or
             ' this indexing throws. One Font is made for the first formatted row and kept.
             If fontRiga Is Nothing Then fontRiga = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
@@ -192,7 +192,7 @@ Partial Public Class frmModifcaSatellite
     Private fontAlbero As System.Drawing.Font
 
     Private Sub TreeListView1_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles TreeListView1.FormatRow
-        With CType(e.Item, ListViewItem)
+        With e.Item
             ' Only the first column of the tree view gets the private font.
             If fontAlbero Is Nothing Then fontAlbero = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
             .SubItems.Item(0).Font = fontAlbero
