@@ -131,9 +131,11 @@ Public Class frmEditorFTP_Download
                     Dim rit As String = FTPDownloadFile(el.pathLocal, el.pathremote, el.size, e)
 
                     If rit <> "" Then
-                        Dim mytb As New frmMessageBox("display", messageIcon.info, rit)
-                        mytb.ShowDialog()
-                        mytb.Dispose()
+                        Me.Invoke(New MethodInvoker(Sub()
+                                                        Dim mytb As New frmMessageBox("display", messageIcon.info, rit)
+                                                        mytb.ShowDialog(Me)
+                                                        mytb.Dispose()
+                                                    End Sub))
 
                         e.Cancel = True
                         Exit For
@@ -152,9 +154,11 @@ Public Class frmEditorFTP_Download
             Timer1.Stop()
 
         Catch ex As Exception
-            Dim mytb As New frmMessageBox("display", messageIcon.info, Err.Description)
-            mytb.ShowDialog()
-            mytb.Dispose()
+            Me.Invoke(New MethodInvoker(Sub()
+                                            Dim mytb As New frmMessageBox("display", messageIcon.info, ex.Message)
+                                            mytb.ShowDialog(Me)
+                                            mytb.Dispose()
+                                        End Sub))
             e.Cancel = True
         End Try
     End Sub

@@ -111,9 +111,11 @@ Public Class frmEditorFTP_Upload
                 ' A non-empty result is the error text for a failed open or transfer, and it stops
                 ' the whole upload.
                 If Not result = "" Then
-                    Dim frm As New frmMessageBox("display", messageIcon.info, result)
-                    frm.ShowDialog()
-                    frm.Dispose()
+                    Me.Invoke(New MethodInvoker(Sub()
+                                                    Dim frm As New frmMessageBox("display", messageIcon.info, result)
+                                                    frm.ShowDialog(Me)
+                                                    frm.Dispose()
+                                                End Sub))
                     e.Cancel = True
                     Exit For
                 End If
@@ -158,9 +160,11 @@ Public Class frmEditorFTP_Upload
                 WinRecursiveDirectory_ciclo(dr, e)
             Next
         Catch ex As Exception
-            Dim frm As New frmMessageBox("display", messageIcon.info, Err.Description)
-            frm.ShowDialog()
-            frm.Dispose()
+            Me.Invoke(New MethodInvoker(Sub()
+                                            Dim frm As New frmMessageBox("display", messageIcon.info, ex.Message)
+                                            frm.ShowDialog(Me)
+                                            frm.Dispose()
+                                        End Sub))
             ' Any error listing a folder cancels the whole job before anything is sent.
             e.Cancel = True
         End Try
