@@ -175,6 +175,28 @@ Public Class FtpEditorTests
         End Using
     End Sub
 
+    ''' <summary>A local file that cannot be written (a folder holds its name) is reported, not taken for done.</summary>
+    <Fact>
+    Public Sub DownloadThatCannotWriteTheLocalFileSaysSo()
+        Using s As New StandIns, d As New Dialogs
+            d.Messages(False)
+            Dim f = Editor(s)
+            Dim locale = Cartella()
+            Try
+                File.WriteAllText(Path.Combine(s.FtpRoot, "x.txt"), "x")
+                Directory.CreateDirectory(Path.Combine(locale, "x.txt"))
+                f.TsMenuRemote_Refresh.PerformClick()
+                f.caricaTabellaExplorer(locale)
+                Seleziona(f.olvREMOTE, "x.txt")
+                f.downloadFile(f.txtInfoLocal.Text)
+                Assert.Single(d.Texts)
+            Finally
+                f.Dispose()
+                Directory.Delete(locale, True)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub DragAndDropUploadsDownloadsAndMoves()
         Using s As New StandIns
