@@ -84,7 +84,7 @@ Public Class frmMessageBox
             Me.Cursor = Cursors.Default
         End If
     End Sub
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub frmMessageBox_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
     Private Sub bt_close_Click(sender As Object, e As EventArgs)

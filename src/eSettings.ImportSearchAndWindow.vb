@@ -426,7 +426,7 @@ Partial Public Class eSettings
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub eSettings_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

@@ -285,7 +285,7 @@ Partial Public Class eSettings
         End If
     End Sub
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub eSettings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         'apro il registry
         If Not InizializzaRegistro(regKey) Then
             MsgBox("Problema registro config")

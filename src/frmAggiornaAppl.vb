@@ -9,7 +9,7 @@ Public Class frmAggiornaAppl
     Public MoveForm_MousePosition As Point
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAggiornaAppl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim html As String = WC.DownloadString("http://updates.example/update_prod/readme.txt")
         SendMessage(ProgressBar1.Handle, 1040, 2, 0)
         lblInfoTesta.Text = msg037
@@ -129,7 +129,7 @@ Public Class frmAggiornaAppl
             Me.Cursor = Cursors.Default
         End If
     End Sub
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmAggiornaAppl_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
     Private Sub ProgressBar1_Click(sender As System.Object, e As System.EventArgs) Handles ProgressBar1.Click

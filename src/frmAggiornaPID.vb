@@ -12,7 +12,7 @@ Public Class frmAggiornaPID
 
     Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
-    Private Sub Form1_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAggiornaPID_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ' Load runs after New, so this text replaces the translated one set in ImpostaLingua. Each
         ' "{" becomes a line feed.
         lblTesto2.Text = Replace(msg032, "{", Chr(10))
@@ -146,7 +146,7 @@ Public Class frmAggiornaPID
         End If
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmAggiornaPID_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

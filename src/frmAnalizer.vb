@@ -460,7 +460,7 @@ Public Class frmAnalizer
     ''' <summary>
     ''' With no window border, a gray frame is drawn instead.
     ''' </summary>
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmAnalizer_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, System.Windows.Forms.ButtonBorderStyle.Solid)
     End Sub
 

@@ -6,7 +6,7 @@ Public Class frmCancellaSatellite
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Form1_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCancellaSatellite_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ' Distinct compares both Key fields, so one satellite name at two positions gives two
         ' rows. IPTV channels are left out.
         lvSatelliti.Items.Clear()
@@ -155,7 +155,7 @@ Public Class frmCancellaSatellite
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub frmCancellaSatellite_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
 
         ' FormBorderStyle is None, so the gray line is painted here.
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)

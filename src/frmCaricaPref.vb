@@ -4,7 +4,7 @@ Public Class frmCaricaPref
    Public MoveForm As Boolean
    Public MoveForm_MousePosition As Point
 
-   Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+   Private Sub frmCaricaPref_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
       ' Any "{" in the info text becomes a line feed, including in translated text set earlier by
       ' ImpostaLingua.
@@ -172,7 +172,7 @@ Public Class frmCaricaPref
       End If
    End Sub
 
-   Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+   Private Sub frmCaricaPref_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
       ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
    End Sub
    Private Sub bt_close_Click(sender As Object, e As EventArgs) Handles bt_close.Click

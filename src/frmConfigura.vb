@@ -1017,7 +1017,7 @@ Public Class frmConfigura
 
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub frmConfigura_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         ' Draws the gray outline a borderless form would otherwise lack.
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub

@@ -450,7 +450,7 @@ Public Class frmConfrontaFile
     ''' With no border style the form draws its own grey outline; the one-pixel padding set in the
     ''' designer keeps docked controls off it.
     ''' </summary>
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmConfrontaFile_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

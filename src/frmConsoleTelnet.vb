@@ -229,7 +229,7 @@ Public Class frmConsoleTelnet
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmConsoleTelnet_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

@@ -198,7 +198,7 @@ Partial Public Class frmEditorFTP
     '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
     ' Permette il bypass della procedura standard di windows facendo il disegno a mano dei bordi
     '-------------------------------------------------------------------------------------------------------------------------------------------------------------------------------------
-    Private Sub Form1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmEditorFTP_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Draws the gray outline that a frameless form does not get from the system.
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub

@@ -399,7 +399,7 @@ Public Class frmEditorFTP_Download
         End If
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, _
+    Private Sub frmEditorFTP_Download_Paint(ByVal sender As Object, _
      ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub

@@ -195,7 +195,7 @@ Public Class frmEditorFTP_Login
             Me.Cursor = Cursors.Default
         End If
     End Sub
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmEditorFTP_Login_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

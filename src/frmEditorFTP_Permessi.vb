@@ -349,7 +349,7 @@ Public Class frmEditorFTP_Permessi
         End If
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmEditorFTP_Permessi_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
         ' The form has FormBorderStyle None, so the border is drawn here.
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub

@@ -150,7 +150,7 @@ Public Class frmEditorFTP_Preferenze
     ''' The form has no border style, so this gray line inside the 1-pixel padding is its only
     ''' outline.
     ''' </summary>
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmEditorFTP_Preferenze_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

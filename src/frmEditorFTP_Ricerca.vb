@@ -143,7 +143,7 @@ Public Class frmEditorFTP_Ricerca
         End If
     End Sub
 #End Region
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub frmEditorFTP_Ricerca_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 End Class

@@ -347,7 +347,7 @@ Public Class frmEditorFTP_Upload
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+    Private Sub frmEditorFTP_Upload_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         ' The form has no border style, so a border is drawn by hand.
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub

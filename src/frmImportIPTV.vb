@@ -279,7 +279,7 @@ Public Class frmImportIPTV
 
     Public MoveForm As Boolean
     Public MoveForm_MousePosition As Point
-    Private Sub Form1_Paint(ByVal sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmImportIPTV_Paint(ByVal sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

@@ -1435,7 +1435,7 @@ Public Class frmImportInternet
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmImportInternet_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' The form has no border style, so a gray line is drawn here. The form's Padding of 1
         ' keeps docked controls off that line.
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)

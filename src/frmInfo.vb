@@ -46,7 +46,7 @@ Public Class frmInfo
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmInfo_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         'bordo grigio su ogni lato del Form
         System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub

@@ -69,7 +69,7 @@ Public Class frmInputBox
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmInputBox_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

@@ -143,7 +143,7 @@ Public Class frmInputIPTV
     End Sub
 
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmInputIPTV_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         ' The form has no border style, so a gray border is drawn here.
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub

@@ -6,7 +6,7 @@ Public Class frmInputPidAudioMultiBox
     Dim flag_modificato As Boolean = False
     Private rowFont As Drawing.Font
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmInputPidAudioMultiBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim FieldPid() As String = Split(wPidAudio, ";")
         Dim FieldType() As String = Split(wtypeAudio, ";")
@@ -232,7 +232,7 @@ Public Class frmInputPidAudioMultiBox
         End If
     End Sub
 
-    Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmInputPidAudioMultiBox_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

@@ -81,7 +81,7 @@ Public Class frmNoteVersione
 
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmNoteVersione_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         'Questo ci serve ad avere un bordo di colore grigio su ogni lato
         'del Form
         System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)

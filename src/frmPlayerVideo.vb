@@ -34,7 +34,7 @@ Public Class frmPlayerVideo
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub Form1_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmPlayerVideo_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
 

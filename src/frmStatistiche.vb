@@ -4,7 +4,7 @@ Public Class frmStatistiche
 
     Private tb_stat As List(Of Statistiche) = New List(Of Statistiche)
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmStatistiche_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         ' Rows are grouped by satPos and satellite name and ordered by satPos. The property names
         ' must match the AspectName of each designer column (for example "tot_canaleTV"), or that
@@ -126,7 +126,7 @@ Public Class frmStatistiche
         End If
     End Sub
 
-    Private Sub Form1_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmStatistiche_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' The form has no border, so this paints a gray frame inside its 1-pixel padding.
         ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Gray, ButtonBorderStyle.Solid)
     End Sub
