@@ -1218,6 +1218,16 @@ Module Modulo_Generico
         Return True
     End Function
 
+    ''' <summary>
+    ''' The private font at a size, made at the first call for that size and then shared by the
+    ''' rows of every list, so formatting a row makes no new font.
+    ''' </summary>
+    Private fontRighePerDimensione As New Dictionary(Of Single, Font)
+    Function FontRighe(dimensione As Single) As Font
+        If Not fontRighePerDimensione.ContainsKey(dimensione) Then fontRighePerDimensione(dimensione) = New Font(pfc.Families(0), dimensione)
+        Return fontRighePerDimensione(dimensione)
+    End Function
+
     Public Sub GetMenues(Current As ToolStripMenuItem)
 
         ' Only the size is kept here, so the menu font comes out in regular style. Controls keep

@@ -7,7 +7,6 @@ Partial Public Class eSettings
     Inherits System.Windows.Forms.Form
 
     Const HTTOP As Integer = 12
-    Private rowFont As Font
 
     Private Function olvPosSatDelegate(ByVal rowObject As Object) As Object
         If rowObject Is Nothing Then Return ""
@@ -93,8 +92,7 @@ Partial Public Class eSettings
                 e.Item.ForeColor = Color.Blue
             End If
         End If
-        If rowFont Is Nothing Then rowFont = New Font(pfc.Families(0), 10)
-        e.Item.Font = rowFont
+        e.Item.Font = FontRighe(10)
     End Sub
 
     Private Sub olvListaBouquet_ModelCanDrop(sender As Object, e As ModelDropEventArgs) Handles olvListaBouquet.ModelCanDrop

@@ -512,11 +512,8 @@ Public Class frmConfigura
     ''' <summary>
     ''' The default profile is found by its displayed name and shown in red.
     ''' </summary>
-    Private fontProfili As System.Drawing.Font
-
     Private Sub olvProfili_FormatRow(ByVal sender As Object, ByVal e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvProfili.FormatRow
-        If fontProfili Is Nothing Then fontProfili = New System.Drawing.Font(pfc.Families(0), e.Item.Font.Size)
-        e.Item.SubItems(0).Font = fontProfili
+        e.Item.SubItems(0).Font = FontRighe(e.Item.Font.Size)
 
         If e.Item.SubItems(0).Text = riga_chiave.profDefault Then
 
@@ -1029,14 +1026,12 @@ Public Class frmConfigura
         Me.Dispose()
     End Sub
 
-    Private fontProfiliSetting As System.Drawing.Font
-
     Private Sub olvProfiliSetting_FormatRow(ByVal sender As Object, ByVal e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvProfiliSetting.FormatRow
         ' Cambia il font del controllo ObjectlistObject
-        If fontProfiliSetting Is Nothing Then fontProfiliSetting = New System.Drawing.Font(pfc.Families(0), e.Item.Font.Size)
-        e.Item.SubItems(0).Font = fontProfiliSetting
-        e.Item.SubItems(1).Font = fontProfiliSetting
-        e.Item.SubItems(2).Font = fontProfiliSetting
+        Dim fontRiga = FontRighe(e.Item.Font.Size)
+        e.Item.SubItems(0).Font = fontRiga
+        e.Item.SubItems(1).Font = fontRiga
+        e.Item.SubItems(2).Font = fontRiga
     End Sub
 
 End Class

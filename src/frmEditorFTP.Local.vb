@@ -6,7 +6,6 @@ Partial Public Class frmEditorFTP
 
     Private l_source As System.Collections.IList   ' the listview we are dragging from
     Private r_source As System.Collections.IList
-    Private rowFont As Font   ' font shared by the rows of both lists
 
     Public Sub CaricaDrive()
         'getAvailable logical drives and add them to listView 
@@ -193,8 +192,7 @@ Partial Public Class frmEditorFTP
     Private Sub Olvgriglie_FormatRow(ByVal sender As Object, ByVal e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvLOCAL.FormatRow, _
     olvREMOTE.FormatRow
 
-        If rowFont Is Nothing Then rowFont = New Font(pfc.Families(0), 10)
-        e.Item.Font = rowFont
+        e.Item.Font = FontRighe(10)
     End Sub
 
 

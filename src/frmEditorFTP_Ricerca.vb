@@ -8,7 +8,6 @@ Public Class frmEditorFTP_Ricerca
     Public wPath As String
     Dim tb_ris As New List(Of file_trasf_Ftp)
     Private info_progr As New info_progress
-    Private fontRiga As Font
 
     Private Sub frmEditorFTP_Ricerca_Load(sender As Object, e As EventArgs) Handles Me.Load
         txtPathDir.Text = wPath
@@ -19,8 +18,7 @@ Public Class frmEditorFTP_Ricerca
         olvRisultati.HeaderFormatStyle = stile
     End Sub
     Private Sub Olvgriglie_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvRisultati.FormatRow
-        If fontRiga Is Nothing Then fontRiga = New Font(pfc.Families(0), 10)
-        e.Item.Font = fontRiga
+        e.Item.Font = FontRighe(10)
 
     End Sub
     Private Sub btStart_Click(sender As Object, e As EventArgs) Handles btStart.Click

@@ -194,11 +194,8 @@ Public Class frmImportIPTV
         Me.Dispose()
     End Sub
 
-    Private fontRiga As Font
-
     Private Sub olvListaCanaliIPTV_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvListaCanaliIPTV.FormatRow
-        If fontRiga Is Nothing Then fontRiga = New Font(pfc.Families(0), e.Item.Font.Size)
-        e.Item.Font = fontRiga
+        e.Item.Font = FontRighe(e.Item.Font.Size)
     End Sub
 
     Private Sub olvListaCanaliIPTV_ItemChecked(sender As Object, e As ItemCheckedEventArgs) Handles olvListaCanaliIPTV.ItemChecked

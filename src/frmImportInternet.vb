@@ -194,13 +194,8 @@ Public Class frmImportInternet
 
     End Sub
 
-    Private fontRiga As System.Drawing.Font
-
     Private Sub olvListaServizi_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvListaServizi.FormatRow
-        If fontRiga Is Nothing Then
-            fontRiga = New System.Drawing.Font(pfc.Families(0), e.Item.Font.Size)
-        End If
-        e.Item.Font = fontRiga
+        e.Item.Font = FontRighe(e.Item.Font.Size)
 
     End Sub
 

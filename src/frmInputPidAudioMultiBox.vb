@@ -4,7 +4,6 @@ Public Class frmInputPidAudioMultiBox
     Public wLangAudio As String
     Private tb_PidAudio As New List(Of structurePidAudio)
     Dim flag_modificato As Boolean = False
-    Private rowFont As Drawing.Font
 
     Private Sub frmInputPidAudioMultiBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -58,17 +57,11 @@ Public Class frmInputPidAudioMultiBox
 
     Private Sub olvListaField_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvListaField.FormatRow
         ' Assumes exactly four columns, the hidden first one included.
-        Dim rowSize As Single = e.Item.Font.Size
-        If rowFont Is Nothing OrElse rowFont.Size <> rowSize Then rowFont = New Drawing.Font(pfc.Families(0), rowSize)
+        Dim rowFont = FontRighe(e.Item.Font.Size)
         e.Item.SubItems(0).Font = rowFont
         e.Item.SubItems(1).Font = rowFont
         e.Item.SubItems(2).Font = rowFont
         e.Item.SubItems(3).Font = rowFont
-    End Sub
-
-    Private Sub frmInputPidAudioMultiBox_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
-        If rowFont IsNot Nothing Then rowFont.Dispose()
-        rowFont = Nothing
     End Sub
 
     Private Sub ObjectListView1_CellEditStarting(ByVal sender As Object, ByVal e As BrightIdeasSoftware.CellEditEventArgs) Handles olvListaField.CellEditStarting

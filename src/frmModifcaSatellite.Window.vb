@@ -172,14 +172,12 @@ Partial Public Class frmModifcaSatellite
         Me.Dispose()
     End Sub
 
-    Private fontRiga As System.Drawing.Font
-
     Private Sub ObjectListView1_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles ObjectListView1.FormatRow
 
         With e.Item
             ' Each row needs at least three subitems, and pfc needs at least one font family, or
-            ' this indexing throws. One Font is made for the first formatted row and kept.
-            If fontRiga Is Nothing Then fontRiga = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
+            ' this indexing throws. The rows share the font FontRighe keeps for their size.
+            Dim fontRiga = FontRighe(.Font.Size)
             .SubItems.Item(0).Font = fontRiga
 
             .SubItems.Item(1).Font = fontRiga
@@ -189,13 +187,10 @@ Partial Public Class frmModifcaSatellite
 
     End Sub
 
-    Private fontAlbero As System.Drawing.Font
-
     Private Sub TreeListView1_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles TreeListView1.FormatRow
         With e.Item
             ' Only the first column of the tree view gets the private font.
-            If fontAlbero Is Nothing Then fontAlbero = New System.Drawing.Font(pfc.Families(0), .Font.Size, FontStyle.Regular)
-            .SubItems.Item(0).Font = fontAlbero
+            .SubItems.Item(0).Font = FontRighe(.Font.Size)
         End With
     End Sub
 

@@ -659,19 +659,13 @@ Public Class frmModificaCanale
 
     End Sub
 
-    Private fontRiga As Font
-
     Private Sub olvListaField_FormatRow(sender As Object, e As BrightIdeasSoftware.FormatRowEventArgs) Handles olvListaField.FormatRow
 
         ' All three cells use the first private font family and keep the item's size.
-        If fontRiga Is Nothing OrElse fontRiga.Size <> e.Item.Font.Size Then fontRiga = New Font(pfc.Families(0), e.Item.Font.Size)
+        Dim fontRiga = FontRighe(e.Item.Font.Size)
         e.Item.SubItems(0).Font = fontRiga
         e.Item.SubItems(1).Font = fontRiga
         e.Item.SubItems(2).Font = fontRiga
-    End Sub
-
-    Private Sub frmModificaCanale_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
-        fontRiga?.Dispose()
     End Sub
 
     ''' <summary>

@@ -70,15 +70,8 @@ Public Class frmStatistiche
         sender.PrimarySortOrder = SortOrder.None
     End Sub
 
-    Private fontRighe As Font
-
-    Private Sub frmStatistiche_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
-        If fontRighe IsNot Nothing Then fontRighe.Dispose()
-    End Sub
-
     Private Sub ObjectListView1_FormatRow(sender As Object, e As FormatRowEventArgs) Handles ObjectListView1.FormatRow
-        If fontRighe Is Nothing Then fontRighe = New Font(pfc.Families(0), e.Item.Font.Size)
-        e.Item.Font = fontRighe
+        e.Item.Font = FontRighe(e.Item.Font.Size)
         If e.Item.SubItems(1).Text = "Tot canali" Then
             e.Item.ForeColor = Color.Red
             e.Item.SubItems(1).Text = "                  " & e.Item.SubItems(1).Text
