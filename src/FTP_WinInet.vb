@@ -641,9 +641,9 @@ Public Class FTP_WinInet
                 ' one.
                 info_file.pathLocal = System.Text.RegularExpressions.Regex.Replace(Replace(path_local & "\" & dir_rem & "\" & EscapeDataString(Find32.cFileName), "/", "\"), "\\{2,}", "\")
                 ' The size is rebuilt from the two 32-bit halves in Double arithmetic so it does
-                ' not overflow Integer. For example, high 1 and low 5 give 1 * 4294967296 + 5 =
-                ' 4294967301. Folders always get size 0.
-                info_file.size = If(Find32.dwFileAttributes = FileAttributes.Directory, 0, Find32.nFileSizeHigh * (MAXDWORD + 1) + (Find32.nFileSizeLow))
+                ' not overflow Integer, with the low half taken unsigned. For example, high 1 and
+                ' low 5 give 1 * 4294967296 + 5 = 4294967301. Folders always get size 0.
+                info_file.size = If(Find32.dwFileAttributes = FileAttributes.Directory, 0, Find32.nFileSizeHigh * (MAXDWORD + 1) + (Find32.nFileSizeLow And &HFFFFFFFFL))
                 info_file.tipo = If(Find32.dwFileAttributes = FileAttributes.Directory, 1, 3)
                 elencofile.Add(info_file)
 
@@ -697,9 +697,11 @@ Public Class FTP_WinInet
                         info_file.pathremote = System.Text.RegularExpressions.Regex.Replace(path_directory & "/" & Find32.cFileName, "/{2,}", "/")
                         info_file.pathLocal = ""
 
-                        info_file.size = If(Find32.dwFileAttributes = FileAttributes.Directory, 0, Find32.nFileSizeHigh * (MAXDWORD + 1) + (Find32.nFileSizeLow))
+                        info_file.size = If(Find32.dwFileAttributes = FileAttributes.Directory, 0, Find32.nFileSizeHigh * (MAXDWORD + 1) + (Find32.nFileSizeLow And &HFFFFFFFFL))
                         info_file.tipo = If(Find32.dwFileAttributes = FileAttributes.Directory, 1, 3)
-                        elencofile.Add(info_file)
+                        SyncLock elencofile
+                            elencofile.Add(info_file)
+                        End SyncLock
                     End If
 
                     ' Holds the folder being scanned, readable from outside while the search runs.

@@ -15,7 +15,9 @@ Public Class Form2
         If Not File.Exists(rowObject.path) Then
             Return Nothing
         End If
-        Return New Bitmap(System.Drawing.Image.FromFile(rowObject.Path), New Size(73, 44))
+        Using picon As Image = System.Drawing.Image.FromFile(rowObject.Path)
+            Return New Bitmap(picon, New Size(73, 44))
+        End Using
     End Function
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

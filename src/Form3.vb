@@ -12,8 +12,10 @@ Public Class Form3
         Dim cnt As Integer = 0
         Dim cntService As Integer = 0
         
-        ' Records are appended to the shared lists, which this method never clears, while cnt and
-        ' cntService start again from 0 on every call.
+        ' The lists are emptied first, so a second read replaces the first and the ids cnt and
+        ' cntService give stay unique.
+        w_tb_E2_Trasponder.Clear()
+        w_tb_E2_Service.Clear()
         Dim sr As New IO.StreamReader(wpath)
         Do While Not sr.EndOfStream
             strDeco = sr.ReadLine()
@@ -244,6 +246,16 @@ Public Class Form3
                         strSave &= tr.pls_mode.ToString
                     End If
                 End If
+            End If
+            If tr.StandardDVB = "c" Then 'tratta trasponder di tipo dvb-c
+                strSave &= ",c:"
+                strSave &= tr.frequency.ToString & ":"
+                strSave &= tr.SymRate.ToString & ":"
+                strSave &= tr.Inversion.ToString & ":"
+                strSave &= tr.Modulation.ToString & ":"
+                strSave &= tr.FEC.ToString & ":"
+                strSave &= tr.flags.ToString & ":"
+                strSave &= tr.system.ToString
             End If
             txFileDB5.WriteLine(strSave)
         Next

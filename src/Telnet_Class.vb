@@ -52,9 +52,15 @@ Public Class Telnet_Class
     Private Function ReadData() As String
         System.Threading.Thread.Sleep(300)
         ReDim bytReading(oTCP.ReceiveBufferSize)
-        Dim count As Integer = oTCPStream.Read(bytReading, 0, oTCP.ReceiveBufferSize)
-        Dim value As String = Trim(Encoding.ASCII.GetString(bytReading, 0, count))
-        ReadData = CleanDisplay(value)
+        Dim value As String = ""
+        ' Read on until the server has sent nothing more for 300 ms, so a reply that comes in
+        ' several packets, or is longer than one buffer, is returned whole.
+        Do
+            Dim count As Integer = oTCPStream.Read(bytReading, 0, oTCP.ReceiveBufferSize)
+            value &= Encoding.ASCII.GetString(bytReading, 0, count)
+            System.Threading.Thread.Sleep(300)
+        Loop While oTCPStream.DataAvailable
+        ReadData = CleanDisplay(Trim(value))
     End Function
 
     Private Sub WriteData(ByVal sData As String)

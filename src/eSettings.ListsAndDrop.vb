@@ -111,7 +111,8 @@ Partial Public Class eSettings
         Dim sel_Objects As IList = olvListaBouquet.SelectedObjects
         Dim num_insert As Integer = 0
         'evitare il riordino dei canali nel bouquet 
-        If sel_Objects(0).idbouquet <> e.TargetModel.idbouquet Then
+        ' Nothing moves when the target is any of the dragged bouquets, not only the first.
+        If Not sel_Objects.Cast(Of Object).Any(Function(b) b.idbouquet = e.TargetModel.idbouquet) Then
             pos_ListaBouquet = e.DropTargetIndex
             For Each item As Object In sel_Objects
                 idbouquet = item.idbouquet

@@ -137,7 +137,7 @@ Public Class frmCaricaPref
    End Sub
    Public Sub ImpostaLingua()
       If s_Lingua <> "" Then
-         btSalva.Text = CercaTraduzione("salva", s_Lingua)
+         btSalva.Text = CercaTraduzione("carica", s_Lingua)
          btChiudi.Text = CercaTraduzione("chiudi", s_Lingua)
          lblTesto.Text = CercaTraduzione("salvaconfig", s_Lingua)
          lblInfo.Text = CercaTraduzione("configspark", s_Lingua)

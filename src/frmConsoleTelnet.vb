@@ -68,6 +68,9 @@ Public Class frmConsoleTelnet
                 ' returns before any stream is opened.
                 _port = CType(txtPort.Text, Integer)
                 _client = New TcpClient(_hostname, _port)
+                ' A read that gets nothing for 5 s fails and shows the error, so a server that sends
+                ' no greeting or no reply does not freeze the window.
+                _client.ReceiveTimeout = 5000
             Catch ex As Exception
                 Dim MsgBox As frmMessageBox = New frmMessageBox("Display", messageIcon.Warning, Err.Description)
                 MsgBox.ShowDialog()

@@ -461,6 +461,9 @@ Partial Public Class frmEditorFTP
         If r_source Is Nothing Then
             ' DROP delle righe del FILE Locale all'interno della stessa griglia
             '------------------------------------------------------------------------------------------
+            ' A move needs a target row. Dropping on empty space inside the local list does
+            ' nothing.
+            If e.DropTargetItem Is Nothing Then Return
 
             If e.DropTargetItem.RowObject.tipofile = "0" Then
 

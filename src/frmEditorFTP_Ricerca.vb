@@ -61,7 +61,10 @@ Public Class frmEditorFTP_Ricerca
     Private Sub bwRicerca_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bwRicerca.ProgressChanged
         ' The list the worker is filling is shown as it stands, so matches appear in batches at
         ' each tick.
-        olvRisultati.SetObjects(tb_ris)
+        ' Locked, as the worker locks each Add, so the list is not read while it grows.
+        SyncLock tb_ris
+            olvRisultati.SetObjects(tb_ris)
+        End SyncLock
         olvRisultati.Refresh()
         lblinfoEstraz.Text = clientRicerca.wlocalFile
         Application.DoEvents()

@@ -68,7 +68,7 @@ Public Class frmImportIPTV
                 webDataFile = System.IO.File.ReadAllText(OpenFileDialog1.FileName)
 
                 ' Each line is a single entry. Split it into lines
-                Dim webDataLines() As String = Split(webDataFile, vbLf)
+                Dim webDataLines() As String = Split(Replace(webDataFile, vbCrLf, vbLf), vbLf)
                 For t = 0 To webDataLines.Length - 1
                     ' The lines are each comma-separated. Split them up too.
                     Dim webData() As String = Split(webDataLines(t), ",")
