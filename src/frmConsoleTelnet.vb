@@ -48,8 +48,9 @@ Public Class frmConsoleTelnet
                 Loop While _stream.DataAvailable
 
                 ' Carriage returns are stripped after cleaning, so each line break reaches the
-                ' console as a single line feed.
-                _data = Replace(CleanDisplay(_data), vbCr, "")
+                ' console as a single line feed. String.Replace keeps an empty reply empty (VB's
+                ' Replace would give Nothing, which the console cannot write).
+                _data = CleanDisplay(_data).Replace(vbCr, "")
             Catch ex As Exception
                 Dim MsgBox As frmMessageBox = New frmMessageBox("Display", messageIcon.Warning, Err.Description)
                 MsgBox.ShowDialog()

@@ -81,6 +81,31 @@ Public Class DecoderTests
         End Using
     End Sub
 
+    ''' <summary>The Telnet login of the restart finds the prompt at the end of a reply longer than one
+    ''' receive buffer.</summary>
+    <Fact>
+    Public Sub TelnetLoginFindsThePromptAfterALongReply()
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        ' The login as a receiver gives it, then a long message of the day and the prompt in one write.
+        Task.Run(Sub()
+                     Using c = l.AcceptTcpClient(), r As New StreamReader(c.GetStream)
+                         Dim scrivi = Sub(t As String) c.GetStream.Write(Text.Encoding.ASCII.GetBytes(t), 0, t.Length)
+                         scrivi("login: ")
+                         r.ReadLine()
+                         scrivi("Password: ")
+                         r.ReadLine()
+                         scrivi(String.Concat(Enumerable.Repeat("Welcome to the receiver, a line of the message of the day." & vbCrLf, 4000)) & "root@box:~# ")
+                         r.ReadLine()
+                     End Using
+                 End Sub)
+        Dim telnet As New Telnet_Class
+        Dim connesso = telnet.Connect("127.0.0.1", CType(l.LocalEndpoint, Net.IPEndPoint).Port, "root", "root")
+        telnet.Close()
+        l.Stop()
+        Assert.True(connesso)
+    End Sub
+
     ''' <summary>A service renamed on the receiver shows as changed, and nothing else does.</summary>
     <Fact>
     Public Sub CompareWithTheDecoderShowsTheDifferences()

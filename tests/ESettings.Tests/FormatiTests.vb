@@ -41,6 +41,7 @@ Public Class FormatiTests
             d.Answer(Of frmCaricaFile)(Sub(f) f.btSalva.PerformClick())
             d.Answer(Of frmCaricaPref)(Sub(f) f.BeginInvoke(New Action(AddressOf f.btSalva.PerformClick)))
             Dim pref As New frmCaricaPref With {.wsettingType = SettingType.Spark2}
+            Assert.Equal(CercaTraduzione("carica", s_Lingua), pref.btSalva.Text)
             pref.ShowDialog(main)
             impost = pref.buffer_setting
         End Using

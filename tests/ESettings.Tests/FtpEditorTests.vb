@@ -246,6 +246,8 @@ Public Class FtpEditorTests
     Public Sub SearchFindsFilesAndOpensTheirFolder()
         Using s As New StandIns, d As New Dialogs, f As frmEditorFTP = Editor(s)
             Dim trovati As New List(Of String)
+            Dim grande As Long
+            Using fs = File.Create(Path.Combine(s.FtpRoot, "etc", "enigma2", "grande.tv")) : fs.SetLength(3L * 1024 * 1024 * 1024) : End Using
             d.Answer(Of frmEditorFTP_Ricerca)(Sub(r)
                                                   r.txtMask.Text = "*.tv"
                                                   r.btStart.PerformClick()
@@ -253,12 +255,14 @@ Public Class FtpEditorTests
                                                       Application.DoEvents()
                                                   Loop
                                                   trovati.AddRange(r.olvRisultati.Objects.Cast(Of file_trasf_Ftp).Select(Function(x) x.pathremote))
+                                                  grande = r.olvRisultati.Objects.Cast(Of file_trasf_Ftp).Single(Function(x) x.pathremote = "/etc/enigma2/grande.tv").size
                                                   r.olvRisultati.SelectedIndex = 0
                                                   Evento(r.olvRisultati, "OnDoubleClick", EventArgs.Empty)
                                               End Sub)
             f.TsMenuRemote_Search.PerformClick()
             Assert.Contains("/etc/enigma2/userbouquet.favourites.tv", trovati)
             Assert.DoesNotContain("/etc/enigma2/lamedb", trovati)
+            Assert.Equal(3221225472L, grande)
             Assert.Equal("/etc/enigma2", f.txtInfoRemote.Text)
             Assert.Contains("bouquets.tv", Nomi(f.olvREMOTE))
         End Using

@@ -253,7 +253,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ImportM3uTwiceAddsTheChannelsAndOneIptvSatellite()
         Dim m3u = Path.Combine(cartella, "lista.m3u")
-        File.WriteAllText(m3u, "#EXTM3U" & vbLf & "#EXTINF:-1,News One" & vbLf & "http://127.0.0.1:9/news.m3u8" & vbLf & "#EXTINF:-1,Music Two" & vbLf & "http://127.0.0.1:9/music.m3u8" & vbLf)
+        File.WriteAllText(m3u, "#EXTM3U" & vbCrLf & "#EXTINF:-1,News One" & vbCrLf & "http://127.0.0.1:9/news.m3u8" & vbCrLf & "#EXTINF:-1,Music Two" & vbCrLf & "http://127.0.0.1:9/music.m3u8" & vbCrLf)
         Using d As New Dialogs, fd As New FileDialogs(m3u, m3u)
             Dim f = Carica()
             d.Answer(Of frmImportIPTV)(
@@ -405,6 +405,12 @@ Public Class MainWindowTests
         f.olvListaBouquet.SelectedIndex = 0
         f.olvListaBouquet.SelectedIndices.Add(1)
         Rilascia(f.olvListaBouquet, f.olvListaBouquet, f.olvListaBouquet.SelectedObjects, 2, DropTargetLocation.BelowItem)
+        Assert.Equal({"Sport", "Sport", "Preferiti", "Preferiti", "Preferiti", "Preferiti", "Radio", "Radio"}, tb_ListaPreferiti.Select(Function(p) p.BouquetName))
+        Assert.Equal({"Sport", "Preferiti", "Radio"}, Bouquet(f))
+        ' Sport and Radio dropped above Radio, one of the two dragged: nothing moves or is lost.
+        f.olvListaBouquet.SelectedIndex = 0
+        f.olvListaBouquet.SelectedIndices.Add(2)
+        Rilascia(f.olvListaBouquet, f.olvListaBouquet, f.olvListaBouquet.SelectedObjects, 2, DropTargetLocation.AboveItem)
         Assert.Equal({"Sport", "Sport", "Preferiti", "Preferiti", "Preferiti", "Preferiti", "Radio", "Radio"}, tb_ListaPreferiti.Select(Function(p) p.BouquetName))
         Assert.Equal({"Sport", "Preferiti", "Radio"}, Bouquet(f))
     End Sub

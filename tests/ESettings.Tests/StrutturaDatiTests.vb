@@ -104,14 +104,21 @@ Public Class StrutturaDatiTests
     Public Sub Lamedb5ReadAndWrittenAgain()
         Dim principale = Programma.Principale
         PulisciTabelleBuffer()
-        Dim campione = Path.Combine(StandIns.DataDir, "receiver", "ftp", "etc", "enigma2", "lamedb5")
+        ' The sample with a cable transponder after its three others, read twice as a user pressing
+        ' the read button again.
+        Dim linee = File.ReadAllLines(Path.Combine(StandIns.DataDir, "receiver", "ftp", "etc", "enigma2", "lamedb5")).ToList
+        linee.Insert(6, "t:ffff0000:0001:0002,c:346000:6900000:2:3:5:0:1")
+        Dim campione = Path.Combine(Cartella("lamedb5-letto"), "lamedb5")
+        File.WriteAllLines(campione, linee)
         Dim scritto = Path.Combine(Cartella("lamedb5-scritto"), "lamedb5")
         Dim letto As String = Nothing
         Using d As New Dialogs, s As New DialoghiDiSistema
             s.Percorsi.Enqueue(campione)
+            s.Percorsi.Enqueue(campione)
             s.Percorsi.Enqueue(scritto)
             d.Answer(Of Form3)(Sub(p) p.BeginInvoke(
                 Sub()
+                    p.Button1.PerformClick()
                     p.Button1.PerformClick()
                     letto = p.Label1.Text
                     p.Button2.PerformClick()
@@ -127,7 +134,7 @@ Public Class StrutturaDatiTests
             End Using
         End Using
         Assert.Equal("Lettura effettuata", letto)
-        Assert.Equal(3, w_tb_E2_Trasponder.Count)
+        Assert.Equal(4, w_tb_E2_Trasponder.Count)
         Assert.Equal(6, w_tb_E2_Service.Count)
         ' Every transponder and service line comes back as it was read.
         Dim righe = Function(p As String) File.ReadAllLines(p).Where(Function(l) l.StartsWith("t:") OrElse l.StartsWith("s:")).ToList

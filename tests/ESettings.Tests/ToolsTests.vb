@@ -35,6 +35,28 @@ Public Class ToolsTests
             Assert.Contains("TELNET login root", s.Log())
             Assert.Contains("TELNET ls | grep x; echo $HOME > ~/a & c+d ""q""" & Environment.NewLine, s.Log())
             Assert.EndsWith("c+d ""q""" & vbLf & vbLf & "root@receiver:~# ", f.RichConsole1.Text)
+            ' The server closes the session on exit without a word: nothing to show, and no error.
+            Digita(f.RichConsole1, "exit")
+            Assert.Contains("TELNET exit", s.Log())
+            ' A server that takes the connection and says nothing (it resets it after 20 s): a
+            ' warning, and the window is free again in time.
+            Dim muto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            muto.Start()
+            Task.Run(Sub()
+                         Using c = muto.AcceptSocket()
+                             Threading.Thread.Sleep(20000)
+                             c.LingerState = New Net.Sockets.LingerOption(True, 0)
+                         End Using
+                     End Sub)
+            f.txtPort.Text = CType(muto.LocalEndpoint, Net.IPEndPoint).Port.ToString
+            Using d As New Dialogs
+                d.Messages(False)
+                Dim tempo = Stopwatch.StartNew
+                f.btConnetti.PerformClick()
+                muto.Stop()
+                Assert.Single(d.Texts)
+                Assert.InRange(tempo.Elapsed.TotalSeconds, 0, 15)
+            End Using
         End Using
     End Sub
 
