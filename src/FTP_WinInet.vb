@@ -624,10 +624,16 @@ Public Class FTP_WinInet
         Dim info_file As New file_trasf_Ftp
 
         Dim listafile As List(Of WIN32_FIND_DATA) = New List(Of WIN32_FIND_DATA)
-        ' At the remote root the full folder path is kept. Otherwise every occurrence of
-        ' path_remote is cut out, so "/pub/a/b" under "/pub" becomes "/a/b".
-        dir_rem = EscapeDataString(If(path_remote = "/", path_directory, path_directory.Replace(path_remote, "")))
-        FtpSetCurrentDirectory(hConnect, path_directory)
+        ' At the remote root the full folder path is kept. Otherwise the first occurrence of
+        ' path_remote is cut out, so "/pub/a/b" under "/pub" becomes "/a/b", and "/pub/pubs" gives
+        ' "/pubs". A folder entered from the root has a path such as "//pub", which still works.
+        dir_rem = EscapeDataString(If(path_remote = "/", path_directory, New System.Text.RegularExpressions.Regex(System.Text.RegularExpressions.Regex.Escape(path_remote)).Replace(path_directory, "", 1)))
+        ' A folder that cannot be entered is reported and not listed, as the current folder
+        ' would be listed in its place.
+        If Not FtpSetCurrentDirectory(hConnect, path_directory) Then
+            RaiseEvent ftpStatusChanged("error : " + GetECode(Err.LastDllError))
+            Exit Function
+        End If
         ' A zero handle means no entry was found or the call failed. Find32 is refilled in place
         ' for each entry.
         hfind = FtpFindFirstFile(hConnect, "*.*", Find32, Nothing, Nothing)

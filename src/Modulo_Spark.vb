@@ -1713,10 +1713,10 @@ Module Modulo_Spark
 		ElseIf lnb_type = "Standard" And lnb_low = 5110 And lnb_high = 0 Then
 			lnb = lnb_low
 			Return "C_Band(5150)"
-		ElseIf lnb_type = "Standard" And lnb_low = 9750 And lnb_high = 0 Then
-			lnb = lnb_low
-			Return "hight Band(10600)"
 		ElseIf lnb_type = "Standard" And lnb_low = 0 And lnb_high = 10600 Then
+			lnb = lnb_high
+			Return "hight Band(10600)"
+		ElseIf lnb_type = "Universal" And lnb_low = 0 And lnb_high = 11300 Then
 			lnb = lnb_high
 			Return "KU Band(11300)"
 		ElseIf lnb_type = "Universal" And lnb_low = 10000 And lnb_high = 10450 Then

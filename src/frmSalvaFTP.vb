@@ -138,9 +138,10 @@ Public Class frmSalvaFTP
             Modulo_Generico.PulisciTabelleBuffer()
             Me.Cursor = Cursors.WaitCursor
             tsProgressBar1.Maximum = 5
-            ' The button is disabled before the first DoEvents so a second click cannot start the
-            ' handler again while it is running.
+            ' The buttons are disabled before the first DoEvents so a second click cannot start the
+            ' handler again, nor Chiudi dispose the form, while it is running.
             btSalva.Enabled = False
+            btChiudi.Enabled = False
             lblinfo.Text = "Covert to E2"
             tsProgressBar1.Increment(1)
             System.Windows.Forms.Application.DoEvents()
@@ -175,6 +176,7 @@ Public Class frmSalvaFTP
                 DisplayInfo(Modulo_Generico.msg023)
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -183,6 +185,7 @@ Public Class frmSalvaFTP
                 DisplayInfo(Modulo_Generico.msg022)
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -199,6 +202,7 @@ Public Class frmSalvaFTP
                 myftp.CloseFTP()
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -290,9 +294,18 @@ Public Class frmSalvaFTP
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, " ", "%20")
 
-            myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
+            ' Without a Telnet login the restart cannot be sent. The files are already on the
+            ' receiver, so the log shows why and the form stays open.
+            If Not myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
                                   prof.GetValue("PortaTelnet").ToString, prof.GetValue("User").ToString, _
-                                  prof.GetValue("Password").ToString, str)
+                                  prof.GetValue("Password").ToString, str) Then
+                DisplayInfo(str)
+                myTelnetClass.Close()
+                Me.Cursor = Cursors.Default
+                btSalva.Enabled = True
+                btChiudi.Enabled = True
+                Exit Sub
+            End If
 
             DisplayInfo("** restart decoder **")
 
@@ -322,6 +335,7 @@ Public Class frmSalvaFTP
             Me.Cursor = Cursors.WaitCursor
             tsProgressBar1.Maximum = 5
             btSalva.Enabled = False
+            btChiudi.Enabled = False
             lblinfo.Text = "Covert to E2"
             tsProgressBar1.Increment(1)
             System.Windows.Forms.Application.DoEvents()
@@ -353,6 +367,7 @@ Public Class frmSalvaFTP
                 DisplayInfo(Modulo_Generico.msg023)
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -361,6 +376,7 @@ Public Class frmSalvaFTP
                 DisplayInfo(Modulo_Generico.msg022)
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -376,6 +392,7 @@ Public Class frmSalvaFTP
                 myftp.CloseFTP()
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -459,9 +476,16 @@ Public Class frmSalvaFTP
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, " ", "%20")
 
-            myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
+            If Not myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
                                   prof.GetValue("PortaTelnet").ToString, prof.GetValue("User").ToString, _
-                                  prof.GetValue("Password").ToString, str)
+                                  prof.GetValue("Password").ToString, str) Then
+                DisplayInfo(str)
+                myTelnetClass.Close()
+                Me.Cursor = Cursors.Default
+                btSalva.Enabled = True
+                btChiudi.Enabled = True
+                Exit Sub
+            End If
 
 
             DisplayInfo("** restart decoder **")
@@ -493,6 +517,7 @@ Public Class frmSalvaFTP
             Me.Cursor = Cursors.WaitCursor
             tsProgressBar1.Maximum = 5
             btSalva.Enabled = False
+            btChiudi.Enabled = False
 
             lblinfo.Text = "Import PID"
             tsProgressBar1.Increment(2)
@@ -547,6 +572,7 @@ Public Class frmSalvaFTP
                 DisplayInfo(Modulo_Generico.msg023)
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -555,6 +581,7 @@ Public Class frmSalvaFTP
                 DisplayInfo(Modulo_Generico.msg022)
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -570,6 +597,7 @@ Public Class frmSalvaFTP
                 myftp.CloseFTP()
 
                 Me.Cursor = Cursors.Default
+                btChiudi.Enabled = True
                 Exit Sub
 
             End If
@@ -654,9 +682,16 @@ Public Class frmSalvaFTP
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, ".", "%2E")
             Modulo_Generico.msg025 = Replace(Modulo_Generico.msg025, " ", "%20")
 
-            myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
+            If Not myTelnetClass.Connect(prof.GetValue("Indirizzo").ToString, _
                                   prof.GetValue("PortaTelnet").ToString, prof.GetValue("User").ToString, _
-                                  prof.GetValue("Password").ToString, str)
+                                  prof.GetValue("Password").ToString, str) Then
+                DisplayInfo(str)
+                myTelnetClass.Close()
+                Me.Cursor = Cursors.Default
+                btSalva.Enabled = True
+                btChiudi.Enabled = True
+                Exit Sub
+            End If
 
 
             DisplayInfo("** restart decoder **")

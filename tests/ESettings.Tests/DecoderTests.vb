@@ -57,6 +57,11 @@ Public Class DecoderTests
     Public Sub WriteToTheDecoderSendsTheFilesAndRestartsIt(cod As Integer, file As String, riavvio As String)
         Using s As New StandIns, d As New Dialogs
             d.Messages(False).Answer(Of frmAggiornaPID)(Sub(f) f.btChiudi.PerformClick())
+            ' Chiudi, clicked while the files are being written, does not dispose the dialog.
+            d.Answer(Of frmSalvaFTP)(Sub(f)
+                                         f.btChiudi.PerformClick()
+                                         Assert.False(f.IsDisposed)
+                                     End Sub)
             Profilo(s, cod)
             LeggiDaDecoder()
             Dim remoto = Path.Combine(s.FtpRoot, file)
@@ -78,6 +83,29 @@ Public Class DecoderTests
             Assert.Contains("TELNET login root", s.Log())
             Assert.Contains("TELNET " & riavvio, s.Log())
             Assert.Matches("TELNET wget .*""http://localhost/[a-z/]+message\?[a-z]+=eSettings%2B%20", s.Log())
+        End Using
+    End Sub
+
+    ''' <summary>With the receiver's Telnet closed, the files are written and the log tells that the
+    ''' restart could not be sent.</summary>
+    <Fact>
+    Public Sub WriteToTheDecoderWithTelnetClosedSaysSo()
+        Using s As New StandIns
+            Profilo(s, SettingType.Enigma2_V4)
+            LeggiDaDecoder()
+            Dim chiusa As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            chiusa.Start()
+            Registry.CurrentUser.CreateSubKey("eSettings+\Default").SetValue("PortaTelnet", CType(chiusa.LocalEndpoint, Net.IPEndPoint).Port)
+            chiusa.Stop()
+            Dim w As New frmSalvaFTP
+            Try
+                w.Show()
+                w.btSalva.PerformClick()
+                Assert.Contains("Telnet error connection", w.txtMessaggio.Text)
+                Assert.True(w.btChiudi.Enabled)
+            Finally
+                w.Dispose()
+            End Try
         End Using
     End Sub
 

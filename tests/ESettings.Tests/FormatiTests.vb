@@ -22,6 +22,12 @@ Public Class FormatiTests
     <Fact>
     Public Sub SparkLoadSaveLoad()
         Carica(Spark, SettingType.Spark)
+        ' A Standard LNB on 10600 alone and a Universal one on 11300 alone come back as saved.
+        For Each t In tb_ListaSatelliti.Where(Function(x) x.position <> 8888)
+            t.lnb_type = If(t.SatName = "Hot Bird 13E", "Standard", "Universal")
+            t.lnb_low = 0
+            t.lnb_high = If(t.SatName = "Hot Bird 13E", 10600, 11300)
+        Next
         Dim prima = Liste()
         Assert.Equal(8, main.OlvListaCanali.Items.Count)
         Assert.Contains("Notizie: News HD", prima)

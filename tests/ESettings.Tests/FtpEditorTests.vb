@@ -147,6 +147,13 @@ Public Class FtpEditorTests
                 f.downloadFile(f.txtInfoLocal.Text)
                 Assert.Equal(File.ReadAllBytes(Path.Combine(locale, "su", "sotto", "b.bin")), File.ReadAllBytes(Path.Combine(giu, "su", "sotto", "b.bin")))
                 Assert.Equal("uno", File.ReadAllText(Path.Combine(giu, "a.txt")))
+                ' From inside the remote "su", its subfolder "su" comes down with its name.
+                File.WriteAllText(Path.Combine(s.FtpRoot, "su", "sotto", "c.txt"), "tre")
+                Directory.Move(Path.Combine(s.FtpRoot, "su", "sotto"), Path.Combine(s.FtpRoot, "su", "su"))
+                Apri(f.olvREMOTE, "su")
+                Seleziona(f.olvREMOTE, "su")
+                f.downloadFile(f.txtInfoLocal.Text)
+                Assert.Equal("tre", File.ReadAllText(Path.Combine(giu, "su", "c.txt")))
             Finally
                 f.Dispose()
                 Directory.Delete(locale, True)
@@ -172,6 +179,19 @@ Public Class FtpEditorTests
                 f.Dispose()
                 Directory.Delete(locale, True)
             End Try
+        End Using
+    End Sub
+
+    ''' <summary>The walk of a folder to download ends where a folder cannot be entered (here one
+    ''' gone since it was listed), instead of listing the current folder in its place.</summary>
+    <Fact>
+    Public Sub FolderWalkStopsAtAFolderThatCannotBeEntered()
+        Using s As New StandIns
+            Dim ftp As New FTP_WinInet
+            Assert.True(ftp.FTPOpen("127.0.0.1", "root", "root", s.PortFtp, True, "", "", ""))
+            Dim lista As New List(Of file_trasf_Ftp)
+            Assert.True(Task.Run(Sub() ftp.ftpDirectoryListRecurs(Path.GetTempPath(), "/", "/sparita", lista)).Wait(20000))
+            Assert.Empty(lista)
         End Using
     End Sub
 
